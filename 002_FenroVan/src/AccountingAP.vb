@@ -44,6 +44,13 @@ Public Class AccountingAP
         _Search()
     End Sub
 
+    ''' <summary>
+    ''' Re-runs the search, so the list shows what a saved credit note changed (AccountingCreditNote).
+    ''' </summary>
+    Public Sub _SearchCredit()
+        _Search()
+    End Sub
+
     Private Sub _Search()
         'Parameters
         'Dates

@@ -275,8 +275,8 @@ Public Class MDIParent1
     End Sub
 
     Private Sub FacturasProveedorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FacturasProveedorToolStripMenuItem.Click
-        AccountingInvoiceList.Show()
-        AccountingInvoiceList.MdiParent = Me
+        AccountingAP.Show()
+        AccountingAP.MdiParent = Me
     End Sub
 
     Private Sub AnticiposToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnticiposToolStripMenuItem.Click
@@ -294,8 +294,8 @@ Public Class MDIParent1
     End Sub
 
     Private Sub NotaDePagoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NotaDePagoToolStripMenuItem.Click
-        AccountingPaynoteList.Show()
-        AccountingPaynoteList.MdiParent = Me
+        AccountingPayNotesList.Show()
+        AccountingPayNotesList.MdiParent = Me
     End Sub
 
     Private Sub ListadoDeComprasDropToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListadoDeComprasDropToolStripMenuItem.Click

@@ -23,7 +23,7 @@ Partial Module ModelWarehouse
         extensionB = sale_order_id & ".pdf"
         '1).Get GuiaTracking
         If System.IO.Directory.Exists(rutaGuia) = False Then
-            Dim NewFolderxx As IO.DirectoryInfo = IO.Directory.CreateDirectory(rutaGuia)
+            Dim NewFolderxx As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(rutaGuia)
         End If
 
         ' This must run before the page loop, because that loop loads bc_0<sale_order_id>.jpg. The
@@ -110,7 +110,7 @@ Partial Module ModelWarehouse
         End If
 
         If System.IO.Directory.Exists(rutaGuia) = False Then
-            Dim NewFolderxx As IO.DirectoryInfo = IO.Directory.CreateDirectory(rutaGuia)
+            Dim NewFolderxx As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(rutaGuia)
         End If
 
         Try
@@ -140,7 +140,7 @@ Partial Module ModelWarehouse
         extensionB = sale_order_id & ".pdf"
         '1).Get GuiaTracking
         If System.IO.Directory.Exists(rutaGuia) = False Then
-            Dim NewFolderxx As IO.DirectoryInfo = IO.Directory.CreateDirectory(rutaGuia)
+            Dim NewFolderxx As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(rutaGuia)
         End If
 
 
@@ -227,12 +227,12 @@ Partial Module ModelWarehouse
             Dim LABEL As MerchantBLLWPF.Modelos.clsGuiaClaro = SERVICE.GetLabel(reference_order_number, customer_id)
 
             'Guardar la guia en bytes Base64 convertido a documento PDF
-            System.IO.File.WriteAllBytes(IO.Path.Combine(rutaGuia, extensionB), Convert.FromBase64String(LABEL.guia_embarque.Substring(LABEL.guia_embarque.IndexOf("base64,") + 7)))
+            System.IO.File.WriteAllBytes(System.IO.Path.Combine(rutaGuia, extensionB), Convert.FromBase64String(LABEL.guia_embarque.Substring(LABEL.guia_embarque.IndexOf("base64,") + 7)))
             Threading.Thread.Sleep(500)
 
             'Abrir el PDF y acomodar en la esquina el codigo de barras
             Dim xdocument As New PdfDocument
-            xdocument = PdfReader.Open(IO.Path.Combine(rutaGuia, extensionB), PdfDocumentOpenMode.Modify)
+            xdocument = PdfReader.Open(System.IO.Path.Combine(rutaGuia, extensionB), PdfDocumentOpenMode.Modify)
             Dim font As New XFont("Arial", 8)
 
             'Crear codigo de barras del ID de la orden del marketplace
@@ -261,7 +261,7 @@ Partial Module ModelWarehouse
             Next
 
             xdocument.SetLicenseInfo("companyName", "licenseKey")
-            xdocument.Save(IO.Path.Combine(rutaGuia, extensionB))
+            xdocument.Save(System.IO.Path.Combine(rutaGuia, extensionB))
             Threading.Thread.Sleep(500)
             Return True
 

@@ -89,7 +89,7 @@ Partial Public Class ShippmentList
 
             Dim cmd As New MySqlConnector.MySqlCommand
             cmd.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_FEDEXURLLABEL';"
-            Dim endpointolocal As String = MerchantBLLWPF.ModelMain._execScalar(cmd)
+            Dim endpointolocal As String = ModelMain._execScalar(cmd)
 
             ' The master tracking number is stored in every row for this shipment.
             Res_Wait = resp.CompletedShipmentDetail.MasterTrackingId.TrackingNumber
@@ -110,13 +110,13 @@ Partial Public Class ShippmentList
             cmd.Parameters.AddWithValue("@sale_order_id", sale_order_id)
             cmd.Parameters.AddWithValue("@tracking_number", Res_Wait)
             cmd.Parameters.AddWithValue("@tracking_base64", docBase64)
-            MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+            ModelMain._InsertUpdateData(cmd)
 
             ' The command still holds the parameters added for the insert above, so this update
             ' reuses @sale_order_id and @tracking_number. It must stay after that insert and on
             ' the same command.
             cmd.CommandText = "UPDATE sale_order_header SET tracking_number = @tracking_number WHERE sale_order_id = @sale_order_id"
-            MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+            ModelMain._InsertUpdateData(cmd)
 
             ' Thousands separators are stripped before storing the cost, so "1,234.50" is saved as
             ' "1234.50".
@@ -128,7 +128,7 @@ Partial Public Class ShippmentList
             cmd.Parameters.AddWithValue("@service_type", modelofedex.Tipo)
             cmd.Parameters.AddWithValue("@shipment_cost", amount)
             cmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
-            MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+            ModelMain._InsertUpdateData(cmd)
 
             'Carta porte
             If modelofedex.CreaCartaPorte(dts_From.Tables(0).Rows(0),
@@ -238,17 +238,17 @@ Partial Public Class ShippmentList
         cmdInsert.Parameters.AddWithValue("@sale_order_id", sale_order_id)
         cmdInsert.Parameters.AddWithValue("@tracking_number", trackingNUmberLabel)
         cmdInsert.Parameters.AddWithValue("@tracking_base64", _xmlNode)
-        MerchantBLLWPF.ModelMain._InsertUpdateData(cmdInsert)
+        ModelMain._InsertUpdateData(cmdInsert)
 
         cmdInsert.CommandText = "UPDATE sale_order_header SET tracking_number = @tracking_number WHERE sale_order_id = @sale_order_id"
-        MerchantBLLWPF.ModelMain._InsertUpdateData(cmdInsert)
+        ModelMain._InsertUpdateData(cmdInsert)
 
         cmdInsert.CommandText = "INSERT INTO shipping_label_info (sale_order_id,tracking_number,carrier_name,service_type,shipment_cost,shipment_type,user_id,date_created) 
                     VALUES(@sale_order_id,@tracking_number,'Estafeta','Terrestre',@shipment_cost,1,@user_id, NOW());"
         ' The amount is stored as passed, with no separator removal.
         cmdInsert.Parameters.AddWithValue("@shipment_cost", amount)
         cmdInsert.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
-        MerchantBLLWPF.ModelMain._InsertUpdateData(cmdInsert)
+        ModelMain._InsertUpdateData(cmdInsert)
 
         MsgBox("Se creo correctamente la guia para este pedido: " & trackingNUmberLabel, MsgBoxStyle.Information, "Aviso")
 
@@ -270,7 +270,7 @@ Partial Public Class ShippmentList
 
         Dim cmd As New MySqlConnector.MySqlCommand
         cmd.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_SKYDROPLABEL';"
-        Dim endpointolocal As String = MerchantBLLWPF.ModelMain._execScalar(cmd)
+        Dim endpointolocal As String = ModelMain._execScalar(cmd)
 
         Dim myWebrequest As System.Net.HttpWebRequest =
         CType(System.Net.WebRequest.Create(endpointolocal),
@@ -330,17 +330,17 @@ Partial Public Class ShippmentList
                 cmd.Parameters.AddWithValue("@sale_order_id", sale_order_id)
                 cmd.Parameters.AddWithValue("@tracking_number", trackingNumber)
                 cmd.Parameters.AddWithValue("@tracking_base64", bs64Document)
-                MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+                ModelMain._InsertUpdateData(cmd)
 
                 cmd.CommandText = "UPDATE sale_order_header SET tracking_number = @tracking_number WHERE sale_order_id = @sale_order_id"
-                MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+                ModelMain._InsertUpdateData(cmd)
 
                 cmd.CommandText = "INSERT INTO shipping_label_info (sale_order_id, tracking_number, carrier_name, service_type, shipment_cost, shipment_type, user_id, date_created) VALUES(@sale_order_id,@tracking_number,@carrier_name,@service_type,@shipment_cost,1,@user_id, NOW());"
                 cmd.Parameters.AddWithValue("@carrier_name", carrier_name)
                 cmd.Parameters.AddWithValue("@service_type", service_type)
                 cmd.Parameters.AddWithValue("@shipment_cost", amount)
                 cmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
-                MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+                ModelMain._InsertUpdateData(cmd)
 
                 ' For PAQUETEXPRESS a second shipping_label_info row is written with the delivery
                 ' number in place of the tracking number. It reuses the carrier, service, cost and
@@ -350,7 +350,7 @@ Partial Public Class ShippmentList
                     ' insert above.
                     cmd.CommandText = "INSERT INTO shipping_label_info (sale_order_id, tracking_number, carrier_name, service_type, shipment_cost, shipment_type, user_id, date_created) VALUES(@sale_order_id,@delivery_number,@carrier_name,@service_type,@shipment_cost,1,@user_id, NOW());"
                     cmd.Parameters.AddWithValue("@delivery_number", deliveryNuber)
-                    MerchantBLLWPF.ModelMain._InsertUpdateData(cmd)
+                    ModelMain._InsertUpdateData(cmd)
                 End If
 
                 SaleOrderDetailForm.TrackingNumberTxt.Text = trackingNumber

@@ -1,0 +1,38 @@
+#!/usr/bin/env bash
+# Builds both parts and runs every test against a local MariaDB (loaded from db/) under Xvfb.
+# Ends with the line "N passed, N failed"; exits non-zero when a test fails or a step breaks.
+set -u
+cd "$(dirname "$0")"
+ROOT=$PWD
+. ./scripts/db.sh
+db_start || { echo "0 passed, 1 failed"; exit 1; }
+for db in fenrovan_test fenrovan_test_mx fenrovan_cs_w fenrovan_cs_r; do db_load "$db" || { echo "0 passed, 1 failed"; exit 1; }; done
+
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  export DISPLAY=:99
+  sleep 1
+fi
+
+RUNNER=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe 2>/dev/null | head -1)
+passed=0; failed=0; status=0
+for proj in 001_MerchantBLLWPFModelos/tests/MerchantBLLWPF.Tests.csproj 002_FenroVan/tests/FenroVan.Tests.vbproj; do
+  [ -f "$proj" ] || continue
+  name=$(basename "$proj" | sed 's/\.[a-z]*proj$//')
+  dir=$(dirname "$proj")
+  if ! dotnet build "$proj" -v q -nologo >/tmp/build_$name.log 2>&1; then
+    grep -E 'error' /tmp/build_$name.log | sort -u | head -40
+    failed=$((failed + 1)); status=1; continue
+  fi
+  RUNNER=${RUNNER:-$(ls -d "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe | head -1)}
+  work=$ROOT/$dir/bin/run; mkdir -p "$work"
+  (cd "$work" && PRINT_SPOOL=$work/spool mono "$RUNNER" "$ROOT/$dir/bin/Debug/net48/$name.dll" -noshadow -parallel none) | tee /tmp/test_$name.log
+  line=$(grep -E 'Total: [0-9]+' /tmp/test_$name.log | tail -1)
+  if [ -z "$line" ]; then failed=$((failed + 1)); status=1; continue; fi
+  t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+  f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); s=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  passed=$((passed + t - f - s)); failed=$((failed + f + e))
+  [ "$f" -gt 0 ] || [ "$e" -gt 0 ] && status=1
+done
+echo "$passed passed, $failed failed"
+exit $status
