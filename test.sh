@@ -5,8 +5,14 @@ set -u
 cd "$(dirname "$0")"
 ROOT=$PWD
 . ./scripts/db.sh
-db_start || { echo "0 passed, 1 failed"; exit 1; }
-for db in fenrovan_test fenrovan_test_mx fenrovan_cs_w fenrovan_cs_r; do db_load "$db" || { echo "0 passed, 1 failed"; exit 1; }; done
+TEST_DB_PORT=${TEST_DB_PORT:-3307}
+db_private_start "$TEST_DB_PORT" || { echo "0 passed, 1 failed"; exit 1; }
+for db in merchantu merchantu_mx fenrovan_cs_w fenrovan_cs_r; do db_load "$db" || { echo "0 passed, 1 failed"; exit 1; }; done
+
+SERVICES_PORT=${SERVICES_PORT:-5080}
+. ./scripts/services.sh
+services_start "$SERVICES_PORT" || { echo "0 passed, 1 failed"; exit 1; }
+trap services_stop EXIT
 
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
@@ -25,7 +31,9 @@ for proj in 001_MerchantBLLWPFModelos/tests/MerchantBLLWPF.Tests.csproj 002_Fenr
     failed=$((failed + 1)); status=1; continue
   fi
   RUNNER=${RUNNER:-$(ls -d "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe | head -1)}
-  work=$ROOT/$dir/bin/run; mkdir -p "$work"
+  sed -i "s/Port=3307;/Port=$TEST_DB_PORT;/; s/127\.0\.0\.1:5080/127.0.0.1:${SERVICES_PORT:-5080}/g" "$ROOT/$dir/bin/Debug/net48/$name.dll.config"
+  work=$ROOT/$dir/bin/Debug/net48   # xunit runs the tests in the assembly's folder
+  rm -rf "$work/spool" "$work"/C:*; mkdir -p "$work/C:\MerchantExportCBT"   # the code's Windows folder, as Mono names it
   (cd "$work" && PRINT_SPOOL=$work/spool mono "$RUNNER" "$ROOT/$dir/bin/Debug/net48/$name.dll" -noshadow -parallel none) | tee /tmp/test_$name.log
   line=$(grep -E 'Total: [0-9]+' /tmp/test_$name.log | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); status=1; continue; fi

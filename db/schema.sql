@@ -1,11 +1,9 @@
--- Schema of the tables and views the program reads and writes (MariaDB, utf8mb4); loaded as is into
--- the main and the MX database: mysql DB < db/schema.sql. Flags are TINYINT (not TINYINT(1), which
--- MySqlConnector would return as Boolean). Tables beyond the code's own list, kept only because views
--- or fixed ids need them: accounts_payable, paynote_header, location_type, return_status, move_type.
--- supplier.supplier_name is generated from `name` (SupplierForm inserts `name`, every reader reads
--- supplier_name). Database-qualified names in the code (`merchantu`.<table>): SaleOrderFormfrm (order
--- header query), WarehouseDeliveryOrderListByWarehouse.3 (delivery list), ModelReturns (UPDATE
--- merchantu.return); they run only in a database named merchantu.
+-- Tables and views the program uses (MariaDB, utf8mb4); the same file serves the main and the MX database:
+-- mysql DB < db/schema.sql. Flags are TINYINT, not TINYINT(1) (MySqlConnector would return Boolean).
+-- Added beyond the code's table list, for views and fixed ids: accounts_payable, paynote_header, location_type,
+-- return_status, move_type. supplier.supplier_name is generated from `name` (SupplierForm inserts `name`).
+-- Names qualified with `merchantu`. in the code (run only in a database of that name): SaleOrderFormfrm order
+-- header query, WarehouseDeliveryOrderListByWarehouse.3 delivery list, ModelReturns UPDATE merchantu.return.
 SET NAMES utf8mb4;
 
 CREATE TABLE `99Minutos_deliveryType` (id INT AUTO_INCREMENT PRIMARY KEY, DeliveryType_code VARCHAR(100), serviceType_status TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
