@@ -1,7 +1,7 @@
 -- Tables and views the program uses (MariaDB, utf8mb4); the same file serves the main and the MX database:
 -- mysql DB < db/schema.sql. Flags are TINYINT, not TINYINT(1) (MySqlConnector would return Boolean).
 -- Added beyond the code's table list, for views and fixed ids: accounts_payable, paynote_header, location_type,
--- return_status, move_type. supplier.supplier_name is generated from `name` (SupplierForm inserts `name`).
+-- return_status, move_type.
 -- Names qualified with `merchantu`. in the code (run only in a database of that name): SaleOrderFormfrm order
 -- header query, WarehouseDeliveryOrderListByWarehouse.3 delivery list, ModelReturns UPDATE merchantu.return.
 SET NAMES utf8mb4;
@@ -87,7 +87,7 @@ CREATE TABLE sale_order_warranty (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_
 CREATE TABLE shipping_label_info (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, tracking_number VARCHAR(100), carrier_name VARCHAR(100), service_type VARCHAR(100), shipment_cost DECIMAL(12,2), shipment_type TINYINT, user_id INT, date_created DATETIME, KEY (sale_order_id), KEY (tracking_number)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE stock_move (id INT AUTO_INCREMENT PRIMARY KEY, product_id INT, quantity INT, move_type_id INT, source VARCHAR(50), comments VARCHAR(255), source_location_id INT, destination_location_id INT, user_id INT, date_created DATETIME, KEY (product_id)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE stock_update_csv (id INT AUTO_INCREMENT PRIMARY KEY, batch_name VARCHAR(50), file_name VARCHAR(255), location_id INT, product_id INT, quantity INT, user_id INT, date_creation DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE supplier (supplier_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_id INT, name VARCHAR(150), supplier_name VARCHAR(150) AS (name) VIRTUAL, fiscalname VARCHAR(255), supplier_address1 VARCHAR(255), supplier_address2 VARCHAR(255), supplier_address3 VARCHAR(255),
+CREATE TABLE supplier (supplier_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_id INT, supplier_name VARCHAR(150), fiscalname VARCHAR(255), supplier_address1 VARCHAR(255), supplier_address2 VARCHAR(255), supplier_address3 VARCHAR(255),
   supplier_zipcode VARCHAR(10), supplier_phone VARCHAR(50), contact_name VARCHAR(150), contact_phone VARCHAR(50), contact_email VARCHAR(150), active TINYINT NOT NULL DEFAULT 1, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE supplier_type (supplier_type_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE user (user_id INT AUTO_INCREMENT PRIMARY KEY, email VARCHAR(150), pass CHAR(32), alpha TINYINT NOT NULL DEFAULT 0, user_name VARCHAR(100), user_fullname VARCHAR(150), printer1 VARCHAR(150), warehouse_id INT,

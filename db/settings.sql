@@ -46,7 +46,9 @@ INSERT INTO m_configuration (name, value) VALUES
 
 INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
 INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Venta canal'), (2, 'Venta directa');
-INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (4, 'Cancelada');
+INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (2, 'Recibida'), (4, 'Cancelada');
+INSERT INTO purchase_cancel_type (cancel_type_id, cancel_type_name) VALUES (1, 'Error de captura'), (2, 'Sin existencia del proveedor');
+INSERT INTO supplier_type (supplier_type_id, supplier_type_name) VALUES (1, 'Nacional'), (2, 'Extranjero');
 INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES (1, 'Almacen'), (2, 'Externo');
 INSERT INTO location_type (location_type_id, location_type_name) VALUES (1, 'Almacen'), (3, 'Dropshipping'), (6, 'Almacen auxiliar');

@@ -49,6 +49,21 @@ namespace Telerik.WinControls.UI
         public RootRadElement RootElement { get; } = new RootRadElement();
         public string ThemeName { get; set; }
         public void BeginInit() { } public void EndInit() { }
+        // Mono leaves every other window disabled when a dialog disposes itself inside its own modal
+        // loop (the program's dialogs end with Me.Dispose()): such a dispose closes the dialog, and the
+        // dispose follows when ShowDialog returns, as on .NET.
+        bool inDialog, disposeAfterDialog;
+        public new DialogResult ShowDialog()
+        {
+            inDialog = true;
+            try { return base.ShowDialog(); }
+            finally { inDialog = false; if (disposeAfterDialog) Dispose(); }
+        }
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && inDialog) { disposeAfterDialog = true; Close(); return; }
+            base.Dispose(disposing);
+        }
     }
     public class RadLabel : Label, ISupportInitialize
     {

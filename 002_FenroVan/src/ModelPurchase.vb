@@ -322,7 +322,7 @@ Module ModelPurchase
             Dim mail As New Net.Mail.MailMessage
             smtp.Credentials = New System.Net.NetworkCredential("purchasing@mail.example", "<smtp-password>")
             smtp.Port = 465
-            smtp.Host = "smtp.zoho.com"
+            smtp.Host = System.Configuration.ConfigurationManager.AppSettings("ZohoSmtpHost")
             mail = New Net.Mail.MailMessage()
 
             ''''''''setting mail info

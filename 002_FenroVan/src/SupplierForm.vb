@@ -54,7 +54,7 @@ Public Class SupplierForm
 
         ' New suppliers always start active, and date_created comes from the database server's
         ' clock, not the client's.
-        command.CommandText = "INSERT INTO `supplier` (`supplier_type_id`, `name`, `fiscalname`, `supplier_address1`, `supplier_address2`, `supplier_address3`, `supplier_zipcode`, `supplier_phone`, `contact_name`, `contact_phone`, `contact_email`, `active`, `date_created`) VALUES ( @supplier_type_id, @supplier_name, @fiscalname, @supplier_address1, @supplier_address2, @supplier_address3, @supplier_zipcode, @supplier_phone, @contact_name, @contact_phone, @contact_email, 1, NOW());"
+        command.CommandText = "INSERT INTO `supplier` (`supplier_type_id`, `supplier_name`, `fiscalname`, `supplier_address1`, `supplier_address2`, `supplier_address3`, `supplier_zipcode`, `supplier_phone`, `contact_name`, `contact_phone`, `contact_email`, `active`, `date_created`) VALUES ( @supplier_type_id, @supplier_name, @fiscalname, @supplier_address1, @supplier_address2, @supplier_address3, @supplier_zipcode, @supplier_phone, @contact_name, @contact_phone, @contact_email, 1, NOW());"
         command.Parameters.AddWithValue("@supplier_type_id", SupplierType)
         command.Parameters.AddWithValue("@supplier_name", SupplierName)
         command.Parameters.AddWithValue("@fiscalname", FiscalName)
