@@ -58,6 +58,7 @@ Public Class PurchaseOrderForm
             DataGridView1.Columns(i).ReadOnly = Not {4, 5, 6, 7, 8}.Contains(i)
         Next
         DataGridView1.DataSource = _GetDataSet(cmd, "ds_po_detail").Tables(0)
+        DataGridView1.AutoResizeColumns()
     End Sub
 
     ''' <summary>

@@ -27,6 +27,7 @@ Public Class SupplierListfrm
                 DataGridView1.Columns(i).DataPropertyName = columnas(2 * i)
             Next
             DataGridView1.DataSource = ds_supplierlist.Tables(0)
+            DataGridView1.AutoResizeColumns()
         End If
     End Sub
 

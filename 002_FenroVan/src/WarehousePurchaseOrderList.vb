@@ -30,6 +30,7 @@ Public Class WarehousePurchaseOrderList
             DataGridView1.Columns(i).DataPropertyName = columnas(2 * i)
         Next
         DataGridView1.DataSource = _GetDataSet(cmd, "ds_po_reception_list").Tables(0)
+        DataGridView1.AutoResizeColumns()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
