@@ -413,4 +413,9 @@ Public Class MDIParent1
         form.StartPosition = FormStartPosition.CenterParent
         form.Show()
     End Sub
+
+    Private Sub AsignadorCTIToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsignadorCTIToolStripMenuItem.Click
+        WarehouseAsignatorCTI.Show()
+        WarehouseAsignatorCTI.MdiParent = Me
+    End Sub
 End Class

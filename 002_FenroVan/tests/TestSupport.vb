@@ -6,7 +6,7 @@ Imports Telerik.WinControls
 ''' What the tests share: SQL against the test database, and the message boxes the code shows
 ''' (RadMessageBox through the stand-in's hook, MsgBox/MessageBox by closing the box as it opens).
 ''' </summary>
-Public Module TestSupport
+Friend Module TestSupport
 
     Public Function Exec(sql As String, ParamArray values() As Object) As Long
         Using cn As New MySqlConnection(ConfigurationManager.ConnectionStrings("db_conn").ConnectionString)
@@ -71,6 +71,13 @@ Public Module TestSupport
             End If
         Next
     End Sub
+
+    ''' <summary>The program's default form instances (its My.Forms), as its own code reaches them.</summary>
+    Public ReadOnly Property Forms As Global.FenroVan.My.MyProject.MyForms
+        Get
+            Return Global.FenroVan.My.MyProject.Forms
+        End Get
+    End Property
 
     ''' <summary>Runs the WinForms messages that are waiting (Load, shown events).</summary>
     Public Sub Pump()

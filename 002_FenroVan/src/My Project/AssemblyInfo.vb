@@ -1,8 +1,10 @@
 Imports System.Reflection
 Imports System.Runtime.InteropServices
+Imports System.Runtime.CompilerServices
 
 <Assembly: AssemblyTitle("FenroVan")>
 <Assembly: AssemblyProduct("FenroVan")>
 <Assembly: ComVisible(False)>
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>
+<Assembly: InternalsVisibleTo("FenroVan.Tests")>
