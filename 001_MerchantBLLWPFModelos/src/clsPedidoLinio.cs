@@ -1,3 +1,5 @@
+using System.Collections.Generic;
+
 namespace MerchantBLLWPF.Modelos
 {
     /// <summary>
@@ -5,5 +7,8 @@ namespace MerchantBLLWPF.Modelos
     /// </summary>
     public class clsPedidoLinio
     {
+        public string OrderNumber { get; set; }
+        public List<string> Statuses { get; set; }
+        public string TrackingCode { get; set; }
     }
 }

@@ -13,6 +13,8 @@ namespace MerchantBLLWPF.Modelos
     /// </summary>
     public class clsPedidoMercadoLibre
     {
+        public long id { get; set; }
+        public string status { get; set; }
         public ShippingMercadoLibre shipping { get; set; }
     }
 
@@ -21,6 +23,8 @@ namespace MerchantBLLWPF.Modelos
     /// </summary>
     public class clsPedidoMercadoLibre2
     {
+        public long id { get; set; }
+        public string status { get; set; }
         public ShippingMercadoLibre shipping { get; set; }
     }
 
@@ -29,5 +33,9 @@ namespace MerchantBLLWPF.Modelos
     /// </summary>
     public class clsShipmentMercadoLibre
     {
+        public long id { get; set; }
+        public string status { get; set; }
+        public string substatus { get; set; }
+        public string tracking_number { get; set; }
     }
 }

@@ -5,5 +5,8 @@ namespace MerchantBLLWPF.Modelos
     /// </summary>
     public class clsPedidoWalmart
     {
+        public string purchaseOrderId { get; set; }
+        public string status { get; set; }
+        public string trackingNumber { get; set; }
     }
 }

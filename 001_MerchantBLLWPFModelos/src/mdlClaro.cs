@@ -1,4 +1,5 @@
 using System;
+using System.Configuration;
 using System.Data;
 using RestSharp;
 using iTextSharp.text;
@@ -45,7 +46,7 @@ namespace MerchantBLLWPF.Modelos
 
                 // The URL path carries the public key, the signature and the timestamp. The order
                 // id sent is cs_id, not the order number that was passed in.
-                var client = new RestClient("https://selfservice.claroshop.com/apicm/v1/" + "YOUR_CLAROSHOP_PUBLIC_KEY" + "/" + sb + "/" + dateValue + "/" + "pedidos?action=" + "detallepedido" + "&nopedido=" + dr["cs_id"]);
+                var client = new RestClient(ConfigurationManager.AppSettings["ClaroHost"] + "/apicm/v1/" + "YOUR_CLAROSHOP_PUBLIC_KEY" + "/" + sb + "/" + dateValue + "/" + "pedidos?action=" + "detallepedido" + "&nopedido=" + dr["cs_id"]);
                 // A timeout of 0 means RestSharp waits with no limit.
                 RestRequest request = new RestRequest("", Method.GET, DataFormat.Json) { Timeout = 0, ReadWriteTimeout = 0 };
                 IRestResponse response = client.Execute(request);
@@ -123,7 +124,7 @@ namespace MerchantBLLWPF.Modelos
 
                 // The action guiasyanexos asks for the label; the id column must match the table
                 // chosen above.
-                var client = new RestClient("https://selfservice.claroshop.com/apicm/v1/" + "YOUR_CLAROSHOP_PUBLIC_KEY" + "/" + sb + "/" + dateValue + "/" + "pedidos?action=" + "guiasyanexos" + "&nopedido=" + (customer_id == 80 ? dr["cs_id"] : dr["sr_id"]));
+                var client = new RestClient(ConfigurationManager.AppSettings["ClaroHost"] + "/apicm/v1/" + "YOUR_CLAROSHOP_PUBLIC_KEY" + "/" + sb + "/" + dateValue + "/" + "pedidos?action=" + "guiasyanexos" + "&nopedido=" + (customer_id == 80 ? dr["cs_id"] : dr["sr_id"]));
                 RestRequest request = new RestRequest("", Method.GET, DataFormat.Json) { Timeout = 0, ReadWriteTimeout = 0 };
                 IRestResponse response = client.Execute(request);
                 clsGuiaClaro guiaResponse = JsonConvert.DeserializeObject<clsGuiaClaro>(response.Content);

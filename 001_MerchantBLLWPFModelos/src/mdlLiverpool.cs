@@ -1,6 +1,7 @@
 using Newtonsoft.Json;
 using RestSharp;
 using System;
+using System.Configuration;
 using System.Collections.Generic;
 using System.Data;
 using System.Drawing.Imaging;
@@ -47,7 +48,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var clientlp = new RestClient("https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                var clientlp = new RestClient(ConfigurationManager.AppSettings["LiverpoolHost"] + "/api/orders/" + reference_order_number + "/tracking");
                 var requestlp = new RestRequest(Method.PUT);
                 requestlp.AddHeader("Authorization", "YOUR_LIVERPOOL_API_KEY");
 
@@ -107,7 +108,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var clientCoppel = new RestClient("https://coppel.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                var clientCoppel = new RestClient(ConfigurationManager.AppSettings["CoppelHost"] + "/api/orders/" + reference_order_number + "/tracking");
                 var requestCoppel = new RestRequest(Method.PUT);
                 requestCoppel.AddHeader("Authorization", "YOUR_COPPEL_API_KEY");
 
@@ -160,7 +161,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                url = "https://coppel.mirakl.net/api/orders/" + reference_order_number + "/ship";
+                url = ConfigurationManager.AppSettings["CoppelHost"] + "/api/orders/" + reference_order_number + "/ship";
                 var client = new RestClient(url);
                 var request = new RestRequest(Method.PUT);
                 request.AddHeader("Authorization", "YOUR_COPPEL_API_KEY");
@@ -208,7 +209,7 @@ namespace MerchantBLLWPF.Modelos
                 // length is used unchanged.
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
-                url = "https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/ship";
+                url = ConfigurationManager.AppSettings["LiverpoolHost"] + "/api/orders/" + reference_order_number + "/ship";
                 var clientlp = new RestClient(url);
                 var requestlp = new RestRequest(Method.PUT);
                 requestlp.AddHeader("Authorization", "YOUR_LIVERPOOL_API_KEY");
@@ -379,7 +380,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=Guia");
+                var client = new RestClient(ConfigurationManager.AppSettings["LiverpoolHost"] + "/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=Guia");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "YOUR_LIVERPOOL_API_KEY");
                 IRestResponse response = client.Execute(request);
@@ -448,7 +449,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=Guia");
+                var client = new RestClient(ConfigurationManager.AppSettings["LiverpoolHost"] + "/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=Guia");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "YOUR_LIVERPOOL_API_KEY");
                 IRestResponse response = client.Execute(request);
@@ -643,7 +644,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://coppel.mirakl.net/api/orders/documents/download?order_ids=" + reference_order_number);
+                var client = new RestClient(ConfigurationManager.AppSettings["CoppelHost"] + "/api/orders/documents/download?order_ids=" + reference_order_number);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "YOUR_COPPEL_API_KEY");
                 IRestResponse response = client.Execute(request);
