@@ -15,8 +15,8 @@ namespace MerchantBLLWPF.Modelos
         private string access_token = string.Empty;
 
         /// <summary>
-        /// Opens a session: asks m_configuration ENDPOINT_EK_TOKEN for an access token (client
-        /// credentials) and keeps it. Returns the token, or null when none was issued.
+        /// Opens a session: asks the token endpoint (m_configuration ENDPOINT_EK_TOKEN) for an access
+        /// token (client credentials) and keeps it. Returns the token, or null when none was issued.
         /// </summary>
         public string Login()
         {

@@ -15,8 +15,9 @@ namespace MerchantBLLWPF.Modelos
         private string access_token = string.Empty;
 
         /// <summary>
-        /// Opens a session: asks m_configuration ENDPOINT_WM_TOKEN for an access token (client
-        /// credentials in Basic authentication) and keeps it. A failure leaves the token empty.
+        /// Opens a session: asks the token endpoint (m_configuration ENDPOINT_WM_TOKEN) for an access
+        /// token (client credentials in Basic authentication) and keeps it. A failure leaves the token
+        /// empty.
         /// </summary>
         public void Login()
         {
