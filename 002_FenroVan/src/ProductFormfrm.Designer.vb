@@ -114,6 +114,7 @@ Partial Class ProductFormfrm
         Me.DataGridView2 = New System.Windows.Forms.DataGridView()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.Button3 = New Telerik.WinControls.UI.RadButton()
+        Me.Button6 = New Telerik.WinControls.UI.RadButton()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.LblLoadComplete = New Telerik.WinControls.UI.RadLabel()
         Me.Button2 = New Telerik.WinControls.UI.RadButton()
@@ -201,6 +202,7 @@ Partial Class ProductFormfrm
         CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox4.SuspendLayout()
         CType(Me.Button3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Button6, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox3.SuspendLayout()
         CType(Me.LblLoadComplete, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Button2, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -998,6 +1000,7 @@ Partial Class ProductFormfrm
         '
         'GroupBox4
         '
+        Me.GroupBox4.Controls.Add(Me.Button6)
         Me.GroupBox4.Controls.Add(Me.Button3)
         Me.GroupBox4.Dock = System.Windows.Forms.DockStyle.Top
         Me.GroupBox4.Location = New System.Drawing.Point(0, 0)
@@ -1013,6 +1016,14 @@ Partial Class ProductFormfrm
         Me.Button3.Size = New System.Drawing.Size(120, 23)
         Me.Button3.TabIndex = 0
         Me.Button3.Text = "Nueva Publicacion"
+        '
+        'Button6
+        '
+        Me.Button6.Location = New System.Drawing.Point(132, 19)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(120, 23)
+        Me.Button6.TabIndex = 1
+        Me.Button6.Text = "Ver en Marketplaces"
         '
         'GroupBox3
         '
@@ -1145,6 +1156,7 @@ Partial Class ProductFormfrm
         CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox4.ResumeLayout(False)
         CType(Me.Button3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Button6, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox3.ResumeLayout(False)
         Me.GroupBox3.PerformLayout()
         CType(Me.LblLoadComplete, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1197,6 +1209,7 @@ Partial Class ProductFormfrm
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents Button3 As Telerik.WinControls.UI.RadButton
+    Friend WithEvents Button6 As Telerik.WinControls.UI.RadButton
     Friend WithEvents TXTCostTaxInc As Telerik.WinControls.UI.RadTextBox
     Friend WithEvents Label21 As Telerik.WinControls.UI.RadLabel
     Friend WithEvents KitCHKB As Telerik.WinControls.UI.RadCheckBox

@@ -380,6 +380,8 @@ Public Class ProductFormfrm
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         If TXTProductID.Text <> 0 Then
             _LoadProductInfo(TXTProductID.Text)
+            ' A loaded product has an id, so its pricing dialog can open.
+            cmdAgregarPrecio.Enabled = Not Me.EsNuevo
         Else
             MsgBox("Escriba la referencia interna", MsgBoxStyle.Critical, "Error")
             TXTProductID.Select()
@@ -399,6 +401,7 @@ Public Class ProductFormfrm
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ProductPublicationFormfrm.ProductIDLBL.Text = TXTProductID.Text
+        ProductPublicationFormfrm.ProductForm = Me
         ProductPublicationFormfrm.ShowDialog()
     End Sub
 
@@ -916,6 +919,7 @@ Public Class ProductFormfrm
         ' The pricing dialog receives the id the same way. It is disabled for new products because
         ' no id exists yet.
         ProductPricing.ProductIDLbl.Text = TXTProductID.Text
+        ProductPricing.ProductForm = Me
         ProductPricing.ShowDialog()
     End Sub
 
@@ -924,5 +928,18 @@ Public Class ProductFormfrm
         If TXTProductID.Text <> 0 Then
             _loadStockInfo()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Opens the product's listings on the marketplaces, which are matched by its seller SKU.
+    ''' </summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Dim ListForm As New ProductListPublications
+        ListForm.LBLProductId.Text = TXTProductID.Text
+        ListForm.LBLSellerSku.Text = TXTSellerSku.Text
+        ListForm.TXTSellerSku.Text = TXTSellerSku.Text
+        ListForm.TXTProductName.Text = TXTProductName.Text
+        ListForm.MdiParent = Me.MdiParent
+        ListForm.Show()
     End Sub
 End Class

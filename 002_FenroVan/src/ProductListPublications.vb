@@ -304,6 +304,13 @@ Public Class ProductListPublications
 
     End Sub
     ''' <summary>
+    ''' Opens the API response list (SKU, item, request, response) for the Mercadolibre items.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        ProductApiResponseList.MdiParent = Me.MdiParent
+        ProductApiResponseList.Show()
+    End Sub
+    ''' <summary>
     ''' CellFormatting also fires while columns are being cleared and rebuilt, so each guard skips a
     ''' state where the "status" column, the row or the value is not there yet.
     ''' </summary>

@@ -1,5 +1,7 @@
 Imports MySqlConnector
 Public Class ProductPricing
+    ''' <summary>The product form that opened this dialog; it shows the new cost.</summary>
+    Public ProductForm As ProductFormfrm
     Private Sub ProductPricing_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' ProductIDLbl keeps its designer value "0" unless the caller sets it before showing the
         ' form, so an unset product loads no history.
@@ -88,6 +90,6 @@ Public Class ProductPricing
         ' just stored.
         _InsertUpdateData(sql)
         _loadProductPricing()
-        ProductFormfrm.TXTCostTaxInc.Text = newCost
+        ProductForm.TXTCostTaxInc.Text = newCost
     End Sub
 End Class

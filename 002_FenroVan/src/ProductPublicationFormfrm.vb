@@ -1,5 +1,7 @@
 Imports MySqlConnector
 Public Class ProductPublicationFormfrm
+    ''' <summary>The product form that opened this dialog; its publications grid is reloaded.</summary>
+    Public ProductForm As ProductFormfrm
 
     Private Sub ProductPublicationFormfrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim mycmd As New MySqlCommand
@@ -49,7 +51,7 @@ Public Class ProductPublicationFormfrm
         _InsertUpdateData(mycmd)
 
         'UPDATE GRIDVIEW
-        ProductFormfrm._loadPublicationInfo()
+        ProductForm._loadPublicationInfo()
         MsgBox("Se agrego publicacion correctamente")
 
         Me.Dispose()
