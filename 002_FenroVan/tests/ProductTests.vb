@@ -211,9 +211,12 @@ Public Class ProductTests
         Dim id = NewProduct(Unique("sku-"), "Paquete escolar")
         Dim partSku = Unique("sku-")
         Dim part = NewProduct(partSku, "Cuaderno rayado")
+        'a supplier listed after the first one, so choosing it changes the selection
+        Dim other As Integer = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("zzz Papelera "))
+        Exec("UPDATE product SET supplier_id = @p0 WHERE product_id = @p1", other, part)
         Dim f = OpenProduct(id)
         f.TabControl1.SelectedTab = f.TabPage6 'Kits
-        f.KitSupplierCB.SelectedValue = SupplierId
+        f.KitSupplierCB.SelectedValue = other
         Assert.Contains(partSku & " *" & part & " -> Cuaderno rayado", f.TxtSearchSellerSku.AutoCompleteCustomSource.Cast(Of String))
 
         f.TxtSearchSellerSku.Text = partSku & " *" & part & " -> Cuaderno rayado"
