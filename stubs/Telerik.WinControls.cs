@@ -49,6 +49,14 @@ namespace Telerik.WinControls.UI
         public RootRadElement RootElement { get; } = new RootRadElement();
         public string ThemeName { get; set; }
         public void BeginInit() { } public void EndInit() { }
+        // Mono leaves the other windows disabled when a modal form is disposed without being closed
+        // (the forms call Me.Dispose() from their buttons); closing it first ends the dialog as .NET does.
+        private bool cerrandoModal;
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing && Modal && !cerrandoModal) { cerrandoModal = true; Close(); }
+            base.Dispose(disposing);
+        }
     }
     public class RadLabel : Label, ISupportInitialize
     {

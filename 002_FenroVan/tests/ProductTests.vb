@@ -253,6 +253,7 @@ Public Class ProductTests
         Assert.Equal(channel, CLng(pub.Rows(0)("channel_id")))
         Assert.Equal(UserId, pub.Rows(0)("user_id"))
         Assert.Contains("Se agrego publicacion correctamente", Messages)
+        Assert.True(f.Enabled) 'the dialog disposed itself and gave the window back
         Assert.Equal("Publicaciones: 1", f.GroupBox5.Text)
         Assert.Equal("MLM123456", f.DataGridView2.Rows(0).Cells("reference1").Value)
 
