@@ -7,8 +7,4 @@ Imports System.Runtime.CompilerServices
 <Assembly: ComVisible(False)>
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>
-<<<<<<< HEAD
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("FenroVan.Tests")>
-=======
 <Assembly: InternalsVisibleTo("FenroVan.Tests")>
->>>>>>> main
