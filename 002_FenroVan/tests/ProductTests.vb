@@ -18,7 +18,7 @@ Public Class ProductTests
         Dim email = Unique("u") & "@example.com"
         UserId = Exec("INSERT INTO user (email, pass, user_name, user_fullname, product_edit, warehouse_manualadjust, menu_product) VALUES (@p0, MD5('x'), @p1, 'Usuario Prueba', 1, 1, 1)", email, Unique("user"))
         ModelUser._login(email, "x")
-        SupplierId = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
+        SupplierId = Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("Proveedor "))
         TypeId = Exec("INSERT INTO product_type (product_type_name) VALUES (@p0)", Unique("Tipo "))
         Main = Forms.MDIParent1
         Main.Show()
@@ -212,7 +212,7 @@ Public Class ProductTests
         Dim partSku = Unique("sku-")
         Dim part = NewProduct(partSku, "Cuaderno rayado")
         'a supplier listed after the first one, so choosing it changes the selection
-        Dim other As Integer = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("zzz Papelera "))
+        Dim other As Integer = Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("zzz Papelera "))
         Exec("UPDATE product SET supplier_id = @p0 WHERE product_id = @p1", other, part)
         Dim f = OpenProduct(id)
         f.TabControl1.SelectedTab = f.TabPage6 'Kits
