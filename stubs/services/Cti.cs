@@ -1,16 +1,12 @@
 // Stands in for the CTI CargoWise service (CTIService.svc, JSON over POST): the purchase order receipt
-// (Receipt) that the 3PL warehouse is told to expect; and for the SMTP server the program mails through
-// (a netDumbster listener on this machine, port 465 as the code has it).
+// (Receipt) that the 3PL warehouse is told to expect.
 using System.Collections.Concurrent;
-using System.Net;
 using System.Text.Json;
-using netDumbster.smtp;
 
 public static class Cti
 {
     static readonly ConcurrentQueue<object> Receipts = new();
     static int lastReceipt;
-    static SimpleSmtpServer smtp;
 
     public static void Map(WebApplication app)
     {
@@ -36,11 +32,6 @@ public static class Cti
             return Results.Text(Answer("1", "Recibo registrado " + number), "application/json");
         });
         app.MapGet("/cti/receipts", () => Receipts.ToArray());
-
-        try { smtp = Configuration.Configure().WithAddress(IPAddress.Loopback).WithPort(465).Build(); }
-        catch (Exception e) { Console.Error.WriteLine("SMTP stand-in not started on 127.0.0.1:465: " + e.Message); }
-        app.MapGet("/smtp/messages", () => smtp == null ? Results.Problem("SMTP stand-in not listening")
-            : Results.Ok(smtp.ReceivedEmail.Select(m => new { from = m.FromAddress.Address, to = m.ToAddresses.Select(a => a.Address), subject = m.Subject, body = m.MessageParts.FirstOrDefault()?.BodyData })));
     }
 
     static string Str(JsonElement e, string name) =>
