@@ -31,6 +31,8 @@ INSERT INTO m_configuration (name, value) VALUES
 ('ENDPOINT_SKYDROPLABEL', 'http://127.0.0.1:5080/skydrop/label/'),
 ('ENDPOINT_WM_CONFIRMSHIPPING', 'http://127.0.0.1:5080/walmart/confirmshipping/'), ('ENDPOINT_WM_GETLABEL', 'http://127.0.0.1:5080/walmart/getlabel/'),
 ('ENDPOINT_WM_PANGEA_GETLABEL', 'http://127.0.0.1:5080/walmart/pangea/getlabel/'),
+('ENDPOINT_EK_TOKEN', 'http://127.0.0.1:5080/elektra/oauth/token'), ('ENDPOINT_LN_ORDERS', 'http://127.0.0.1:5080/linio/orders/'),
+('ENDPOINT_WM_TOKEN', 'http://127.0.0.1:5080/walmart/token'), ('ENDPOINT_WM_ORDERS', 'http://127.0.0.1:5080/walmart/orders/'),
 ('MLM_ACCESS_TOKEN_MLCBT', 'local-mlcbt-token'), ('MLM_ACCESS_TOKEN_MLCBTMLCBT', 'local-mlcbt-token'),
 ('RedPack_ID', '1001'), ('RedPack_PIN', '1234'), ('RedPack_Cliente', '1001'),
 ('LABEL_PRINT_ML_FEDEX', 'LASER'), ('LABEL_PRINT_ML_ESTAFETA', 'LASER'), ('LABEL_PRINT_ML_PAQUETEXPRESS', 'LASER'), ('LABEL_PRINT_ML_HANDU', 'LASER'),
@@ -46,7 +48,9 @@ INSERT INTO m_configuration (name, value) VALUES
 
 INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
 INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Venta canal'), (2, 'Venta directa');
-INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (4, 'Cancelada');
+INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (2, 'Recibida'), (4, 'Cancelada');
+INSERT INTO purchase_cancel_type (cancel_type_id, cancel_type_name) VALUES (1, 'Error de captura'), (2, 'Sin existencia del proveedor');
+INSERT INTO supplier_type (supplier_type_id, supplier_type_name) VALUES (1, 'Nacional'), (2, 'Extranjero');
 INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES (1, 'Almacen'), (2, 'Externo');
 INSERT INTO location_type (location_type_id, location_type_name) VALUES (1, 'Almacen'), (3, 'Dropshipping'), (6, 'Almacen auxiliar');
