@@ -16,7 +16,7 @@ Public Class InventoryTests
         Dim email = "inv" & n & "@example.com"
         s.UserId = CInt(Exec("INSERT INTO user (email, pass, user_fullname, warehouse_manualadjust, warehouse_changestock) VALUES (@p0, MD5('x'), 'Inventario " & n & "', 1, @p1)", email, changestock))
         ModelUser._login(email, "x")
-        s.SupplierId = CInt(Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", "Prov " & n))
+        s.SupplierId = CInt(Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", "Prov " & n))
         s.Sku = "SKU-" & n
         s.ProductId = CInt(Exec("INSERT INTO product (supplier_id, product_name, seller_sku, active, is_kit) VALUES (@p0, @p1, @p2, 1, 0)", s.SupplierId, "Producto " & n, s.Sku))
         s.Warehouse = "ALM-" & n
