@@ -51,7 +51,8 @@ INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Ve
 INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (2, 'Recibida'), (4, 'Cancelada');
 INSERT INTO purchase_cancel_type (cancel_type_id, cancel_type_name) VALUES (1, 'Error de captura'), (2, 'Sin existencia del proveedor');
 INSERT INTO supplier_type (supplier_type_id, supplier_type_name) VALUES (1, 'Nacional'), (2, 'Extranjero');
-INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');
+INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (2, 'Transferencia'), (3, 'Venta'), (4, 'Ajuste');
+INSERT INTO move_reason (reason_id, reason_description) VALUES (1, 'Conteo fisico'), (2, 'Merma'), (3, 'Error de captura');
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES (1, 'Almacen'), (2, 'Externo');
 INSERT INTO location_type (location_type_id, location_type_name) VALUES (1, 'Almacen'), (3, 'Dropshipping'), (6, 'Almacen auxiliar');
 INSERT INTO return_status (status_id, status_name) VALUES (1, 'Creada'), (2, 'Recibida');

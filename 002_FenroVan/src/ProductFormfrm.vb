@@ -395,6 +395,7 @@ Public Class ProductFormfrm
     Private Sub BtnOnHandUpd_Click(sender As Object, e As EventArgs) Handles BtnOnHandUpd.Click
         ' The id is passed through the dialog's label before it is shown.
         ProductStockUpdatefrm.ProductIDLBL.Text = TXTProductID.Text
+        ProductStockUpdatefrm.ProductForm = Me
 
         ProductStockUpdatefrm.ShowDialog()
     End Sub
