@@ -19,7 +19,7 @@ Public Class InventoryTests
         Dim s As New Stock
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim email = "inv" & n & "@example.com"
-        s.UserId = CInt(Exec("INSERT INTO user (email, pass, user_fullname, warehouse_manualadjust, warehouse_changestock) VALUES (@p0, MD5('x'), 'Inventario " & n & "', 1, @p1)", email, changestock))
+        s.UserId = CInt(Exec("INSERT INTO user (email, pass, user_name, user_fullname, warehouse_manualadjust, warehouse_changestock) VALUES (@p0, MD5('x'), @p0, 'Inventario " & n & "', 1, @p1)", email, changestock))
         ModelUser._login(email, "x")
         s.SupplierId = CInt(Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", "Prov " & n))
         s.Sku = "SKU-" & n
@@ -145,26 +145,51 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J13_ManualAdjustmentSetsTheStockOfTheLocation()
+    Public Sub J13_ManualAdjustmentFromTheProductFormSetsTheStockOfTheLocation()
         TestSupport.Reset()
         Dim s = NewStock()
         Dim reason = NewReason()
         Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 3)", s.ProductId, s.Loc2)
-        Dim f As New ProductStockUpdatefrm
-        f.ProductIDLBL.Text = s.ProductId
-        f.Show()
+        Exec("UPDATE product SET category_id = 43211507, product_type_id = 1, codebar = '', upc = '', cost_tax_inc = 80, product_real_cost = 80, default_price = 150, weight = 1, v_weight = 1, height = 1, width = 1, length = 1, " &
+             "box_quantity = 1, box_weight = 1, box_height = 1, box_length = 1, box_width = 1, date_add = NOW(), user_id = @p1 WHERE product_id = @p0", s.ProductId, s.UserId)
+        Forms.MDIParent1.Show()
+        Forms.MDIParent1.NuevoProductoToolStripMenuItem.PerformClick()
         Pump()
-        f.WarehouseCB.SelectedValue = s.WarehouseId
-        f.LocationCB.SelectedValue = s.Loc2
-        f.QuantityTxt.Text = "12"
-        f.ReasonCB.SelectedValue = reason
-        f.CommentsTXT.Text = "Conteo ciclico"
-        f.BtnSave.PerformClick()
+        Dim pf = Forms.MDIParent1.MdiChildren.OfType(Of ProductFormfrm).Last()
+        pf.TXTProductID.Text = s.ProductId
+        pf.Button4.PerformClick()
+        pf.ChkView1.Checked = False
+        ' The adjustment dialog is modal: it is answered as a user fills it.
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of ProductStockUpdatefrm).FirstOrDefault()
+                               If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                               t.Stop()
+                               Assert.Equal(CStr(s.ProductId), f.ProductIDLBL.Text)
+                               f.WarehouseCB.SelectedValue = s.WarehouseId
+                               f.LocationCB.SelectedValue = s.Loc2
+                               f.QuantityTxt.Text = "12"
+                               f.ReasonCB.SelectedValue = reason
+                               f.CommentsTXT.Text = "Conteo ciclico"
+                               f.BtnSave.PerformClick()
+                           End Sub
+        t.Start()
+        Dim c As Control = pf.BtnOnHandUpd
+        Do While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        Loop
+        Pump()
+        Assert.True(pf.BtnOnHandUpd.Enabled)
+        pf.BtnOnHandUpd.PerformClick()
+        t.Stop()
         Assert.Equal(12, CInt(Qty(s.ProductId, s.Loc2)))
         Dim m = Table("SELECT * FROM stock_move WHERE product_id = @p0", s.ProductId)
         Assert.Equal(4, CInt(m.Rows(0)("move_type_id")))
         Assert.EndsWith(" - Conteo ciclico", CStr(m.Rows(0)("comments")))
-        Assert.True(f.IsDisposed)
+        ' The product form shows the new stock.
+        Assert.Equal(12, CInt(pf.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("location_name").Value) = "B-02").Cells("quantity").Value))
+        pf.Close()
     End Sub
 
     <Fact>
