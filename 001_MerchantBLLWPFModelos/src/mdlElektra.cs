@@ -104,12 +104,12 @@ namespace MerchantBLLWPF.Modelos
 
         public string ManipulatePdf(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlElektra.ManipulatePdf: label rework (FedEx)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfEstafeta(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlElektra.ManipulatePdfEstafeta: label rework (Estafeta)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
     }
 }

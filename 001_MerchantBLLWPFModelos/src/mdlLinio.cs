@@ -73,17 +73,17 @@ namespace MerchantBLLWPF.Modelos
 
         public string ManipulatePdf(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlLinio.ManipulatePdf: label rework (FedEx)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulateLinio99minutos(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlLinio.ManipulateLinio99minutos: label rework (99 Minutos)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfClubPremier(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlLinio.ManipulatePdfClubPremier: label rework (Club Premier)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
     }
 }

@@ -139,54 +139,74 @@ namespace MerchantBLLWPF.Modelos
             return resultado;
         }
 
+        /// <summary>
+        /// Downloads the PDF label of the shipment (shipment_labels, response_type pdf) with the
+        /// session token into C:\MerchantExportCBT\guias\&lt;sale_order_id&gt;.pdf and returns it as
+        /// base64; "0" when the marketplace refuses it or the answer is not a PDF.
+        /// </summary>
         public string GetLabelPDF(string shipping_id, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.GetLabelPDF: MercadoLibre label download");
+            try
+            {
+                var client = new RestClient(ConfigurationManager.AppSettings["MercadoLibreHost"] + "/shipment_labels?shipment_ids=" + shipping_id + "&response_type=pdf");
+                var request = new RestRequest(Method.GET);
+                request.AddHeader("Authorization", "Bearer " + access_token);
+                IRestResponse response = client.Execute(request);
+                if (!response.IsSuccessful || response.RawBytes.Length < 5 || System.Text.Encoding.ASCII.GetString(response.RawBytes, 0, 5) != "%PDF-")
+                    return "0";
+                System.IO.Directory.CreateDirectory(@"C:\MerchantExportCBT\guias");
+                System.IO.File.WriteAllBytes(@"C:\MerchantExportCBT\guias\" + sale_order_id + ".pdf", response.RawBytes);
+                return Convert.ToBase64String(response.RawBytes);
+            }
+            catch (Exception ex)
+            {
+                return "0";
+            }
         }
 
         public string ManipulatePdf(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdf: label rework (FedEx)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdf99Min(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdf99Min: label rework (99 Minutos)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfDHL(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfDHL: label rework (DHL/FedEx)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfEstafeta(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfEstafeta: label rework (Estafeta)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfEstafeta2(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfEstafeta2: label rework (Estafeta, stored label)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfIENVIOS(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfIENVIOS: label rework (iEnvios)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfMEL(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfMEL: label rework (MercadoEnvios)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfPaqueteExpress(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfPaqueteExpress: label rework (Paquetexpress)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfRedPack(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlMercadoLibre.ManipulatePdfRedPack: label rework (RedPack)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
     }
 }

@@ -103,27 +103,27 @@ namespace MerchantBLLWPF.Modelos
 
         public string ManipulatePdf(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlWalmart.ManipulatePdf: label rework (FedEx)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdf99Min(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlWalmart.ManipulatePdf99Min: label rework (99 Minutos)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfEstafeta(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlWalmart.ManipulatePdfEstafeta: label rework (Estafeta)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfRedPack(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlWalmart.ManipulatePdfRedPack: label rework (RedPack)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
 
         public string ManipulatePdfWM(string origenBase64, string sale_order_id)
         {
-            throw new NotImplementedException("mdlWalmart.ManipulatePdfWM: label rework (Walmart)");
+            return EtiquetaPagina.Rehace(origenBase64, sale_order_id);
         }
     }
 }

@@ -381,7 +381,7 @@ Partial Module ModelWarehouse
             End If
 
             final_pdf = sale_order_id & ".pdf"
-            final_url = "https://api.mercadolibre.com/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
+            final_url = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
             Dim client As WebClient = New WebClient()
             client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
             System.Threading.Thread.Sleep(250)
@@ -472,7 +472,7 @@ Partial Module ModelWarehouse
 
         Try
 
-            final_url = "https://api.mercadolibre.com/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
+            final_url = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
             Dim client As WebClient = New WebClient()
             client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
             System.Threading.Thread.Sleep(250)

@@ -114,7 +114,7 @@ Partial Module ModelWarehouse
         End If
 
         Try
-            url = "http://www.label-service.example/_dashboard/go/liniosync/getTrackingLabel.php?shippment_id=" & shippment_id & "&reference_order_number=" & reference_order_number
+            url = System.Configuration.ConfigurationManager.AppSettings("LinioLabelHost") & "/_dashboard/go/liniosync/getTrackingLabel.php?shippment_id=" & shippment_id & "&reference_order_number=" & reference_order_number
 
             Dim descarga As New System.Net.WebClient
             descarga.DownloadFile(url, (rutaGuia & "\" & extensionB))
@@ -294,7 +294,7 @@ Partial Module ModelWarehouse
             rutaGuia = "C:\MerchantExportCBT\guias"
             extensionB = sale_order_id & ".pdf"
 
-            url = "https://api.mercadolibre.com/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & _ACCESS_TOKEN
+            url = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & _ACCESS_TOKEN
             '1).Get Guia Tracking
             'QUITAR UNA PAGINA GUIA
             Dim descarga As New System.Net.WebClient

@@ -28,7 +28,7 @@ Partial Module ModelWarehouse
                 ' With name_account "MLCBT" this reads the row named MLM_ACCESS_TOKEN_MLCBT.
                 cmd.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_" & name_account & "'"
                 MLM_ACCESS_TOKEN = _execScalar(cmd)
-                rq = "https://api.mercadolibre.com/shipment_labels?shipment_ids=" & shipment_id &
+                rq = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id &
                      "&response_type=zpl2" &
                      "&access_token=" & MLM_ACCESS_TOKEN
                 Dim webclientDownloadLabel As New Net.WebClient()
