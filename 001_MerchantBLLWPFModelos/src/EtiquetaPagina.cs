@@ -21,7 +21,9 @@ namespace MerchantBLLWPF.Modelos
                 PdfReader reader = new PdfReader(Convert.FromBase64String(origenBase64));
                 Rectangle pagina = new Rectangle(10 / 2.54f * 72f, 20 / 2.54f * 72f);
                 Document document = new Document(pagina, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(destino, FileMode.Create));
+                // The stream is closed here: iTextSharp.LGPLv2.Core's Close leaves it open.
+                using FileStream salida = new FileStream(destino, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
                 document.Open();
                 for (int i = 1; i <= reader.NumberOfPages; i++)
@@ -39,6 +41,7 @@ namespace MerchantBLLWPF.Modelos
                     document.Add(image);
                 }
                 document.Close();
+                salida.Close();
                 return Convert.ToBase64String(File.ReadAllBytes(destino));
             }
             catch (Exception)

@@ -29,6 +29,7 @@ namespace MerchantBLLWPF.Modelos
         {
             var rootDir = @"C:\MerchantExportCBT\guias";
             
+            // rootDir + "\" + filename (not Path.Combine) is the path the print reads, also where "\" is no separator (Mono).
             var filename = $"{sale_order_id}.pdf";
 
             if (!Directory.Exists(rootDir))
@@ -36,7 +37,7 @@ namespace MerchantBLLWPF.Modelos
 
             // The raw label is written to disk first, so the file exists even when stamping fails.
             // The stamper below then overwrites this same path.
-            File.WriteAllBytes(Path.Combine(rootDir, filename), Convert.FromBase64String(string_b64));
+            File.WriteAllBytes(rootDir + @"\" + filename, Convert.FromBase64String(string_b64));
 
 
             try
@@ -44,7 +45,9 @@ namespace MerchantBLLWPF.Modelos
                 // The reader works from the decoded bytes rather than the file, because the
                 // stamper truncates that file as it opens it.
                 PdfReader reader = new PdfReader(Convert.FromBase64String(string_b64));
-                PdfStamper stamper = new PdfStamper(reader, new FileStream(Path.Combine(rootDir, filename), FileMode.Create));
+                // iTextSharp.LGPLv2.Core's Close leaves the output stream open (iTextSharp 5 closed it), which blocks the next writer of the label.
+                FileStream salida = new FileStream(rootDir + @"\" + filename, FileMode.Create);
+                PdfStamper stamper = new PdfStamper(reader, salida);
 
                 BaseFont bf = BaseFont.CreateFont(BaseFont.HELVETICA, BaseFont.CP1252, BaseFont.NOT_EMBEDDED);
 
@@ -171,11 +174,12 @@ namespace MerchantBLLWPF.Modelos
                 // The stamper must be closed before the file is read back, because only Close
                 // flushes the stamped output to disk.
                 stamper.Close();
+                salida.Close();
                 reader.Close();
 
                 // The return value is the file contents, so it depends on the disk write above
                 // having finished.
-                string targetPDF = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(rootDir, filename)));
+                string targetPDF = Convert.ToBase64String(File.ReadAllBytes(rootDir + @"\" + filename));
 
                 System.Threading.Thread.Sleep(250);
 
@@ -591,13 +595,15 @@ namespace MerchantBLLWPF.Modelos
             if (!Directory.Exists(rootDir))
                 Directory.CreateDirectory(rootDir);
 
-            File.WriteAllBytes(Path.Combine(rootDir, filename), Convert.FromBase64String(string_b64));
+            File.WriteAllBytes(rootDir + @"\" + filename, Convert.FromBase64String(string_b64));
 
 
             try
             {
                 PdfReader reader = new PdfReader(Convert.FromBase64String(string_b64));
-                PdfStamper stamper = new PdfStamper(reader, new FileStream(Path.Combine(rootDir, filename), FileMode.Create));
+                // iTextSharp.LGPLv2.Core's Close leaves the output stream open (iTextSharp 5 closed it), which blocks the next writer of the label.
+                FileStream salida = new FileStream(rootDir + @"\" + filename, FileMode.Create);
+                PdfStamper stamper = new PdfStamper(reader, salida);
 
                 BaseFont bf = BaseFont.CreateFont(BaseFont.HELVETICA, BaseFont.CP1252, BaseFont.NOT_EMBEDDED);
 
@@ -613,9 +619,10 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 stamper.Close();
+                salida.Close();
                 reader.Close();
 
-                string targetPDF = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(rootDir, filename)));
+                string targetPDF = Convert.ToBase64String(File.ReadAllBytes(rootDir + @"\" + filename));
                 System.Threading.Thread.Sleep(250);
 
                 return targetPDF;

@@ -1,7 +1,7 @@
 // Stands in for the marketplaces' seller APIs that the program reads order status from and sends
 // confirmations to: ClaroShop (order detail), Liverpool and Coppel (Mirakl: tracking, ship, orders),
 // MercadoLibre (token, orders, global-selling orders, shipments), Linio (orders), Walmart (token,
-// orders) and Elektra (token, orders, start-handling).
+// orders) and Elektra (token, orders, start-handling). ClaroShop's label (guiasyanexos) comes from Labels.cs.
 // Orders exist once a test or a user registers them with POST /<family>/orders
 // {"reference", "status", "substatus", "tracking_number", "shipping_id", "global"}; the tracking numbers
 // and states the program sends are kept on them and show in the family's later order reads.
@@ -81,10 +81,11 @@ public static class Marketplaces
         {
             if (signature.Length != 64 || !DateTime.TryParse(date, out _))
                 return Results.Json(new { error = "firma invalida" }, statusCode: 401);
-            if (action != "detallepedido")
+            if (action != "detallepedido" && action != "guiasyanexos")
                 return Results.Json(new { error = "accion no soportada: " + action }, statusCode: 400);
             var o = Find("claro", nopedido);
             if (o == null) return Results.Json(new { error = "pedido no encontrado" }, statusCode: 404);
+            if (action == "guiasyanexos") return Results.Json(Labels.ClaroGuia(nopedido, o.CarrierName));
             return Results.Json(new
             {
                 estatuspedido = new { estatus = o.Status, fechacolocado = o.Created.ToString("yyyy-MM-dd HH:mm:ss") },

@@ -1,0 +1,275 @@
+Imports System.Configuration
+Imports System.IO
+Imports System.Net
+Imports FenroVan
+
+''' <summary>Almacen > Salidas > Salidas x Almacen: Aplicar's actions on ticked orders (J70 labels and
+''' picking list, J71 label download, J58 carrier status, J72 Entregado/Embarcado), the list's links,
+''' export and Enter, and the label/model jobs with no caller (J73-J80).</summary>
+Public Class LabelsByWarehouseTests
+    Implements IDisposable
+
+    Private ReadOnly Forms As FenroVan.My.MyProject.MyForms = FenroVan.My.MyProject.Forms
+    Private ReadOnly ProductId As Integer
+    Private ReadOnly Sku As String
+    Private ReadOnly Printer As String = "ZEBRA-" & Guid.NewGuid().ToString("N").Substring(0, 6)
+
+    Public Sub New()
+        TestSupport.Reset()
+        Dim email = Unique("u") & "@example.com"
+        Exec("INSERT INTO user (email, pass, user_name, user_fullname, printer1, menu_warehouse) VALUES (@p0, MD5('x'), @p1, 'Almacenista Prueba', @p2, 1)", email, Unique("user"), Printer)
+        ModelUser._login(email, "x")
+        Sku = Unique("SKU-")
+        Dim supplier = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
+        ProductId = Exec("INSERT INTO product (supplier_id, product_name, seller_sku, is_kit, active) VALUES (@p0, 'Jarra de vidrio', @p1, 0, 1)", supplier, Sku)
+        Forms.MDIParent1.Show()
+        'The log window's columns (sale order, status, message) as its callers fill them.
+        If Forms.WarehouseDeliveryOrderListLog.DataGridView1.Columns.Count = 0 Then
+            For Each c In {"sale_order_id", "status", "message"}
+                Forms.WarehouseDeliveryOrderListLog.DataGridView1.Columns.Add(c, c)
+            Next
+        End If
+        Pump()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+    End Sub
+
+    Private Shared Function Unique(prefix As String) As String
+        Return prefix & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+
+    'An order with one line of the test's product, as the list finds it; returns the order id.
+    Private Function Pedido(customer_id As Integer, carrier As String, Optional tracking As String = Nothing, Optional shipping_id As String = Nothing,
+                            Optional status As Integer = 6, Optional reference As String = Nothing) As Integer
+        Dim id = Exec("INSERT INTO sale_order_header (customer_id, sale_order_type_id, carrier_id, date_add, reference_order_number, shipment_provider, tracking_number, shipping_id_number, shipping_recipient, count_items, mediation_status) " &
+                      "VALUES (@p0, 1, 1, NOW(), @p1, @p2, @p3, @p4, 'Rosa Diaz', 1, '')", customer_id, If(reference, Unique("R")), carrier, If(tracking, DBNull.Value), If(shipping_id, DBNull.Value))
+        Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, date_add) VALUES (@p0, @p1, 1, @p2, NOW())", id, ProductId, status)
+        Return CInt(id)
+    End Function
+
+    'Opens the list as the menu does, finds the orders (by the test's SKU), ticks them and applies the action.
+    Private Function Aplica(action As String, ParamArray ids() As Integer) As WarehouseDeliveryOrderListByWarehouse
+        TestSupport.Reset()
+        Dim f As New WarehouseDeliveryOrderListByWarehouse
+        f.Show()
+        Pump()
+        f.SearchTxt.Text = Sku
+        f.Button3.PerformClick()
+        For Each row As DataGridViewRow In f.DataGridView1.Rows
+            row.Cells("chk").Value = ids.Contains(CInt(row.Cells("sale_order_id").Value))
+        Next
+        Assert.Equal(ids.Length, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) CBool(r.Cells("chk").Value)))
+        f.ActionMerchantCB.SelectedValue = action
+        f.Button2.PerformClick()
+        Return f
+    End Function
+
+    Private Shared Function Spool() As String
+        Return PdfPrintingNet.PdfPrint.SpoolFolder
+    End Function
+
+    'The print job of a file: its settings and the text of the printed PDF (Ghostscript's text output).
+    Private Shared Function Job(archivo As String) As (Settings As String, Text As String)
+        Dim settings = Directory.GetFiles(Spool(), "*.txt").Select(Function(p) (p, File.ReadAllText(p))).LastOrDefault(Function(t) t.Item2.Contains("file=" & archivo & vbLf))
+        Assert.False(settings.p Is Nothing, "no print job for " & archivo)
+        Return (settings.Item2, PdfText(Path.ChangeExtension(settings.p, ".pdf")))
+    End Function
+
+    'Raises a control's event as the user's key or click does.
+    Private Shared Sub Raise(target As Control, method As String, e As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    Private Shared Function PdfText(path As String) As String
+        Dim psi As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -dSAFER -sDEVICE=txtwrite -sOutputFile=- """ & IO.Path.GetFullPath(path) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(psi)
+            Dim text = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return text
+        End Using
+    End Function
+
+    Private Shared Function Log(id As Integer) As String
+        Return String.Join("|", FenroVan.My.MyProject.Forms.WarehouseDeliveryOrderListLog.DataGridView1.Rows.Cast(Of DataGridViewRow).
+                           Where(Function(r) CStr(r.Cells(0).Value) = CStr(id)).Select(Function(r) r.Cells(1).Value & ":" & r.Cells(2).Value))
+    End Function
+
+    Private Shared Function LineStatus(id As Integer) As Integer
+        Return CInt(Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_id = @p0", id))
+    End Function
+
+    Private Shared Function Host(key As String) As String
+        Return ConfigurationManager.AppSettings(key)
+    End Function
+
+    Private Shared Function Post(url As String, json As String) As String
+        Using wc As New WebClient
+            wc.Headers(HttpRequestHeader.ContentType) = "application/json"
+            Return wc.UploadString(url, json)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub J70_PrintsTheLabelsOfTwoMarketplacesWithAPickingListAndLogsARefusedLabel()
+        Dim rechazado = Pedido(27, "MEL Distribution", shipping_id:="0")
+        Dim ml = Pedido(27, "MEL Distribution", tracking:="MEL" & Unique(""), shipping_id:="4100" & Now.ToString("HHmmss"))
+        Dim lp = Pedido(100, "Fedex", tracking:="LPG" & Unique(""), reference:=Unique("LP"))
+
+        Aplica("ImprimirGuia", rechazado, ml, lp)
+
+        'The refused label is logged and the order keeps its status; the others are printed and go to "En ruta".
+        Assert.Contains("ERROR:No se ha creado guia o no se puede descargar de api", Log(rechazado))
+        Assert.Equal(6, LineStatus(rechazado))
+        For Each id In {ml, lp}
+            Assert.Equal("OK:Guia impresa correctamente", Log(id))
+            Assert.Equal(7, LineStatus(id))
+            Dim printed = Job("C:\MerchantExportCBT\guias\" & id & ".pdf")
+            Assert.Contains("SO: " & id, printed.Text)
+            Assert.Contains(Sku, printed.Text)
+            Assert.Contains("QTY: 1", printed.Text)
+        Next
+        'MercadoLibre's MEL Distribution label goes to the laser printer, Liverpool's FedEx label to the user's Zebra.
+        Assert.DoesNotContain("printer=" & Printer, Job("C:\MerchantExportCBT\guias\" & ml & ".pdf").Settings)
+        Assert.Contains("printer=" & Printer, Job("C:\MerchantExportCBT\guias\" & lp & ".pdf").Settings)
+        Assert.Contains("Mercado Envios", Job("C:\MerchantExportCBT\guias\" & ml & ".pdf").Text)
+        'Liverpool's tracking number is read from the label's barcode and recorded with its page.
+        Dim tracking = CStr(Scalar("SELECT tracking_number FROM shipping_label_info WHERE sale_order_id = @p0", lp))
+        Assert.Matches("^7\d{11}$", tracking)
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM sale_order_tracking_number WHERE sale_order_id = @p0 AND tracking_number = @p1", lp, tracking)))
+        'All three orders are in one picking list, printed with the SKU.
+        Dim batch = CStr(Scalar("SELECT batch FROM picking_list WHERE sale_order_id = @p0", ml))
+        Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM picking_list WHERE batch = @p0", batch)))
+        Assert.Contains(Sku, Job("C:\MerchantExportCBT\\picking_list_" & batch & "_0.pdf").Text)
+        Assert.True(Forms.WarehouseDeliveryOrderListLog.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub J70_ReprintMakesNoPickingListAndAZebraSettingRoutesTheLabelToTheUsersPrinter()
+        Exec("UPDATE m_configuration SET value = 'ZEBRA' WHERE name = 'LABEL_PRINT_CS_FEDEX'")
+        Try
+            Dim ref = Unique("CS")
+            Dim id = Pedido(80, "Fedex", status:=7, reference:=ref)
+            Exec("UPDATE sale_order_header SET date_add = NOW() WHERE sale_order_id = @p0", id)
+            Dim cs_id = Exec("INSERT INTO m_claroshoporderitem (claroshop_order_number, estatus) VALUES (@p0, 'Embarcado')", ref)
+            Post(Host("ClaroHost") & "/orders", "{""reference"":""" & cs_id & """,""status"":""Embarcado""}")
+
+            Aplica("ReImprimeGuia", id)
+
+            Assert.Equal("OK:Guia impresa correctamente", Log(id))
+            Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM picking_list WHERE sale_order_id = @p0", id)))
+            Dim printed = Job("C:\MerchantExportCBT\guias\" & id & ".pdf")
+            Assert.Contains("printer=" & Printer, printed.Settings)
+            Assert.Contains("SO: " & id, printed.Text)
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0 AND sale_order_status_id = 7", id)))
+        Finally
+            Exec("UPDATE m_configuration SET value = 'LASER' WHERE name = 'LABEL_PRINT_CS_FEDEX'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J70_ALiverpoolZplLabelGoesRawToTheUsersZebra()
+        Dim ref = Unique("LZ")
+        Dim id = Pedido(100, "DHL", tracking:="JJD" & Unique(""), reference:=ref)
+        'The carrier's label for the order, uploaded to the marketplace as ZPL.
+        Dim zpl = Path.Combine(Path.GetTempPath(), "guia_" & ref & ".pdf")
+        File.WriteAllText(zpl, "^XA^CI28" & vbLf & "^FO28,30^A0N,40,35^FDDHL Express - Liverpool^FS" & vbLf & "^FO478,262^AdN,0,0^FWN^FH^FDBILL SENDER^FS" & vbLf &
+                          "^FO28,120^A0N,30,30^FDPedido " & ref & "^FS" & vbLf & "^FO28,300^BY3^BCN,120,Y,N,N^FDJJD000390014" & ref & "^FS" & vbLf & "^XZ" & vbLf)
+        Using wc As New WebClient
+            wc.UploadFile(Host("LiverpoolHost") & "/api/orders/" & ref & "/documents", zpl)
+        End Using
+
+        Aplica("ImprimirGuia", id)
+
+        Assert.Equal("OK:Guia impresa correctamente", Log(id))
+        Assert.Equal(7, LineStatus(id))
+        Dim job = Directory.GetFiles(Spool(), "*.zpl").Select(Function(p) File.ReadAllText(p)).Single(Function(t) t.Contains(ref))
+        Assert.Contains("^FDSO:" & id & "^FS", job)
+        Assert.Contains("^FDSELLER_SKU:" & Sku & "^FS", job)
+        Assert.Contains("^FDQTY:1^FS", job)
+        Dim settings = Directory.GetFiles(Spool(), "*.zpl").Where(Function(p) File.ReadAllText(p).Contains(ref)).Select(Function(p) File.ReadAllText(Path.ChangeExtension(p, ".txt"))).Single()
+        Assert.Contains("printer=" & Printer, settings)
+    End Sub
+
+    <Fact>
+    Public Sub J71_DownloadsEachLabelIntoTheLabelsFolder()
+        Dim ml = Pedido(27, "MEL Distribution", shipping_id:="4200" & Now.ToString("HHmmss"))
+        Dim ln = Pedido(23, "Fedex", shipping_id:=Unique("LN"))
+        Dim ek = Pedido(96, "Fedex")
+        Dim stored As String
+        Using wc As New WebClient
+            stored = Convert.ToBase64String(wc.DownloadData(Host("MercadoLibreHost") & "/shipment_labels?shipment_ids=77&response_type=pdf&access_token=t"))
+        End Using
+        Exec("INSERT INTO sale_order_tracking_number (sale_order_id, tracking_number, tracking_base64, date_created) VALUES (@p0, '794000111222', @p1, NOW())", ek, stored)
+
+        Try
+            Aplica("DescargarGuia", ml, ln, ek)
+        Catch ex As System.ComponentModel.Win32Exception
+            'The folder is opened last; a machine with no desktop has nothing to open it with.
+        End Try
+
+        Assert.Contains("El proceso termino con exito", TestSupport.Messages)
+        Assert.Contains("Mercado Envios", PdfText("C:\MerchantExportCBT\guias\Rosa Diaz_" & ml & ".pdf"))
+        Assert.Contains("Linio - FedEx", PdfText("C:\MerchantExportCBT\guias\Rosa Diaz_" & ln & ".pdf"))
+        Assert.Equal(stored, Convert.ToBase64String(File.ReadAllBytes("C:\MerchantExportCBT\guias\" & ek & ".pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub J58_TakesTheStatusOfEachCarrier()
+        Dim fedex = "7940" & Now.ToString("HHmmssfff"), estafeta = "8055" & Now.ToString("HHmmssfff"), paquetexpress = "PX" & Now.ToString("HHmmssfff")
+        Post(Host("ClaroHost").Replace("/claro", "/carriers/events"), "{""carrier"":""Fedex"",""tracking_number"":""" & fedex & """,""status"":""En transito""}")
+        Post(Host("ClaroHost").Replace("/claro", "/carriers/events"), "{""carrier"":""Estafeta"",""tracking_number"":""" & estafeta & """,""status"":""ENTREGADO""}")
+        Post(Host("ClaroHost").Replace("/claro", "/carriers/events"), "{""carrier"":""Paquetexpress"",""tracking_number"":""" & paquetexpress & """,""status"":""delivered""}")
+        Dim a = Pedido(80, "Fedex", tracking:=fedex), b = Pedido(80, "Estafeta", tracking:=estafeta), c = Pedido(80, "Paquetexpress", tracking:=paquetexpress)
+        Dim unknown = Pedido(80, "FedEx", tracking:="7949" & Now.ToString("HHmmssfff"))
+        Exec("UPDATE sale_order_header SET carrier_shipping_status = 'Sin cambio' WHERE sale_order_id = @p0", unknown)
+
+        Aplica("EstatusPaqueteria", a, b, c, unknown)
+
+        Dim estatus = Function(id As Integer) CStr(Scalar("SELECT carrier_shipping_status FROM sale_order_header WHERE sale_order_id = @p0", id))
+        Assert.Equal("En transito", estatus(a))
+        Assert.Equal("ENTREGADO", estatus(b))
+        Assert.Equal("delivered", estatus(c))
+        Assert.Equal("Sin cambio", estatus(unknown))
+        Assert.Contains("El proceso termino con exito", TestSupport.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub J72_MarksTheTickedOrdersShippedOrDelivered()
+        Dim a = Pedido(81, "Fedex", status:=7), b = Pedido(23, "DHL", status:=7)
+        Aplica("Embarcado", a, b)
+        Assert.Equal(11, LineStatus(a))
+        Assert.Equal(11, LineStatus(b))
+        Aplica("Entregado", a)
+        Assert.Equal(12, LineStatus(a))
+        Assert.Equal(11, LineStatus(b))
+        Assert.Equal(12, CInt(Scalar("SELECT sale_order_status_id FROM sale_order_header WHERE sale_order_id = @p0", a)))
+    End Sub
+
+    <Fact>
+    Public Sub TheListTicksExportsAndSearchesWithEnter()
+        Dim a = Pedido(27, "MEL Distribution"), b = Pedido(23, "Fedex")
+        Dim f As New WarehouseDeliveryOrderListByWarehouse
+        f.Show()
+        Pump()
+        f.SearchTxt.Text = Sku
+        Raise(f.SearchTxt, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
+        Assert.Equal(2, f.DataGridView1.Rows.Count)
+        Raise(f.LinkSelectAll, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.LinkSelectAll.Links(0)))
+        Assert.All(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Sub(r) Assert.True(CBool(r.Cells("chk").Value)))
+        f.DataGridView1.Rows(1).Cells("chk").Value = False
+        TestSupport.Reset()
+        Try
+            f.Button5.PerformClick()
+        Catch ex As System.ComponentModel.Win32Exception
+        End Try
+        Dim export = Directory.GetFiles(".").Where(Function(p) Path.GetFileName(p).StartsWith("C:\MerchantExportCBT\salidas_almacen_")).OrderBy(Function(p) File.GetLastWriteTime(p)).Last()
+        Dim lines = File.ReadAllLines(export)
+        Assert.StartsWith("chk;count_items;sale_order_id", lines(0))
+        Assert.Equal(2, lines.Length)
+        Assert.Contains(";" & a & ";", lines(1))
+    End Sub
+End Class
