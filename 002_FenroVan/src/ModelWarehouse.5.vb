@@ -39,7 +39,7 @@ Partial Module ModelWarehouse
                 ZipFile.ExtractToDirectory(targetPath & "\" & csvFileName, unZipTargetPath)
             End If
             ' The file name must match the entry inside the downloaded archive.
-            Using reader As New IO.StreamReader(unZipTargetPath & "\Etiqueta de envio.txt")
+            Using reader As New IO.StreamReader(IO.Path.Combine(unZipTargetPath, "Etiqueta de envio.txt"))
                 Dim line As String
                 Dim last_line As Boolean = False
                 Dim eti = False

@@ -89,7 +89,7 @@ Partial Module ModelWarehouse
                         Directory.CreateDirectory(pathpdf)
                     End If
 
-                    File.WriteAllBytes(System.IO.Path.Combine(pathpdf, filename), bytes)
+                    File.WriteAllBytes(pathpdf & "\" & filename, bytes)
                 Else
                     coleccion.Add(ds.Tables(0).Rows(I).Item("tracking_base64"))
                 End If

@@ -11,13 +11,14 @@ Public Class LabelsByWarehouseTests
 
     Private ReadOnly Forms As FenroVan.My.MyProject.MyForms = FenroVan.My.MyProject.Forms
     Private ReadOnly ProductId As Integer
+    Private ReadOnly UserId As Integer
     Private ReadOnly Sku As String
     Private ReadOnly Printer As String = "ZEBRA-" & Guid.NewGuid().ToString("N").Substring(0, 6)
 
     Public Sub New()
         TestSupport.Reset()
         Dim email = Unique("u") & "@example.com"
-        Exec("INSERT INTO user (email, pass, user_name, user_fullname, printer1, menu_warehouse) VALUES (@p0, MD5('x'), @p1, 'Almacenista Prueba', @p2, 1)", email, Unique("user"), Printer)
+        UserId = Exec("INSERT INTO user (email, pass, user_name, user_fullname, printer1, menu_warehouse) VALUES (@p0, MD5('x'), @p1, 'Almacenista Prueba', @p2, 1)", email, Unique("user"), Printer)
         ModelUser._login(email, "x")
         Sku = Unique("SKU-")
         Dim supplier = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
@@ -271,5 +272,172 @@ Public Class LabelsByWarehouseTests
         Assert.StartsWith("chk;count_items;sale_order_id", lines(0))
         Assert.Equal(2, lines.Length)
         Assert.Contains(";" & a & ";", lines(1))
+    End Sub
+    <Fact>
+    Public Sub J70_LinioWalmartAndCoppelLabelsArePrintedStamped()
+        Dim ln = Pedido(23, "Fedex", tracking:="79" & Now.ToString("HHmmssfff"), shipping_id:=Unique("LN"))
+        Dim wm = Pedido(81, "Fedex", tracking:="79" & Now.ToString("HHmmssfff"), status:=7)
+        Dim cp = Pedido(102, "Fedex", tracking:="CPG" & Unique(""), reference:=Unique("CP"))
+
+        Aplica("ImprimirGuia", ln, wm, cp)
+
+        For Each id In {ln, wm, cp}
+            Assert.Equal("OK:Guia impresa correctamente", Log(id))
+            Assert.Equal(7, LineStatus(id))
+            Dim printed = Job("C:\MerchantExportCBT\guias\" & id & ".pdf")
+            Assert.Contains(Sku, printed.Text)
+            Assert.Contains("QTY: 1", printed.Text)
+        Next
+        Assert.Contains("Linio - FedEx", Job("C:\MerchantExportCBT\guias\" & ln & ".pdf").Text)
+        Assert.Contains("Walmart Pangea", Job("C:\MerchantExportCBT\guias\" & wm & ".pdf").Text)
+        Assert.Contains("Coppel", Job("C:\MerchantExportCBT\guias\" & cp & ".pdf").Text)
+    End Sub
+
+    'A label made by the test: a letter sheet with a FedEx barcode (tracking number at characters 22-33) and a receipt page.
+    Private Shared Function EtiquetaFedex(tracking As String) As String
+        Dim ms As New MemoryStream
+        Dim doc As New iTextSharp.text.Document(iTextSharp.text.PageSize.Letter)
+        Dim w = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, ms)
+        doc.Open()
+        doc.Add(New iTextSharp.text.Paragraph("FedEx Ground - Liverpool"))
+        Dim modulos = New ZXing.OneD.Code128Writer().encode("9622001234567890123456" & tracking)
+        For m = 0 To modulos.Length - 1
+            If modulos(m) Then w.DirectContent.Rectangle(40 + m * 1.5F, 500, 1.5F, 70)
+        Next
+        w.DirectContent.Fill()
+        doc.NewPage()
+        doc.Add(New iTextSharp.text.Paragraph("Comprobante de entrega"))
+        doc.Close()
+        Return Convert.ToBase64String(ms.ToArray())
+    End Function
+
+    <Fact>
+    Public Sub J84_ReadsTheTrackingBarcodeOfALiverpoolLabelAndJ83StampsIt()
+        Dim ref = Unique("LB")
+        Dim id = Pedido(100, "Fedex", reference:=ref)
+        Dim tracking = "7" & Now.ToString("HHmmssfff") & "42"
+        Dim label = EtiquetaFedex(tracking)
+        Dim pdf As New MerchantBLLWPF.Modelos.clsPDF
+        Directory.CreateDirectory("C:\MerchantExportCBT\guias")   'as the label download does before it reads the barcodes
+
+        Assert.Equal(label, pdf.LeeCodigoBarrasDePDF(label, id, UserId))
+        Assert.Equal(tracking, CStr(Scalar("SELECT tracking_number FROM shipping_label_info WHERE sale_order_id = @p0 AND carrier_name = 'Fedex'", id)))
+        Dim page = CStr(Scalar("SELECT tracking_base64 FROM sale_order_tracking_number WHERE sale_order_id = @p0 AND tracking_number = @p1", id, tracking))
+        Assert.Contains("FedEx Ground", PdfText(Guardar(page)))
+        'Another customer's label is not read.
+        Dim otro = Pedido(80, "Fedex")
+        pdf.LeeCodigoBarrasDePDF(label, otro, UserId)
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM shipping_label_info WHERE sale_order_id = @p0", otro)))
+
+        Dim stamped = ModelWarehouse._base64converter(label, id, ProductId, Sku, 2, "Fedex", 100, ref)
+        Dim text = PdfText(Guardar(stamped))
+        Assert.Contains("SO: " & id, text)
+        Assert.Contains("Reference: " & ref, text)
+        Assert.Contains(Sku, text)
+        Assert.Contains("QTY: 2", text)
+        Assert.Contains("VALDORA - CBT", text)
+    End Sub
+
+    Private Shared Function Guardar(base64 As String) As String
+        Dim archivo = Path.GetTempFileName()
+        File.WriteAllBytes(archivo, Convert.FromBase64String(base64))
+        Return archivo
+    End Function
+
+    <Fact>
+    Public Sub J80_ChecksOfStockCartMultilabelAndPickingList()
+        Dim loc = CInt(Exec("INSERT INTO location (location_name) VALUES (@p0)", Unique("L")))
+        Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 3)", ProductId, loc)
+        Assert.True(ModelWarehouse._inStock(ProductId, loc, 3))
+        Assert.False(ModelWarehouse._inStock(ProductId, loc, 4))
+        Dim cart = Unique("C")
+        Dim a = Pedido(27, "Fedex", shipping_id:=cart), b = Pedido(27, "Fedex", shipping_id:=cart), c = Pedido(27, "Fedex", shipping_id:=Unique("C"))
+        Assert.True(ModelWarehouse._isCart(cart))
+        Assert.False(ModelWarehouse._isCart(Scalar("SELECT shipping_id_number FROM sale_order_header WHERE sale_order_id = @p0", c)))
+        Exec("UPDATE sale_order_header SET multiguia_flag = 2, multiguia_warranty_flag = 1 WHERE sale_order_id = @p0", a)
+        Assert.Equal(2, ModelWarehouse._isMultiguia(a))
+        Assert.Equal(1, ModelWarehouse._isMultiguia(a, 2))
+        Assert.Equal(0, ModelWarehouse._isMultiguia(b))
+        'ContMultiguia: the two stored labels merged in one PDF, or the single stored label; "0" with none.
+        Exec("INSERT INTO sale_order_tracking_number (sale_order_id, tracking_number, tracking_base64, date_created) VALUES (@p0, '700000000001', @p1, NOW()), (@p0, '700000000002', @p2, NOW())", a, EtiquetaFedex("700000000001"), EtiquetaFedex("700000000002"))
+        Dim merged = New iTextSharp.text.pdf.PdfReader(Convert.FromBase64String(ModelWarehouse.ContMultiguia(2, a, "Fedex")))
+        Assert.Equal(4, merged.NumberOfPages)
+        Assert.Equal("0", ModelWarehouse.ContMultiguia(0, b, "Fedex"))
+        Assert.True(ModelWarehouse._CanAddPickingList(b))
+        ModelWarehouse._addPickingList(b, "T" & b, 28)
+        Assert.False(ModelWarehouse._CanAddPickingList(b))
+        Assert.True(ModelWarehouse._CanPrintPickingList("T" & b))
+        Assert.False(ModelWarehouse._CanPrintPickingList("T" & c))
+        Assert.Equal(CLng(UserId), CLng(Scalar("SELECT user_id FROM picking_list WHERE batch = @p0", "T" & b)))
+    End Sub
+
+    <Fact>
+    Public Sub J73_J76_PrintsAPickTicketManifestsAndASeparatorSheet()
+        Dim id = Pedido(27, "Fedex", tracking:="794000000123")
+        ModelWarehouse._getPTK_Laser(id, 1, 27, "REF-1", Sku, "Jarra de vidrio", "Proveedor", Now, 2, "Fedex", "794000000123", "Rosa Diaz", "A-01")
+        Assert.Contains(Sku, Job("C:\MerchantExportCBT\ptk\ptk_0" & id & ".pdf").Text)
+
+        Dim ds As New DataSet
+        Dim t = ds.Tables.Add()
+        For Each c In {"date_created", "sale_order_id", "seller_sku", "tracking_number", "carrier_name"}
+            t.Columns.Add(c)
+        Next
+        t.Rows.Add(Now, id, Sku, "794000000123", "Fedex")
+        Dim batch = Unique("B")
+        ModelWarehouse._printShipmentManifest("Fedex", batch, ds)
+        Assert.Contains("794000000123", Job("C:\MerchantExportCBT\\shipment_manifest_Fedex_" & batch & "_0.pdf").Text)
+        ModelWarehouse._printTrackingNumberList("Fedex", batch, ds)
+        Assert.Contains(Sku, Job("C:\MerchantExportCBT\\_Fedex_" & batch & "_0.pdf").Text)
+        ModelWarehouse._printPackageReturnManifest("Fedex", batch, ds)
+        Assert.Contains("794000000123", Job("C:\MerchantExportGARTELIX\\_Fedex_" & batch & "_0.pdf").Text)
+        ModelWarehouse._printSeparatorPickingList(ProductId, Sku, 3, batch)
+        Assert.Contains(Sku, Job("C:\MerchantExportCBT\\separdor_" & ProductId & "_" & batch & ".pdf").Text)
+    End Sub
+
+    <Fact>
+    Public Sub J77_AnOrderAlreadyAssignedIsNotAssignedAgain()
+        Dim id = Pedido(27, "Fedex", status:=6)
+        Dim moves = CLng(Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0", id))
+        TestSupport.Reset()
+        ModelWarehouse._asignarKit_2(id, 1, 27, "Fedex", "REF", "Proveedor", Now, "0", "0", ProductId, Sku, "Jarra", 1, "Rosa", New DataSet, 1)
+        Assert.Contains(TestSupport.Messages, Function(m) m.Contains("ya fue asignado"))
+        Assert.Equal(6, LineStatus(id))
+        Assert.Equal(moves, CLng(Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub J78_MakesAndDownloadsOrderBarcodes()
+        Dim code = "0" & Now.ToString("HHmmssfff")
+        ModelWarehouse._generateBarCode(code)
+        Assert.True(New FileInfo("C:\MerchantExportCBT\barcodes\bc_" & code & ".jpg").Length > 0)
+        Dim otro = "9" & Now.ToString("HHmmssfff")
+        Assert.True(ModelWarehouse._downloadBarCode(otro))
+        Using img As New System.Drawing.Bitmap("C:\MerchantExportCBT\barcodes\bc_" & otro & ".jpg")
+            Assert.True(img.Width > 100)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J79_LabelHelpersGetAStampedLabelOfEachMarketplace()
+        Dim ml = Pedido(27, "MEL Distribution", shipping_id:="4300" & Now.ToString("HHmmss"))
+        Assert.Equal("True", ModelWarehouse._download_MLLabel_BETA(ml, "4300" & Now.ToString("HHmmss"), ProductId, Sku, 1, "A-01"))
+        Dim text = PdfText("C:\MerchantExportCBT\guias\" & ml & ".pdf")
+        Assert.Contains("Mercado Envios", text)
+        Assert.Contains("SSKU: " & Sku, text)
+        Dim zpl = ModelWarehouse._getMLLabelZPL(ml, 1, "4301" & Now.ToString("HHmmss"), "NA", 27, ProductId, Sku, 1)
+        Assert.Contains("so: " & ml, zpl)
+        Assert.Contains("^BCN", zpl)
+
+        Dim ref = Unique("WM")
+        Dim wm = Pedido(81, "Fedex", reference:=ref)
+        Assert.Equal("True", ModelWarehouse._download_WMLabel_BETA(wm, ref, ProductId, Sku, 1))
+        Assert.Contains("SELLER_SKU: " & Sku, PdfText("C:\MerchantExportCBT\guias\" & wm & ".pdf"))
+        Using wc As New WebClient
+            Assert.Contains("walmart-confirmado", wc.DownloadString(Host("ClaroHost").Replace("/claro", "/labels/issued")))
+        End Using
+
+        Dim ln = Pedido(23, "Fedex", reference:=Unique("LN"))
+        Assert.Equal("True", ModelWarehouse._download_LNLabel_BETA(ln, "S1", Unique("LN"), ProductId, Sku, 1))
+        Assert.Contains("SELLER_SKU: " & Sku, PdfText("C:\MerchantExportCBT\guias\" & ln & ".pdf"))
     End Sub
 End Class
