@@ -33,7 +33,7 @@ CREATE TABLE move_type (move_type_id INT AUTO_INCREMENT PRIMARY KEY, move_type_n
 CREATE TABLE operator (operador_id INT AUTO_INCREMENT PRIMARY KEY, fullname VARCHAR(150), active TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE payment_form (payment_form_id INT AUTO_INCREMENT PRIMARY KEY, payment_form_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE paynote_header (paynote_id INT AUTO_INCREMENT PRIMARY KEY, supplier_id INT, status_id INT, comments TEXT, user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE paynote_payment (id INT AUTO_INCREMENT PRIMARY KEY, paynote_id INT, advance_supplier_id INT, amount DECIMAL(12,2), user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE paynote_payment (id INT AUTO_INCREMENT PRIMARY KEY, paynote_id INT, advance_supplier_id INT, ap_id INT, invoice_nbr VARCHAR(50), bank_name VARCHAR(100), payment_form_id INT, reference VARCHAR(100), comments TEXT, amount DECIMAL(12,2), user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE paynote_status (status_id INT AUTO_INCREMENT PRIMARY KEY, status_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE pcg_request (id INT AUTO_INCREMENT PRIMARY KEY, request_str LONGTEXT, response_str LONGTEXT, purchase_order_id VARCHAR(100), sale_order_id VARCHAR(50), date_created DATETIME, source VARCHAR(50), user_id INT) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE picking_list (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, batch VARCHAR(50), warehouse_id INT, user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -46,9 +46,10 @@ Public Class AccountingAP
 
     ''' <summary>
     ''' Re-runs the search, so the list shows what a saved credit note changed (AccountingCreditNote).
+    ''' A list that is not open has no filters loaded and nothing to refresh.
     ''' </summary>
     Public Sub _SearchCredit()
-        _Search()
+        If Visible Then _Search()
     End Sub
 
     Private Sub _Search()
