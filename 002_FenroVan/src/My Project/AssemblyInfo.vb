@@ -1,9 +1,10 @@
 Imports System.Reflection
 Imports System.Runtime.InteropServices
+Imports System.Runtime.CompilerServices
 
 <Assembly: AssemblyTitle("FenroVan")>
 <Assembly: AssemblyProduct("FenroVan")>
 <Assembly: ComVisible(False)>
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("FenroVan.Tests")>
+<Assembly: InternalsVisibleTo("FenroVan.Tests")>
