@@ -51,12 +51,17 @@ namespace Telerik.WinControls.UI
         public void BeginInit() { } public void EndInit() { }
         // Mono leaves the other windows disabled when a modal form is disposed without being closed
         // (the forms call Me.Dispose() from their buttons); closing it first ends the dialog as .NET does.
+        // Its dialog loop also never returns when a message box follows the disposal (AccountingCreditNote),
+        // so the modal form is only closed then, and disposed once ShowDialog has returned.
         private bool cerrandoModal;
         protected override void Dispose(bool disposing)
         {
-            if (disposing && Modal && !cerrandoModal) { cerrandoModal = true; Close(); }
+            if (disposing && Modal && !cerrandoModal) { cerrandoModal = true; Close(); return; }
             base.Dispose(disposing);
         }
+        public new DialogResult ShowDialog() => AfterDialog(base.ShowDialog());
+        public new DialogResult ShowDialog(IWin32Window owner) => AfterDialog(base.ShowDialog(owner));
+        private DialogResult AfterDialog(DialogResult result) { if (cerrandoModal) Dispose(); return result; }
     }
     public class RadLabel : Label, ISupportInitialize
     {

@@ -105,10 +105,10 @@ Public Class AccountingTests
 
         Dim rows = Table("SELECT paynote_id, invoice_nbr, bank_name, payment_form_id, amount, user_id FROM paynote_payment WHERE ap_id = @p0 ORDER BY id", apId)
         Assert.Equal(2, rows.Rows.Count)
-        Assert.Equal(600D, rows.Rows(0)("amount"))
-        Assert.Equal(CInt(paynote), rows.Rows(1)("paynote_id"))
-        Assert.Equal("Bancomer", rows.Rows(1)("bank_name"))
-        Assert.Equal(UserId, rows.Rows(1)("user_id"))
+        Assert.Equal(600D, CDec(rows.Rows(0)("amount")))
+        Assert.Equal(CInt(paynote), CInt(rows.Rows(1)("paynote_id")))
+        Assert.Equal("Bancomer", CStr(rows.Rows(1)("bank_name")))
+        Assert.Equal(UserId, CInt(rows.Rows(1)("user_id")))
 
         ap.Button3.PerformClick()
         Assert.Equal("Pagada", ap.DataGridView1.Rows(0).Cells("accounts_payable_status_name").Value)
@@ -203,7 +203,7 @@ Public Class AccountingTests
         Dim note = Table("SELECT id, status_credit_note, supplier_id, amount FROM credit_note WHERE invoice_credit_note = @p0", folio)
         Assert.Equal(1, note.Rows.Count)
         Assert.Equal(1, CInt(note.Rows(0)("status_credit_note")))
-        Assert.Equal(SupplierId, note.Rows(0)("supplier_id"))
+        Assert.Equal(SupplierId, CInt(note.Rows(0)("supplier_id")))
 
         Dim id = CompleteCreditNote(folio, folio.Substring(2))
         Assert.Contains("Nota de credito modificada", TestSupport.Messages)
