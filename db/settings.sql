@@ -29,6 +29,7 @@ INSERT INTO m_configuration (name, value) VALUES
 ('ENDPOINT_MKZ_BARCODEGEN', 'http://127.0.0.1:5080/barcode/'), ('ENDPOINT_MKZ_BARCODEFOLDER', 'http://127.0.0.1:5080/barcode/files/'),
 ('ENDPOINT_NAVIPLASTIC', 'http://127.0.0.1:5080/naviplastic/'), ('ENDPOINT_ONESTMIKELS', 'http://127.0.0.1:5080/onestmikels/'),
 ('ENDPOINT_SKYDROPLABEL', 'http://127.0.0.1:5080/skydrop/label/'),
+('ENDPOINT_SKYDROPSHIPMENTS', 'http://127.0.0.1:5080/skydrop/shipments/'), ('ENDPOINT_IENVIOS', 'http://127.0.0.1:5080/ienvios/'),
 ('ENDPOINT_WM_CONFIRMSHIPPING', 'http://127.0.0.1:5080/walmart/confirmshipping/'), ('ENDPOINT_WM_GETLABEL', 'http://127.0.0.1:5080/walmart/getlabel/'),
 ('ENDPOINT_WM_PANGEA_GETLABEL', 'http://127.0.0.1:5080/walmart/pangea/getlabel/'),
 ('ENDPOINT_EK_TOKEN', 'http://127.0.0.1:5080/elektra/oauth/token'), ('ENDPOINT_LN_ORDERS', 'http://127.0.0.1:5080/linio/orders/'),

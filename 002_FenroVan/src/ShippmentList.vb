@@ -271,7 +271,7 @@ Partial Public Class ShippmentList
     Dim Folio As Integer
     Dim folioredpack As Integer
     Dim guia As Guia
-    Dim modelofedex As clsFedex
+    Dim modelofedex As New clsFedex
     '' </Global>
 
     ''' <summary>
