@@ -63,3 +63,4 @@ INSERT INTO carrier (carrier_id, carrier_name, active) VALUES (1, 'Fedex', 1), (
 INSERT INTO customer (customer_id, customer_name, grouptype, enable) VALUES (14, 'Groupon', 2, 1), (20, 'Facebook', 2, 1), (23, 'Linio', 2, 1), (27, 'Mercadolibre', 2, 1),
 (53, 'Amazon', 2, 1), (80, 'Claroshop', 2, 1), (81, 'Walmart', 2, 1), (86, 'Mercadolibre 2', 2, 1), (87, 'Mercadolibre 3', 2, 1), (96, 'Elektra', 2, 1), (99, 'Rappi', 2, 1),
 (100, 'LiverPool', 2, 1), (102, 'Coppel', 2, 1), (103, 'Sears', 2, 1), (104, 'Bodega Aurrera', 2, 1);
+INSERT INTO 99Minutos_deliveryType (DeliveryType_code, serviceType_status) VALUES ('sameDay', 1), ('nextDay', 1);

@@ -21,7 +21,7 @@ Partial Public Class ShippmentList
                 {"address_from", New JObject From {{"zip", CStr(info_from.Tables(0).Rows(0)("zipcode"))}, {"country", "MX"}}},
                 {"address_to", New JObject From {{"zip", CStr(info_to.Tables(0).Rows(0)("shipping_zipcode"))}, {"country", "MX"}}},
                 {"parcels", New JArray(New JObject From {
-                    {"weight", product("weight")}, {"length", product("length")}, {"width", product("width")}, {"height", product("height")},
+                    {"weight", New JValue(product("weight"))}, {"length", New JValue(product("length"))}, {"width", New JValue(product("width"))}, {"height", New JValue(product("height"))},
                     {"distance_unit", "CM"}, {"mass_unit", "KG"}})}}.ToString()
 
             Dim request As Net.HttpWebRequest = Net.WebRequest.Create(endpoint)
@@ -53,7 +53,7 @@ Partial Public Class ShippmentList
             Dim product As DataRow = info_product.Rows(0)
             strParams = New JObject From {
                 {"origin_zipcode", CStr(info_from.Rows(0)("zipcode"))}, {"destination_zipcode", CStr(info_to.Rows(0)("shipping_zipcode"))},
-                {"weight", product("weight")}, {"length", product("length")}, {"width", product("width")}, {"height", product("height")}}.ToString()
+                {"weight", New JValue(product("weight"))}, {"length", New JValue(product("length"))}, {"width", New JValue(product("width"))}, {"height", New JValue(product("height"))}}.ToString()
             resp = ModelFedex._getFedexRate(strParams)
             If resp <> "0" Then
                 For Each rate As JToken In JObject.Parse(resp)("rates")
@@ -82,7 +82,7 @@ Partial Public Class ShippmentList
                 {"referencia", sale_order_id},
                 {"origen", New JObject From {{"cp", CStr(info_from.Rows(0)("zipcode"))}}},
                 {"destino", New JObject From {{"cp", CStr(info_to.Rows(0)("shipping_zipcode"))}}},
-                {"paquete", New JObject From {{"peso", product("weight")}, {"largo", product("length")}, {"ancho", product("width")}, {"alto", product("height")}}}}.ToString()
+                {"paquete", New JObject From {{"peso", New JValue(product("weight"))}, {"largo", New JValue(product("length"))}, {"ancho", New JValue(product("width"))}, {"alto", New JValue(product("height"))}}}}.ToString()
             Using client As New Net.WebClient With {.Encoding = System.Text.Encoding.UTF8}
                 client.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
                 response = client.UploadString(endpoint & "cotizacion", textPost)
@@ -118,7 +118,13 @@ Partial Public Class ShippmentList
         Dim id_rate As String = CStr(row.Cells("id_rate").Value)
         Select Case provider.ToUpper()
             Case "FEDEX MKZ" : _mkzfedex_label(sale_order_id, id_rate, amount)
-            Case "ESTAFETA" : _estafeta_label(sale_order_id, id_rate, amount)
+            Case "ESTAFETA"
+                ' _estafeta_label stores the tracking number but does not show it in the detail dialog.
+                If _estafeta_label(sale_order_id, id_rate, amount) Then
+                    Dim cmd As New MySqlCommand("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = @sale_order_id")
+                    cmd.Parameters.AddWithValue("@sale_order_id", sale_order_id)
+                    SaleOrderDetailForm.TrackingNumberTxt.Text = ModelMain._execScalar(cmd)
+                End If
             Case "REDPACK MKZ" : RedPack_label(sale_order_id, id_rate, amount, service)
             Case "99MIN" : _99Minutos_CreateLabel(sale_order_id, id_rate, provider, service, amount)
             Case "IENVIOS" : _iEnvios_label(sale_order_id, id_rate, amount)
