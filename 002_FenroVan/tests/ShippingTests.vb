@@ -175,4 +175,19 @@ Public Class ShippingTests
         Assert.Equal("Terrestre", services(0)("DescripcionServicio").InnerText)
         Assert.Contains("<est:contra>****</est:contra>", CStr(Scalar("SELECT request_str FROM pcg_request WHERE sale_order_id = '50' AND source = 'Estafeta' ORDER BY id DESC LIMIT 1")))
     End Sub
+
+    <Fact>
+    Public Sub J51_ElektraStartHandlingMovesTheOrderToHandling()
+        Dim orders = CStr(Scalar("SELECT value FROM m_configuration WHERE name = 'ENDPOINT_EK_ORDERS'"))
+        Dim reference = Unique("EK-")
+        Using web As New Net.WebClient
+            web.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
+            web.UploadString(orders.TrimEnd("/"c), "{""reference"":""" & reference & """,""status"":""ready-for-handling""}")
+            web.Headers(Net.HttpRequestHeader.ContentType) = "application/x-www-form-urlencoded"
+            Dim token = CStr(Newtonsoft.Json.Linq.JObject.Parse(web.UploadString(CStr(Scalar("SELECT value FROM m_configuration WHERE name = 'ENDPOINT_EK_TOKEN'")), "client_id=merchant"))("access_token"))
+            ModelElektra._EK_starthandling(reference, token)
+            web.Headers(Net.HttpRequestHeader.Authorization) = "Bearer " & token
+            Assert.Equal("handling", CStr(Newtonsoft.Json.Linq.JObject.Parse(web.DownloadString(orders & reference))("status")))
+        End Using
+    End Sub
 End Class
