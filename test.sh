@@ -26,16 +26,16 @@ for proj in 001_MerchantBLLWPFModelos/tests/MerchantBLLWPF.Tests.csproj 002_Fenr
   [ -f "$proj" ] || continue
   name=$(basename "$proj" | sed 's/\.[a-z]*proj$//')
   dir=$(dirname "$proj")
-  if ! dotnet build "$proj" -v q -nologo >/tmp/build_$name.log 2>&1; then
-    grep -E 'error' /tmp/build_$name.log | sort -u | head -40
+  if ! dotnet build "$proj" -v q -nologo >/tmp/build_${name}_$TEST_DB_PORT.log 2>&1; then
+    grep -E 'error' /tmp/build_${name}_$TEST_DB_PORT.log | sort -u | head -40
     failed=$((failed + 1)); status=1; continue
   fi
   RUNNER=${RUNNER:-$(ls -d "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe | head -1)}
   sed -i "s/Port=3307;/Port=$TEST_DB_PORT;/; s/127\.0\.0\.1:5080/127.0.0.1:${SERVICES_PORT:-5080}/g" "$ROOT/$dir/bin/Debug/net48/$name.dll.config"
   work=$ROOT/$dir/bin/Debug/net48   # xunit runs the tests in the assembly's folder
   rm -rf "$work/spool" "$work"/C:*; mkdir -p "$work/C:\MerchantExportCBT"   # the code's Windows folder, as Mono names it
-  (cd "$work" && PRINT_SPOOL=$work/spool mono "$RUNNER" "$ROOT/$dir/bin/Debug/net48/$name.dll" -noshadow -parallel none) | tee /tmp/test_$name.log
-  line=$(grep -E 'Total: [0-9]+' /tmp/test_$name.log | tail -1)
+  (cd "$work" && PRINT_SPOOL=$work/spool mono "$RUNNER" "$ROOT/$dir/bin/Debug/net48/$name.dll" -noshadow -parallel none) | tee /tmp/test_${name}_$TEST_DB_PORT.log
+  line=$(grep -E 'Total: [0-9]+' /tmp/test_${name}_$TEST_DB_PORT.log | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); status=1; continue; fi
   t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
   f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); s=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
