@@ -18,7 +18,7 @@ Public Class AccountingTests
         UserId = Exec("INSERT INTO user (email, pass, user_name, user_fullname, menu_accounting) VALUES (@p0, MD5('x'), @p1, 'Contador Prueba', 1)", email, Unique("user"))
         ModelUser._login(email, "x")
         SupplierName = Unique("Proveedor ")
-        SupplierId = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", SupplierName)
+        SupplierId = Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", SupplierName)
         Main = Forms.MDIParent1
         Main.Show()
         Pump()
@@ -177,7 +177,7 @@ Public Class AccountingTests
     Private Function CompleteCreditNote(folio As String, xmlFolio As String) As Integer
         ' Load of an existing note selects supplier index 69.
         While CInt(Scalar("SELECT COUNT(*) FROM supplier")) < 70
-            Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
+            Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("Proveedor "))
         End While
         Dim dir = Path.Combine(Path.GetTempPath(), Unique("nc"))
         Directory.CreateDirectory(dir)
