@@ -75,7 +75,7 @@ CREATE TABLE sale_order_header (sale_order_id INT AUTO_INCREMENT PRIMARY KEY, cu
   shipping_recipient VARCHAR(255), shipping_address1 VARCHAR(255), shipping_address2 VARCHAR(255), shipping_city VARCHAR(100), shipping_state VARCHAR(100), shippinig_statecode VARCHAR(10), shipping_zipcode VARCHAR(10),
   shipping_neighborhood VARCHAR(150), shipping_municipality VARCHAR(150), shipping_phone VARCHAR(50), shipping_cost DECIMAL(12,2), comments TEXT, linio_order_number VARCHAR(100), ml_order_number VARCHAR(100),
   reference_order_number VARCHAR(100), shipment_provider VARCHAR(100), shipping_status VARCHAR(50), shipping_substatus VARCHAR(50), carrier_shipping_status VARCHAR(255), carrier_date_tracking DATETIME,
-  tracking_number VARCHAR(100), count_items INT, multiguia_flag TINYINT NOT NULL DEFAULT 0, multiguia_warranty_flag TINYINT NOT NULL DEFAULT 0, mediation_status VARCHAR(50), location_id_kit VARCHAR(255),
+  tracking_number VARCHAR(100), count_items INT, multiguia_flag TINYINT NOT NULL DEFAULT 0, multiguia_warranty_flag TINYINT NOT NULL DEFAULT 0, mediation_status VARCHAR(50) DEFAULT '', location_id_kit VARCHAR(255),
   warehouse_id INT, pack_id VARCHAR(50), shipping_id_number VARCHAR(50), total_price_tax_inc DECIMAL(12,2), total_cost_tax_inc DECIMAL(12,2), KEY (reference_order_number), KEY (shipping_id_number)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE sale_order_payment_list (payment_id INT AUTO_INCREMENT PRIMARY KEY, payment_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE sale_order_statement (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, balance DECIMAL(12,2), charges DECIMAL(12,2), comission DECIMAL(12,2), shipping_charge DECIMAL(12,2), others DECIMAL(12,2)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

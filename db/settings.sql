@@ -46,6 +46,7 @@ INSERT INTO m_configuration (name, value) VALUES
 
 INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
 INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Venta canal'), (2, 'Venta directa');
+INSERT INTO sale_order_payment_list (payment_id, payment_name) VALUES (1, 'Efectivo'), (2, 'Transferencia'), (3, 'Tarjeta de credito'), (4, 'Mercado Pago');
 INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (4, 'Cancelada');
 INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES (1, 'Almacen'), (2, 'Externo');

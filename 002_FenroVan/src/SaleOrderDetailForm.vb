@@ -1,111 +1,51 @@
-'Skeleton of a window the program opens; its job is written by the issue of its area.
+Imports MySqlConnector
+
+''' <summary>
+''' Detail of one sale order line. The sales logs fill its fields and show it as a dialog; they
+''' remove TabPage2 (kit) and TabPage3 (cart) when the line is no kit or the order no cart, and
+''' say so in isKitLBL and isCartLBL. From here the user changes the payment method and reaches
+''' the shipment screen; both write back into PaymentNameTxt and TrackingNumberTxt.
+''' </summary>
 Public Class SaleOrderDetailForm
-    Inherits Telerik.WinControls.UI.RadForm
 
-    Friend WithEvents CarrierTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ChannelTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents CostTaxExcTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents CostTaxIncTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents PaymentNameTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ProductAvgCostTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ProductIdTXT As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ProductNameTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents QuantityTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ReferenceOrderTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SaleOrderIdTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SaleOrderStatusIdTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SaleOrderStatusNameTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SellerSkuTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ShippingIdNumberTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents ShippingStatus As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SODateAddTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SupplierIdTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents SupplierNameTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents TrackingNumberTxt As Telerik.WinControls.UI.RadTextBox
-    Friend WithEvents CustomerIdLBL As Telerik.WinControls.UI.RadLabel
-    Friend WithEvents isCartLBL As Telerik.WinControls.UI.RadLabel
-    Friend WithEvents isKitLBL As Telerik.WinControls.UI.RadLabel
-    Friend WithEvents SaleOrderDetailIdLBL As Telerik.WinControls.UI.RadLabel
-    Friend WithEvents MainTab As System.Windows.Forms.TabControl
+    Private Sub SaleOrderDetailForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Components of the kit and the pieces each takes for this line's quantity.
+        If Me.isKitLBL.Text = "1" Then
+            Dim cmdKit As New MySqlCommand
+            cmdKit.CommandText = "SELECT pk.kit_product_id AS SKU, p.seller_sku AS SellerSku, p.product_name AS Producto, pk.quantity AS CantidadKit, pk.quantity * @quantity AS Cantidad " &
+                                 "FROM product_kit AS pk INNER JOIN product AS p ON p.product_id = pk.kit_product_id WHERE pk.product_id = @product_id ORDER BY pk.kit_id"
+            cmdKit.Parameters.AddWithValue("@quantity", Me.QuantityTxt.Text)
+            cmdKit.Parameters.AddWithValue("@product_id", Me.ProductIdTXT.Text)
+            Me.KitGridView.DataSource = _GetDataTable(cmdKit)
+        End If
+        ' The lines of every order that ships in the same cart (same shipping_id_number).
+        If Me.isCartLBL.Text = "1" Then
+            Dim cmdCart As New MySqlCommand
+            cmdCart.CommandText = "SELECT sale_order_id AS SO_iD, reference_order_number AS OrdenCanal, product_id AS SKU, seller_sku AS SellerSku, product_name AS Item, quantity AS Cant, " &
+                                  "status_name AS EstatusMerchant, tracking_number AS TrackingNumber FROM mu_v_bitacoraventas_light WHERE shipping_id_number = @shipping_id_number ORDER BY sale_order_id, sale_order_detail_id"
+            cmdCart.Parameters.AddWithValue("@shipping_id_number", Me.ShippingIdNumberTxt.Text)
+            Me.CartGridView.DataSource = _GetDataTable(cmdCart)
+        End If
+    End Sub
 
-    Public Sub New()
-        Me.CarrierTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.CarrierTxt.Name = "CarrierTxt"
-        Me.Controls.Add(Me.CarrierTxt)
-        Me.ChannelTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.ChannelTxt.Name = "ChannelTxt"
-        Me.Controls.Add(Me.ChannelTxt)
-        Me.CostTaxExcTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.CostTaxExcTxt.Name = "CostTaxExcTxt"
-        Me.Controls.Add(Me.CostTaxExcTxt)
-        Me.CostTaxIncTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.CostTaxIncTxt.Name = "CostTaxIncTxt"
-        Me.Controls.Add(Me.CostTaxIncTxt)
-        Me.PaymentNameTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.PaymentNameTxt.Name = "PaymentNameTxt"
-        Me.Controls.Add(Me.PaymentNameTxt)
-        Me.ProductAvgCostTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.ProductAvgCostTxt.Name = "ProductAvgCostTxt"
-        Me.Controls.Add(Me.ProductAvgCostTxt)
-        Me.ProductIdTXT = New Telerik.WinControls.UI.RadTextBox
-        Me.ProductIdTXT.Name = "ProductIdTXT"
-        Me.Controls.Add(Me.ProductIdTXT)
-        Me.ProductNameTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.ProductNameTxt.Name = "ProductNameTxt"
-        Me.Controls.Add(Me.ProductNameTxt)
-        Me.QuantityTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.QuantityTxt.Name = "QuantityTxt"
-        Me.Controls.Add(Me.QuantityTxt)
-        Me.ReferenceOrderTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.ReferenceOrderTxt.Name = "ReferenceOrderTxt"
-        Me.Controls.Add(Me.ReferenceOrderTxt)
-        Me.SaleOrderIdTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SaleOrderIdTxt.Name = "SaleOrderIdTxt"
-        Me.Controls.Add(Me.SaleOrderIdTxt)
-        Me.SaleOrderStatusIdTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SaleOrderStatusIdTxt.Name = "SaleOrderStatusIdTxt"
-        Me.Controls.Add(Me.SaleOrderStatusIdTxt)
-        Me.SaleOrderStatusNameTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SaleOrderStatusNameTxt.Name = "SaleOrderStatusNameTxt"
-        Me.Controls.Add(Me.SaleOrderStatusNameTxt)
-        Me.SellerSkuTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SellerSkuTxt.Name = "SellerSkuTxt"
-        Me.Controls.Add(Me.SellerSkuTxt)
-        Me.ShippingIdNumberTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.ShippingIdNumberTxt.Name = "ShippingIdNumberTxt"
-        Me.Controls.Add(Me.ShippingIdNumberTxt)
-        Me.ShippingStatus = New Telerik.WinControls.UI.RadTextBox
-        Me.ShippingStatus.Name = "ShippingStatus"
-        Me.Controls.Add(Me.ShippingStatus)
-        Me.SODateAddTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SODateAddTxt.Name = "SODateAddTxt"
-        Me.Controls.Add(Me.SODateAddTxt)
-        Me.SupplierIdTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SupplierIdTxt.Name = "SupplierIdTxt"
-        Me.Controls.Add(Me.SupplierIdTxt)
-        Me.SupplierNameTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.SupplierNameTxt.Name = "SupplierNameTxt"
-        Me.Controls.Add(Me.SupplierNameTxt)
-        Me.TrackingNumberTxt = New Telerik.WinControls.UI.RadTextBox
-        Me.TrackingNumberTxt.Name = "TrackingNumberTxt"
-        Me.Controls.Add(Me.TrackingNumberTxt)
-        Me.CustomerIdLBL = New Telerik.WinControls.UI.RadLabel
-        Me.CustomerIdLBL.Name = "CustomerIdLBL"
-        Me.Controls.Add(Me.CustomerIdLBL)
-        Me.isCartLBL = New Telerik.WinControls.UI.RadLabel
-        Me.isCartLBL.Name = "isCartLBL"
-        Me.Controls.Add(Me.isCartLBL)
-        Me.isKitLBL = New Telerik.WinControls.UI.RadLabel
-        Me.isKitLBL.Name = "isKitLBL"
-        Me.Controls.Add(Me.isKitLBL)
-        Me.SaleOrderDetailIdLBL = New Telerik.WinControls.UI.RadLabel
-        Me.SaleOrderDetailIdLBL.Name = "SaleOrderDetailIdLBL"
-        Me.Controls.Add(Me.SaleOrderDetailIdLBL)
-        Me.MainTab = New System.Windows.Forms.TabControl
-        Me.MainTab.Name = "MainTab"
-        Me.Controls.Add(Me.MainTab)
-        Me.ClientSize = New System.Drawing.Size(800, 450)
-        Me.Name = "SaleOrderDetailForm"
-        Me.Text = "Detalle de Venta"
+    ''' <summary>
+    ''' The callers use the default instance and remove tabs from it, so a closed dialog is
+    ''' disposed and the next order gets a fresh one.
+    ''' </summary>
+    Private Sub SaleOrderDetailForm_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
+
+    Private Sub ChangePayBtn_Click(sender As Object, e As EventArgs) Handles ChangePayBtn.Click
+        SaleOrderDetailChangePayForm.SaleOrderIDTxt.Text = Me.SaleOrderIdTxt.Text
+        SaleOrderDetailChangePayForm.ShowDialog()
+        ' That dialog disposes itself instead of closing; under Mono this one then stays disabled.
+        Me.Enabled = True
+    End Sub
+
+    Private Sub ShippmentBtn_Click(sender As Object, e As EventArgs) Handles ShippmentBtn.Click
+        ShippmentList.SaleOrderIdLbl.Text = Me.SaleOrderIdTxt.Text
+        ShippmentList.ProductIdLbl.Text = Me.ProductIdTXT.Text
+        ShippmentList.ShowDialog()
     End Sub
 End Class

@@ -153,7 +153,8 @@ Public Class SaleOrderFormfrm
            `merchantu`.`sale_order_header`.`shipment_provider`      AS `shipment_provider`,
            `merchantu`.`sale_order_header`.`shipping_status`        AS `shipping_status`,
            `merchantu`.`sale_order_header`.`shipping_substatus`     AS `shipping_substatus`,
-           `merchantu`.`sale_order_header`.`tracking_number`        AS `tracking_number`
+           `merchantu`.`sale_order_header`.`tracking_number`        AS `tracking_number`,
+           `merchantu`.`sale_order_header`.`total_price_tax_inc`    AS `total_price_tax_inc`
     from `merchantu`.`sale_order_header` join `merchantu`.`customer` on `merchantu`.`sale_order_header`.`customer_id` = `merchantu`.`customer`.`customer_id` join `merchantu`.`user` on `merchantu`.`sale_order_header`.`user_id` = `merchantu`.`user`.`user_id` join `merchantu`.`sale_order_type` on
           `merchantu`.`sale_order_header`.`sale_order_type_id` =
           `merchantu`.`sale_order_type`.`sale_order_type_id` join `merchantu`.`sale_order_payment_list` on
