@@ -303,7 +303,7 @@ Public Class SalesTests
         Dim f = SearchLog(c.Ref)
         Dim seen As New Dictionary(Of String, String)
         Dim kit As DataTable = Nothing, cart As DataTable = Nothing
-        Dim stage = 0
+        Dim stage = 0, ticks = 0
         Dim driver As New Timer With {.Interval = 100}
         ' One step a tick; the buttons that open a dialog are clicked through the message queue so
         ' that the timer keeps ticking inside the dialog's own loop.
@@ -311,6 +311,8 @@ Public Class SalesTests
             Sub()
                 Dim d = Application.OpenForms.OfType(Of SaleOrderDetailForm)().FirstOrDefault()
                 Dim pay = Application.OpenForms.OfType(Of SaleOrderDetailChangePayForm)().FirstOrDefault()
+                ticks += 1
+                If ticks > 100 Then stage = 2 : pay?.Dispose()   ' a step that never came: end the dialogs
                 If stage = 0 AndAlso d IsNot Nothing AndAlso d.Visible Then
                     For Each name In {"SaleOrderIdTxt", "ProductNameTxt", "QuantityTxt", "PaymentNameTxt", "ReferenceOrderTxt", "ChannelTxt", "SaleOrderStatusNameTxt", "ShippingIdNumberTxt", "isKitLBL", "isCartLBL"}
                         seen(name) = CType(d.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(d), Control).Text
@@ -361,12 +363,14 @@ Public Class SalesTests
         d.SaleOrderIdTxt.Text = id
         d.ProductIdTXT.Text = c.Product1
         Dim shown As String = Nothing
-        Dim stage = 0
+        Dim stage = 0, ticks = 0
         Dim driver As New Timer With {.Interval = 100}
         AddHandler driver.Tick,
             Sub()
                 Dim s = Application.OpenForms.OfType(Of ShippmentList)().FirstOrDefault()
                 Dim open = s IsNot Nothing AndAlso s.Visible
+                ticks += 1
+                If ticks > 100 Then stage = 2 : s?.Close()
                 If stage = 0 AndAlso d.Visible Then
                     stage = 1
                     d.BeginInvoke(New Action(Sub() d.ShippmentBtn.PerformClick()))
