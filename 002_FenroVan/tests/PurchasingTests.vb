@@ -105,7 +105,7 @@ Public Class PurchasingTests
     Public Sub J27_J28_J32_WritesOrderWithLinesMergedCostsAndLinkedSaleLine()
         Dim supplier = NewSupplier()
         Dim a = NewProduct(), b = NewProduct()
-        Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity) VALUES (1, @p0, 2)", b)
+        Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity) VALUES (@p0, @p1, 2)", Exec("INSERT INTO sale_order_header (customer_id) VALUES (27)"), b)
         Main.ComprasNuevaMenuItem.PerformClick()
         Pump()
         Dim f = Forms.PurchaseOrderForm
@@ -170,7 +170,7 @@ Public Class PurchasingTests
     Public Sub J30_CancelsOrderWithTypeAndReasonAndReleasesSaleLines()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
-        Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, flag) VALUES (1, 1, 1, @p0)", po)
+        Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, flag) VALUES (@p0, 1, 1, @p1)", Exec("INSERT INTO sale_order_header (customer_id) VALUES (27)"), po)
         Main.ComprasListadoComprasMenuItem.PerformClick()
         Pump()
         Dim list = Forms.PurchaseOrderList
