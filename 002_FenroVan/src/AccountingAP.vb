@@ -44,14 +44,6 @@ Public Class AccountingAP
         _Search()
     End Sub
 
-    ''' <summary>
-    ''' Re-runs the search, so the list shows what a saved credit note changed (AccountingCreditNote).
-    ''' A list that is not open has no filters loaded and nothing to refresh.
-    ''' </summary>
-    Public Sub _SearchCredit()
-        If Visible Then _Search()
-    End Sub
-
     Private Sub _Search()
         'Parameters
         'Dates

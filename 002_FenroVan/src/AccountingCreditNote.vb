@@ -155,7 +155,7 @@ Public Class AccountingCreditNote
                 _InsertUpdateData(myCmd)
 
                 ' This refreshes the credit-note list on the list form so it shows the new status.
-                AccountingAP._SearchCredit()
+                AccountingInvoiceList._SearchCredit()
 
                 Dispose()
                 MsgBox("Nota de credito modificada", 64, "Aviso")

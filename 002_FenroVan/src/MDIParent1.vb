@@ -275,8 +275,8 @@ Public Class MDIParent1
     End Sub
 
     Private Sub FacturasProveedorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FacturasProveedorToolStripMenuItem.Click
-        AccountingAP.Show()
-        AccountingAP.MdiParent = Me
+        AccountingInvoiceList.Show()
+        AccountingInvoiceList.MdiParent = Me
     End Sub
 
     Private Sub AnticiposToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnticiposToolStripMenuItem.Click

@@ -47,10 +47,10 @@ Public Class AccountingTests
     End Sub
 
     'A double-click on a cell, as the grid reports it to the form.
-    Private Shared Sub DoubleClickCell(form As Form, grid As DataGridView, column As Integer)
-        grid.CurrentCell = grid.Rows(0).Cells(column)
+    Private Shared Sub DoubleClickCell(form As Form, grid As DataGridView, column As Integer, Optional row As Integer = 0)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
         form.GetType().GetMethod("DataGridView1_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(form, {grid, New DataGridViewCellEventArgs(column, 0)})
+            Invoke(form, {grid, New DataGridViewCellEventArgs(column, row)})
         Pump()
     End Sub
 
@@ -81,7 +81,10 @@ Public Class AccountingTests
         Dim paynote = NewPayNote()
         Dim nbr = NewInvoice(paynote, 1000D)
         Main.FacturasProveedorToolStripMenuItem.PerformClick()
+        Assert.Same(Main, Forms.AccountingInvoiceList.MdiParent)
+        Forms.AccountingInvoiceList.InvoiceListBTN.PerformClick()
         Dim ap = Forms.AccountingAP
+        Assert.Same(Main, ap.MdiParent)
         ap.SearchTxt.Text = nbr
         ap.Button3.PerformClick()
         Assert.Equal(1, ap.DataGridView1.Rows.Count)
@@ -173,7 +176,8 @@ Public Class AccountingTests
         Return folio
     End Function
 
-    ' Opens the note for completion: Label4 other than "0" and its folio, set before Load as its opener would.
+    ' Completes the note with a PDF and an XML (Serie "NC", Folio xmlFolio) through a double-click on its row
+    ' in the menu's "Cuentas por Pagar" list, which opens it with Label4 "1" and its folio.
     Private Function CompleteCreditNote(folio As String, xmlFolio As String) As Integer
         ' Load of an existing note selects supplier index 69.
         While CInt(Scalar("SELECT COUNT(*) FROM supplier")) < 70
@@ -184,15 +188,20 @@ Public Class AccountingTests
         File.WriteAllText(Path.Combine(dir, "nota.pdf"), "%PDF-1.4" & vbLf & "%" & folio & vbLf & "%%EOF")
         File.WriteAllText(Path.Combine(dir, "nota.xml"), "<?xml version=""1.0"" encoding=""UTF-8""?>" &
                           "<cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" Version=""4.0"" Serie=""NC"" Folio=""" & xmlFolio & """ Total=""150.00"" TipoDeComprobante=""E""/>")
-        Dim f As New AccountingCreditNote
-        f.Label4.Text = "1"
-        f.InvoiceCreditNoteTXT.Text = folio
-        f.Show()
-        Pump()
-        f.InvoicePDFPathTXT.Text = Path.Combine(dir, "nota.pdf")
-        f.InvoiceXMLPathTXT.Text = Path.Combine(dir, "nota.xml")
-        f.SaveCreditNoteBTN.PerformClick()
+        Main.FacturasProveedorToolStripMenuItem.PerformClick()
+        Dim list = Forms.AccountingInvoiceList
+        WhenShown(Of AccountingCreditNote)(Sub(f)
+                                                f.InvoicePDFPathTXT.Text = Path.Combine(dir, "nota.pdf")
+                                                f.InvoiceXMLPathTXT.Text = Path.Combine(dir, "nota.xml")
+                                                f.SaveCreditNoteBTN.PerformClick()
+                                                If Not f.IsDisposed Then f.CloseBTN.PerformClick()
+                                            End Sub)
+        DoubleClickCell(list, list.DataGridView1, 0, ListRow(folio))
         Return CInt(Scalar("SELECT id FROM credit_note WHERE invoice_credit_note = @p0", folio))
+    End Function
+
+    Private Function ListRow(folio As String) As Integer
+        Return Forms.AccountingInvoiceList.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Folio").Value) = folio).Index
     End Function
 
     <Fact>
@@ -208,6 +217,9 @@ Public Class AccountingTests
         Dim id = CompleteCreditNote(folio, folio.Substring(2))
         Assert.Contains("Nota de credito modificada", TestSupport.Messages)
         Assert.Equal(2, CInt(Scalar("SELECT status_credit_note FROM credit_note WHERE id = @p0", id)))
+        Dim grid = Forms.AccountingInvoiceList.DataGridView1
+        Assert.Equal(SupplierName, grid.Rows(ListRow(folio)).Cells("Proveedor").Value)
+        Assert.Equal(2, CInt(grid.Rows(ListRow(folio)).Cells("Estatus").Value))
         Dim docs = Table("SELECT ext_type, document_type, document_base64 FROM document_base64 WHERE source_id = @p0 AND document_type = 2 ORDER BY ext_type", id)
         Assert.Equal(2, docs.Rows.Count)
         Assert.StartsWith("%PDF", Text.Encoding.ASCII.GetString(Convert.FromBase64String(docs.Rows(0)("document_base64"))))

@@ -110,7 +110,7 @@ Public Class StartTests
         Next
         closer.Stop()
         Assert.True(failures.Count = 0, String.Join(vbLf, failures))
-        For Each name In {"SaleOrderFormfrm", "WarehouseListfrm", "LocationListfrm", "AccountingAP", "AccountingPayNotesList", "WarehouseAsignatorCTI",
+        For Each name In {"SaleOrderFormfrm", "WarehouseListfrm", "LocationListfrm", "AccountingInvoiceList", "AccountingPayNotesList", "WarehouseAsignatorCTI",
                           "BitacoraVentasBalance", "WarehouseDeliveryOrderListByWarehouse", "ReturnSearchbyTrackingNumber", "MerchantVersion"}
             Assert.Contains(Forms.MDIParent1.MdiChildren, Function(f) f.Name = name)
         Next
