@@ -29,6 +29,7 @@ INSERT INTO m_configuration (name, value) VALUES
 ('ENDPOINT_MKZ_BARCODEGEN', 'http://127.0.0.1:5080/barcode/'), ('ENDPOINT_MKZ_BARCODEFOLDER', 'http://127.0.0.1:5080/barcode/files/'),
 ('ENDPOINT_NAVIPLASTIC', 'http://127.0.0.1:5080/naviplastic/'), ('ENDPOINT_ONESTMIKELS', 'http://127.0.0.1:5080/onestmikels/'),
 ('ENDPOINT_SKYDROPLABEL', 'http://127.0.0.1:5080/skydrop/label/'),
+('ENDPOINT_SKYDROPSHIPMENTS', 'http://127.0.0.1:5080/skydrop/shipments/'), ('ENDPOINT_IENVIOS', 'http://127.0.0.1:5080/ienvios/'),
 ('ENDPOINT_WM_CONFIRMSHIPPING', 'http://127.0.0.1:5080/walmart/confirmshipping/'), ('ENDPOINT_WM_GETLABEL', 'http://127.0.0.1:5080/walmart/getlabel/'),
 ('ENDPOINT_WM_PANGEA_GETLABEL', 'http://127.0.0.1:5080/walmart/pangea/getlabel/'),
 ('ENDPOINT_EK_TOKEN', 'http://127.0.0.1:5080/elektra/oauth/token'), ('ENDPOINT_LN_ORDERS', 'http://127.0.0.1:5080/linio/orders/'),
@@ -48,7 +49,10 @@ INSERT INTO m_configuration (name, value) VALUES
 
 INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
 INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Venta canal'), (2, 'Venta directa');
-INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (4, 'Cancelada');
+INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (2, 'Recibida'), (4, 'Cancelada');
+INSERT INTO purchase_cancel_type (cancel_type_id, cancel_type_name) VALUES (1, 'Error de captura'), (2, 'Sin existencia del proveedor');
+INSERT INTO supplier_type (supplier_type_id, supplier_type_name) VALUES (1, 'Nacional'), (2, 'Extranjero');
+INSERT INTO sale_order_payment_list (payment_id, payment_name) VALUES (1, 'Efectivo'), (2, 'Transferencia'), (3, 'Tarjeta de credito'), (4, 'Mercado Pago');
 INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES (1, 'Almacen'), (2, 'Externo');
 INSERT INTO location_type (location_type_id, location_type_name) VALUES (1, 'Almacen'), (3, 'Dropshipping'), (6, 'Almacen auxiliar');
@@ -61,3 +65,4 @@ INSERT INTO customer (customer_id, customer_name, grouptype, enable) VALUES (14,
 (53, 'Amazon', 2, 1), (80, 'Claroshop', 2, 1), (81, 'Walmart', 2, 1), (86, 'Mercadolibre 2', 2, 1), (87, 'Mercadolibre 3', 2, 1), (96, 'Elektra', 2, 1), (99, 'Rappi', 2, 1),
 (100, 'LiverPool', 2, 1), (102, 'Coppel', 2, 1), (103, 'Sears', 2, 1), (104, 'Bodega Aurrera', 2, 1);
 INSERT INTO m_configuration (name, value) VALUES ('ENDPOINT_SKYDROPTRACKING', 'http://127.0.0.1:5080/skydrop/tracking/');
+INSERT INTO 99Minutos_deliveryType (DeliveryType_code, serviceType_status) VALUES ('sameDay', 1), ('nextDay', 1);

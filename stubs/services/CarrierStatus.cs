@@ -1,7 +1,7 @@
 // Stands in for the carriers' tracking services: the FedEx bridge (ENDPOINT_FEDEXGETSHIPPINGSTATUS,
 // JSON), Estafeta's ExecuteQuery (ENDPOINT_ESTAFETACONSULTAENVIOS, SOAP) and Sr. Envios
-// (ENDPOINT_SKYDROPTRACKING, JSON). A shipment is known once a label is issued for it (Labels.cs and
-// the carriers' label stand-ins call Register) or once a carrier scan is sent to
+// (ENDPOINT_SKYDROPTRACKING, JSON). A shipment is known once a label is issued for it (by Labels.cs or
+// Carriers.cs) or once a carrier scan is sent to
 // POST /carriers/events {"carrier","tracking_number","status"}; each service answers the last status of
 // the shipments it knows and an error for any other.
 using System.Collections.Concurrent;
@@ -16,8 +16,13 @@ public static class CarrierStatus
     public static void Register(string carrier, string tracking_number, string status) =>
         Shipments[tracking_number] = new Shipment(carrier, status, DateTime.Now);
 
-    static Shipment Find(string tracking_number) =>
-        tracking_number != null && Shipments.TryGetValue(tracking_number, out var s) ? s : null;
+    // A label issued by the carriers' label stand-in (Carriers.cs) counts as a shipment whose label was made.
+    static Shipment Find(string tracking_number)
+    {
+        if (tracking_number == null) return null;
+        if (Shipments.TryGetValue(tracking_number, out var s)) return s;
+        return Carriers.Issued.TryGetValue(tracking_number, out var l) ? new Shipment(l.Carrier, "Etiqueta generada", l.Date) : null;
+    }
 
     public static void Map(WebApplication app)
     {
