@@ -21,7 +21,7 @@ Public Class LabelsByWarehouseTests
         UserId = Exec("INSERT INTO user (email, pass, user_name, user_fullname, printer1, menu_warehouse) VALUES (@p0, MD5('x'), @p1, 'Almacenista Prueba', @p2, 1)", email, Unique("user"), Printer)
         ModelUser._login(email, "x")
         Sku = Unique("SKU-")
-        Dim supplier = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
+        Dim supplier = Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("Proveedor "))
         ProductId = Exec("INSERT INTO product (supplier_id, product_name, seller_sku, is_kit, active) VALUES (@p0, 'Jarra de vidrio', @p1, 0, 1)", supplier, Sku)
         Forms.MDIParent1.Show()
         'The log window's columns (sale order, status, message) as its callers fill them.
