@@ -346,7 +346,7 @@ Public Class LabelsByWarehouseTests
 
     <Fact>
     Public Sub J80_ChecksOfStockCartMultilabelAndPickingList()
-        Dim loc = CInt(Exec("INSERT INTO location (location_name) VALUES (@p0)", Unique("L")))
+        Dim loc = CInt(Exec("INSERT INTO location (warehouse_id, location_name) VALUES (@p0, @p1)", Exec("INSERT INTO warehouse (warehouse_name, reference) VALUES (@p0, @p0)", Unique("W")), Unique("L")))
         Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 3)", ProductId, loc)
         Assert.True(ModelWarehouse._inStock(ProductId, loc, 3))
         Assert.False(ModelWarehouse._inStock(ProductId, loc, 4))
