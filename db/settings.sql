@@ -8,10 +8,13 @@ INSERT INTO merchant_action (action_name, action_active, action_form, action_ord
 ('DescargarGuia', 1, 'WarehouseDeliveryOrderListbyWarehouse', 3), ('-------', 1, 'WarehouseDeliveryOrderListbyWarehouse', 4),
 ('EstatusPaqueteria', 1, 'WarehouseDeliveryOrderListbyWarehouse', 5), ('Entregado', 1, 'WarehouseDeliveryOrderListbyWarehouse', 6),
 ('Embarcado', 1, 'WarehouseDeliveryOrderListbyWarehouse', 7),
-('ImprimirGuia', 1, 'WarehouseDeliveryOrderList', 1), ('ReImprimeGuia', 1, 'WarehouseDeliveryOrderList', 2),
-('DescargarGuia', 1, 'WarehouseDeliveryOrderList', 3), ('-------', 1, 'WarehouseDeliveryOrderList', 4),
-('EstatusPaqueteria', 1, 'WarehouseDeliveryOrderList', 5), ('Entregado', 1, 'WarehouseDeliveryOrderList', 6),
-('Embarcado', 1, 'WarehouseDeliveryOrderList', 7);
+('Pendiente', 1, 'WarehouseDeliveryOrderList', 1), ('Surtido', 1, 'WarehouseDeliveryOrderList', 2), ('-------', 1, 'WarehouseDeliveryOrderList', 3),
+('Dropshipping', 1, 'WarehouseDeliveryOrderList', 4), ('ReenvioDrop', 1, 'WarehouseDeliveryOrderList', 5), ('DropBrilanex-CrearOC', 1, 'WarehouseDeliveryOrderList', 6),
+('DropBrilanex-Reenvio', 1, 'WarehouseDeliveryOrderList', 7), ('-------', 1, 'WarehouseDeliveryOrderList', 8), ('Garantia', 1, 'WarehouseDeliveryOrderList', 9),
+('DescargarGuia', 1, 'WarehouseDeliveryOrderList', 10), ('-------', 1, 'WarehouseDeliveryOrderList', 11), ('CrearOC', 1, 'WarehouseDeliveryOrderList', 12),
+('-------', 1, 'WarehouseDeliveryOrderList', 13), ('Cancelar', 1, 'WarehouseDeliveryOrderList', 14), ('Entregado', 1, 'WarehouseDeliveryOrderList', 15),
+('Enviado', 1, 'WarehouseDeliveryOrderList', 16), ('ActualizaEstatusMkp', 1, 'WarehouseDeliveryOrderList', 17), ('-------', 1, 'WarehouseDeliveryOrderList', 18),
+('Asignar ==> ALMEX', 1, 'WarehouseDeliveryOrderList', 19), ('Asignar ==> VALLEJO', 1, 'WarehouseDeliveryOrderList', 20), ('Asignar ==> SEVILLA', 1, 'WarehouseDeliveryOrderList', 21);
 
 INSERT INTO m_configuration (name, value) VALUES
 ('ENDPOINT_99MINUTOS', 'http://127.0.0.1:5080/99minutos/'), ('ENDPOINT_99MINUTOS_APIKEY', 'local-99minutos-key'),
@@ -46,7 +49,8 @@ INSERT INTO m_configuration (name, value) VALUES
 ('PRINT_RANGE_FEDEX', 'x-x'), ('PRINT_RANGE_ESTAFETA', 'x-x'), ('PRINT_RANGE_PAQUETE_EXPRESS', 'x-x'), ('PRINT_RANGE_MELI', 'x-x'), ('PRINT_RANGE_IENVIOS', 'x-x'),
 ('version1.0.0.0', 'Versión 1.0.0.0');
 
-INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
+INSERT INTO sale_order_status (sale_order_status_id, status_name) VALUES (1, 'Nuevo'), (2, 'Empacado'), (3, 'Cancelado'), (6, 'Asignado'), (7, 'En ruta'), (11, 'Embarcado'), (12, 'Entregado');
+INSERT INTO warranty_type (warranty_type_id, warranty_name) VALUES (1, 'Cambio'), (2, 'Reparacion'), (3, 'Devolucion');
 INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES (1, 'Venta canal'), (2, 'Venta directa');
 INSERT INTO purchase_order_status (purchase_order_status_id, status_name) VALUES (1, 'Nueva'), (4, 'Cancelada');
 INSERT INTO move_type (move_type_id, move_type_name) VALUES (1, 'Compra'), (3, 'Venta'), (4, 'Ajuste');

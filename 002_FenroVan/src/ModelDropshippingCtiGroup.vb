@@ -195,7 +195,7 @@ Module ModelDropshippingCtiGroup
             Dim ms As IO.MemoryStream = New IO.MemoryStream()
             serialize.WriteObject(ms, order_request)
             XMLData = System.Text.Encoding.UTF8.GetString(ms.ToArray, 0, ms.Length)
-            url = "https://cargowise.ctigroup.com.mx:44443/CTIService.svc/Order"
+            url = System.Configuration.ConfigurationManager.AppSettings("CtiCargowiseHost") & "/CTIService.svc/Order"
 
             Dim bytes As Byte() = System.Text.Encoding.UTF8.GetBytes(XMLData)
 

@@ -32,7 +32,8 @@ Partial Public Class WarehouseDeliveryOrderList
 
     ''' <summary>
     ''' Writes the ticked rows, visible columns only, to C:\MerchantExportCBT\salidas_MDmin.txt
-    ''' (";" separated, null cells as NA) and opens the folder.
+    ''' (";" separated, null cells as NA). The folder is not opened: Process.Start of a folder
+    ''' fails under this Mono (see README).
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim fecha As Date = DateTime.Now
@@ -68,7 +69,6 @@ Partial Public Class WarehouseDeliveryOrderList
         Next
         objWriter.Close()
         MsgBox("Se exporto correctamente")
-        Process.Start(sPath)
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
@@ -194,11 +194,16 @@ Partial Public Class WarehouseDeliveryOrderList
                     _enviaAlmacen(row, dropshipping_warehouse_id, True)
                 Next
             Case "ReenvioDrop"
+                ' The location Dropshipping stored on the order (the grid's location_id is where
+                ' its stock was taken from).
                 For Each row In filas
-                    If IsDBNull(row.Cells("location_id").Value) Then
+                    Dim cmd As New MySqlCommand("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @sale_order_id")
+                    cmd.Parameters.AddWithValue("@sale_order_id", row.Cells("sale_order_id").Value)
+                    Dim location = _execScalar(cmd)
+                    If IsNothing(location) OrElse IsDBNull(location) OrElse CInt(location) = 0 Then
                         _log(row.Cells("sale_order_id").Value, "ERROR", "El pedido no tiene almacen de dropshipping")
                     Else
-                        _enviaAlmacen(row, CInt(row.Cells("location_id").Value), False)
+                        _enviaAlmacen(row, CInt(location), False)
                     End If
                 Next
             Case "Asignar ==> ALMEX", "Asignar ==> VALLEJO", "Asignar ==> SEVILLA"
@@ -366,7 +371,8 @@ Partial Public Class WarehouseDeliveryOrderList
 
     ''' <summary>
     ''' The labels of the ticked orders into C:\MerchantExportCBT\guias, as Salidas por Almacen
-    ''' downloads them; False when a multi-label could not be merged (the run stops there).
+    ''' downloads them (without its pause per order, and the log lists the files instead of opening
+    ''' the folder); False when a multi-label could not be merged (the run stops there).
     ''' </summary>
     Private Function _descargarGuia(filas As List(Of DataGridViewRow)) As Boolean
         Dim carpeta As String = "C:\MerchantExportCBT\guias"
@@ -415,10 +421,9 @@ Partial Public Class WarehouseDeliveryOrderList
                 _log(id, "ERROR", "El pedido no tiene guia o ya fue archivada")
             Else
                 File.WriteAllBytes(carpeta & "\" & id & ".pdf", Convert.FromBase64String(resultado))
-                _log(id, "OK", "Guia descargada")
+                _log(id, "OK", "Guia descargada en " & carpeta & "\" & id & ".pdf")
             End If
         Next
-        Process.Start(carpeta)
         Return True
     End Function
 
