@@ -122,6 +122,7 @@ Module ModelDropshippingBrilanex
 
             ' Read the content.
             responseData = sr.ReadToEnd()
+            httpResponse.Close()
 
             ' The exchange is stored before the XML is parsed, so it is kept even when parsing
             ' fails.

@@ -31,6 +31,7 @@ Module ModelDropshippingNaviplastic
             response = request.GetResponse
             myReader = New System.IO.StreamReader(response.GetResponseStream)
             strms = myReader.ReadToEnd()
+            response.Close()
             ModelMain._addRequestTrack(strParams, strms, "0", sale_order_id, "Naviplastic")
 
             strResult = strms

@@ -41,7 +41,7 @@ Public Class WarehouseDeliveryTests
         Dim product = Exec("INSERT INTO product (supplier_id, product_name, seller_sku, codebar, cost_tax_inc, cost_tax_exc, is_kit, active, date_add) VALUES (@p0, 'Taza de ceramica', @p1, @p2, 116, 100, 0, 1, NOW())",
                            SupplierId, If(sku, Unique("SKU")), Unique("75"))
         Dim id = Exec("INSERT INTO sale_order_header (customer_id, user_id, sale_order_type_id, sale_order_status_id, carrier_id, date_add, reference_order_number, tracking_number, shipping_recipient, mediation_status, count_items) " &
-                      "VALUES (@p0, @p1, 1, 1, 1, NOW(), @p2, @p3, 'Ana Lopez', '', 1)", customer_id, MDIParent1.UserID_lbl.Text, ref, If(tracking Is Nothing, DBNull.Value, tracking & ref))
+                      "VALUES (@p0, @p1, 1, 1, 1, NOW(), @p2, @p3, 'Ana Lopez', '', 1)", customer_id, Forms.MDIParent1.UserID_lbl.Text, ref, If(tracking Is Nothing, DBNull.Value, tracking & ref))
         Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, date_add) VALUES (@p0, @p1, 2, 1, NOW())", id, product)
         Exec("INSERT INTO sale_order_tracking_number (sale_order_id, tracking_number, tracking_base64, date_created, label_type) VALUES (@p0, @p1, @p2, NOW(), 1)",
              id, "GUIA" & ref, Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF-1.4 guia " & ref)))
@@ -81,7 +81,7 @@ Public Class WarehouseDeliveryTests
 
     'The rows of the log window: pedido|estatus|mensaje.
     Private Function Log() As List(Of String)
-        Return Forms.WarehouseDeliveryOrderListLog.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & "|" & r.Cells(1).Value & "|" & r.Cells(2).Value).ToList()
+        Return Forms.WarehouseDeliveryOrderListLog.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value) & "|" & CStr(r.Cells(1).Value) & "|" & CStr(r.Cells(2).Value)).ToList()
     End Function
 
     'Answers the modal dialog of type T once it is shown.
@@ -207,15 +207,15 @@ Public Class WarehouseDeliveryTests
     <InlineData("NAVIPLASTIC", "naviplastic", "Naviplastic")>
     Public Sub DropshippingSendsTheOrderToTheWarehouseOfTheChosenLocation(referencia As String, familia As String, fuente As String)
         Dim a = Pedido()
-        Dim ubicacion = Ubicacion("Almacen " & referencia, referencia)
+        Dim destino = Ubicacion("Almacen " & referencia, referencia)
         EnDialogo(Of DropshippingWarehouseList)(Sub(d)
-                                                    d.WarehouseIdCB.SelectedValue = ubicacion
+                                                    d.WarehouseIdCB.SelectedValue = destino
                                                     d.Button1.PerformClick()
                                                 End Sub)
         Aplica(Salidas(a), "Dropshipping")
 
         Dim o = Orden(a)
-        Assert.Equal(ubicacion, CInt(o("warehouse_id")))
+        Assert.Equal(destino, CInt(o("warehouse_id")))
         Assert.Equal(6, CInt(o("sale_order_status_id")))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = @p0 AND source = @p1", o("sale_order_id"), fuente)))
         Dim recibido = Recibidos(familia).Single(Function(r) CStr(r("order")) = CStr(o("sale_order_id")))
@@ -227,10 +227,10 @@ Public Class WarehouseDeliveryTests
     <Fact>
     Public Sub AWarehouseThatRefusesTheOrderLeavesItUnassigned()
         Dim a = Pedido(sku:="")
-        Dim ubicacion = Ubicacion("Almacen Naviplastic", "NAVIPLASTIC")
+        Dim destino = Ubicacion("Almacen Naviplastic", "NAVIPLASTIC")
         Dim sinGuia = Pedido(tracking:=Nothing)
         EnDialogo(Of DropshippingWarehouseList)(Sub(d)
-                                                    d.WarehouseIdCB.SelectedValue = ubicacion
+                                                    d.WarehouseIdCB.SelectedValue = destino
                                                     d.Button1.PerformClick()
                                                 End Sub)
         Aplica(Salidas(a), "Dropshipping")
@@ -250,8 +250,8 @@ Public Class WarehouseDeliveryTests
     <Fact>
     Public Sub ReenvioDropSendsAgainToTheOrdersWarehouse()
         Dim a = Pedido()
-        Dim ubicacion = Ubicacion("Almacen CTI", "CTI")
-        Exec("UPDATE sale_order_header SET warehouse_id = @p0 WHERE reference_order_number = @p1", ubicacion, a)
+        Dim destino = Ubicacion("Almacen CTI", "CTI")
+        Exec("UPDATE sale_order_header SET warehouse_id = @p0 WHERE reference_order_number = @p1", destino, a)
         Aplica(Salidas(a), "ReenvioDrop")
         Dim o = Orden(a)
         Assert.Equal(1, CInt(o("sale_order_status_id")))
