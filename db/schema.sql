@@ -1,7 +1,7 @@
 -- Tables and views the program uses (MariaDB, utf8mb4); the same file serves the main and the MX database:
 -- mysql DB < db/schema.sql. Flags are TINYINT, not TINYINT(1) (MySqlConnector would return Boolean).
 -- Added beyond the code's table list, for views and fixed ids: accounts_payable, paynote_header, location_type,
--- return_status, move_type. supplier.supplier_name is generated from `name` (SupplierForm inserts `name`).
+-- return_status, move_type.
 -- Names qualified with `merchantu`. in the code (run only in a database of that name): SaleOrderFormfrm order
 -- header query, WarehouseDeliveryOrderListByWarehouse.3 delivery list, ModelReturns UPDATE merchantu.return.
 SET NAMES utf8mb4;
@@ -16,7 +16,7 @@ CREATE TABLE credit_note (id INT AUTO_INCREMENT PRIMARY KEY, invoice_credit_note
 CREATE TABLE credit_note_type (credit_note_type_id INT AUTO_INCREMENT PRIMARY KEY, description VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE customer (customer_id INT AUTO_INCREMENT PRIMARY KEY, customer_name VARCHAR(150), customer_phone VARCHAR(50), customer_address1 VARCHAR(255), customer_address2 VARCHAR(255), customer_address3 VARCHAR(255), customer_taxid VARCHAR(20), grouptype TINYINT, enable TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE document_base64 (id INT AUTO_INCREMENT PRIMARY KEY, document_base64 LONGTEXT, ext_type TINYINT, document_type TINYINT, source_id INT) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE location (location_id INT AUTO_INCREMENT PRIMARY KEY, warehouse_id INT, location_name VARCHAR(100), location_type_id INT, is_scrap TINYINT NOT NULL DEFAULT 0, is_return TINYINT NOT NULL DEFAULT 0, pasillo VARCHAR(20), x VARCHAR(20), y VARCHAR(20), z VARCHAR(20), barcode VARCHAR(50), active TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE location (location_id INT AUTO_INCREMENT PRIMARY KEY, warehouse_id INT, location_name VARCHAR(100), location_type_id INT, is_scrap TINYINT NOT NULL DEFAULT 0, is_return TINYINT NOT NULL DEFAULT 0, pasillo VARCHAR(20) NOT NULL DEFAULT '', x VARCHAR(20) NOT NULL DEFAULT '', y VARCHAR(20) NOT NULL DEFAULT '', z VARCHAR(20) NOT NULL DEFAULT '', barcode VARCHAR(50), active TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE location_type (location_type_id INT AUTO_INCREMENT PRIMARY KEY, location_type_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE m_amazonitem (id INT AUTO_INCREMENT PRIMARY KEY, SKU_del_vendedor VARCHAR(100), `listing-id` VARCHAR(50), Titulo_del_producto VARCHAR(500), Precio DECIMAL(12,2), Sale_Price DECIMAL(12,2), ASIN_1 VARCHAR(20)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE m_claroshoporderitem (cs_id INT AUTO_INCREMENT PRIMARY KEY, claroshop_order_number VARCHAR(50), estatus VARCHAR(50), guia VARCHAR(100), estatus_guia VARCHAR(50)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -33,7 +33,7 @@ CREATE TABLE move_type (move_type_id INT AUTO_INCREMENT PRIMARY KEY, move_type_n
 CREATE TABLE operator (operador_id INT AUTO_INCREMENT PRIMARY KEY, fullname VARCHAR(150), active TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE payment_form (payment_form_id INT AUTO_INCREMENT PRIMARY KEY, payment_form_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE paynote_header (paynote_id INT AUTO_INCREMENT PRIMARY KEY, supplier_id INT, status_id INT, comments TEXT, user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE paynote_payment (id INT AUTO_INCREMENT PRIMARY KEY, paynote_id INT, advance_supplier_id INT, amount DECIMAL(12,2), user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+CREATE TABLE paynote_payment (id INT AUTO_INCREMENT PRIMARY KEY, paynote_id INT, advance_supplier_id INT, ap_id INT, invoice_nbr VARCHAR(50), bank_name VARCHAR(100), payment_form_id INT, reference VARCHAR(100), comments TEXT, amount DECIMAL(12,2), user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE paynote_status (status_id INT AUTO_INCREMENT PRIMARY KEY, status_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE pcg_request (id INT AUTO_INCREMENT PRIMARY KEY, request_str LONGTEXT, response_str LONGTEXT, purchase_order_id VARCHAR(100), sale_order_id VARCHAR(50), date_created DATETIME, source VARCHAR(50), user_id INT) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE picking_list (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, batch VARCHAR(50), warehouse_id INT, user_id INT, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -75,7 +75,7 @@ CREATE TABLE sale_order_header (sale_order_id INT AUTO_INCREMENT PRIMARY KEY, cu
   shipping_recipient VARCHAR(255), shipping_address1 VARCHAR(255), shipping_address2 VARCHAR(255), shipping_city VARCHAR(100), shipping_state VARCHAR(100), shippinig_statecode VARCHAR(10), shipping_zipcode VARCHAR(10),
   shipping_neighborhood VARCHAR(150), shipping_municipality VARCHAR(150), shipping_phone VARCHAR(50), shipping_cost DECIMAL(12,2), comments TEXT, linio_order_number VARCHAR(100), ml_order_number VARCHAR(100),
   reference_order_number VARCHAR(100), shipment_provider VARCHAR(100), shipping_status VARCHAR(50), shipping_substatus VARCHAR(50), carrier_shipping_status VARCHAR(255), carrier_date_tracking DATETIME,
-  tracking_number VARCHAR(100), count_items INT, multiguia_flag TINYINT NOT NULL DEFAULT 0, multiguia_warranty_flag TINYINT NOT NULL DEFAULT 0, mediation_status VARCHAR(50), location_id_kit VARCHAR(255),
+  tracking_number VARCHAR(100), count_items INT, multiguia_flag TINYINT NOT NULL DEFAULT 0, multiguia_warranty_flag TINYINT NOT NULL DEFAULT 0, mediation_status VARCHAR(50) DEFAULT '', location_id_kit VARCHAR(255),
   warehouse_id INT, pack_id VARCHAR(50), shipping_id_number VARCHAR(50), total_price_tax_inc DECIMAL(12,2), total_cost_tax_inc DECIMAL(12,2), KEY (reference_order_number), KEY (shipping_id_number)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE sale_order_payment_list (payment_id INT AUTO_INCREMENT PRIMARY KEY, payment_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE sale_order_statement (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, balance DECIMAL(12,2), charges DECIMAL(12,2), comission DECIMAL(12,2), shipping_charge DECIMAL(12,2), others DECIMAL(12,2)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -87,7 +87,7 @@ CREATE TABLE sale_order_warranty (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_
 CREATE TABLE shipping_label_info (id INT AUTO_INCREMENT PRIMARY KEY, sale_order_id INT, tracking_number VARCHAR(100), carrier_name VARCHAR(100), service_type VARCHAR(100), shipment_cost DECIMAL(12,2), shipment_type TINYINT, user_id INT, date_created DATETIME, KEY (sale_order_id), KEY (tracking_number)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE stock_move (id INT AUTO_INCREMENT PRIMARY KEY, product_id INT, quantity INT, move_type_id INT, source VARCHAR(50), comments VARCHAR(255), source_location_id INT, destination_location_id INT, user_id INT, date_created DATETIME, KEY (product_id)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE stock_update_csv (id INT AUTO_INCREMENT PRIMARY KEY, batch_name VARCHAR(50), file_name VARCHAR(255), location_id INT, product_id INT, quantity INT, user_id INT, date_creation DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE supplier (supplier_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_id INT, name VARCHAR(150), supplier_name VARCHAR(150) AS (name) VIRTUAL, fiscalname VARCHAR(255), supplier_address1 VARCHAR(255), supplier_address2 VARCHAR(255), supplier_address3 VARCHAR(255),
+CREATE TABLE supplier (supplier_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_id INT, supplier_name VARCHAR(150), fiscalname VARCHAR(255), supplier_address1 VARCHAR(255), supplier_address2 VARCHAR(255), supplier_address3 VARCHAR(255),
   supplier_zipcode VARCHAR(10), supplier_phone VARCHAR(50), contact_name VARCHAR(150), contact_phone VARCHAR(50), contact_email VARCHAR(150), active TINYINT NOT NULL DEFAULT 1, date_created DATETIME) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE supplier_type (supplier_type_id INT AUTO_INCREMENT PRIMARY KEY, supplier_type_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE user (user_id INT AUTO_INCREMENT PRIMARY KEY, email VARCHAR(150), pass CHAR(32), alpha TINYINT NOT NULL DEFAULT 0, user_name VARCHAR(100), user_fullname VARCHAR(150), printer1 VARCHAR(150), warehouse_id INT NOT NULL DEFAULT 0,
@@ -96,7 +96,7 @@ CREATE TABLE user (user_id INT AUTO_INCREMENT PRIMARY KEY, email VARCHAR(150), p
   warehouse_transferencias TINYINT NOT NULL DEFAULT 0, warehouse_empaque TINYINT NOT NULL DEFAULT 0, warehouse_empaquebeta TINYINT NOT NULL DEFAULT 0, warehouse_picking TINYINT NOT NULL DEFAULT 0, warehouse_inventario TINYINT NOT NULL DEFAULT 0,
   warehouse_returns TINYINT NOT NULL DEFAULT 0, warehouse_config TINYINT NOT NULL DEFAULT 0, menu_accounting TINYINT NOT NULL DEFAULT 0, menu_cs TINYINT NOT NULL DEFAULT 0, cs_returns TINYINT NOT NULL DEFAULT 0, menu_config TINYINT NOT NULL DEFAULT 0,
   menu_product TINYINT NOT NULL DEFAULT 0, bitacora_ventas TINYINT NOT NULL DEFAULT 0, bitacora_compras TINYINT NOT NULL DEFAULT 0, bitacora_cti TINYINT NOT NULL DEFAULT 0) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
-CREATE TABLE warehouse (warehouse_id INT AUTO_INCREMENT PRIMARY KEY, warehouse_name VARCHAR(150), reference VARCHAR(100), address_1 VARCHAR(255), address_2 VARCHAR(255), active TINYINT NOT NULL DEFAULT 1, warehouse_type_id INT,
+CREATE TABLE warehouse (warehouse_id INT AUTO_INCREMENT PRIMARY KEY, warehouse_name VARCHAR(150), reference VARCHAR(100), address_1 VARCHAR(255), address_2 VARCHAR(255), active TINYINT NOT NULL DEFAULT 1, warehouse_type_id INT DEFAULT 1,
   company VARCHAR(150), contact_name VARCHAR(150), contact_phone VARCHAR(50), contact_email VARCHAR(150), country VARCHAR(50), city VARCHAR(100), state VARCHAR(100), statecode VARCHAR(10), zipcode VARCHAR(10), comments_reference VARCHAR(255)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE warehouse_type (warehouse_type_id INT AUTO_INCREMENT PRIMARY KEY, warehouse_type_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 CREATE TABLE warranty_type (warranty_type_id INT AUTO_INCREMENT PRIMARY KEY, warranty_name VARCHAR(100)) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -98,7 +98,7 @@ Public Class WarehouseDeliveryTests
     End Sub
 
     Private Shared Function Recibidos(familia As String) As JArray
-        Dim host = ConfigurationManager.AppSettings("CtiCargowiseHost").Replace("/cargowise", "")
+        Dim host = ConfigurationManager.AppSettings("CtiCargowiseHost")
         Using wc As New WebClient
             Return JArray.Parse(wc.DownloadString(host & "/warehouses3pl/" & familia & "/received"))
         End Using

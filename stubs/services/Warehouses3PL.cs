@@ -75,7 +75,7 @@ public static class Warehouses3PL
                 "</InsertarPedidosResult></InsertarPedidosResponse>");
         });
 
-        app.MapPost("/cargowise/CTIService.svc/Order", (JsonObject body) =>
+        app.MapPost("/CTIService.svc/Order", (JsonObject body) =>
         {
             var lines = (body["items"] as JsonArray ?? new JsonArray())
                 .Select(i => new Line((string)i?["SKU"], (int?)i?["Cantidad"] ?? 0)).ToList();
