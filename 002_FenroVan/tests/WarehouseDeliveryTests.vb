@@ -22,7 +22,7 @@ Public Class WarehouseDeliveryTests
         Dim email = Unique("u") & "@example.com"
         Exec("INSERT INTO user (email, pass, user_name, user_fullname, menu_warehouse, warehouse_salidas) VALUES (@p0, MD5('x'), @p1, 'Usuario Salidas', 1, 1)", email, Unique("alm"))
         ModelUser._login(email, "x")
-        SupplierId = Exec("INSERT INTO supplier (name, active) VALUES (@p0, 1)", Unique("Proveedor "))
+        SupplierId = Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("Proveedor "))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
