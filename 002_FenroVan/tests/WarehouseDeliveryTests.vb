@@ -353,5 +353,15 @@ Public Class WarehouseDeliveryTests
         bit.DataGridView1.CurrentCell = bit.DataGridView1.Rows(0).Cells(2)
         GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bit.DataGridView1, {New DataGridViewCellEventArgs(2, 0)})
         Assert.Equal(CStr(Orden(a)("sale_order_id")), visto)
+
+        'The purchase order column opens the dashboard page only for an order with a purchase order
+        '(this Mono can't start the browser: the attempt ends in Win32Exception).
+        Dim doble = GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        doble.Invoke(bit.DataGridView1, {New DataGridViewCellEventArgs(11, 0)})
+        Aplica(Salidas(a), "CrearOC")
+        bit.Button3.PerformClick()
+        bit.DataGridView1.CurrentCell = bit.DataGridView1.Rows(0).Cells(11)
+        Dim e = Assert.Throws(Of TargetInvocationException)(Sub() doble.Invoke(bit.DataGridView1, {New DataGridViewCellEventArgs(11, 0)}))
+        Assert.IsType(Of Win32Exception)(e.InnerException)
     End Sub
 End Class
