@@ -406,6 +406,24 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
+    Public Sub J77_AssignsAKitOrderTakingEachComponentFromItsRack()
+        Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference) VALUES (@p0, @p0)", Unique("W"))
+        Exec("INSERT IGNORE INTO location (location_id, warehouse_id, location_name) VALUES (1, @p0, 'Salida')", wh)   ' where assigned stock goes
+        Dim rack = Exec("INSERT INTO location (warehouse_id, location_name, barcode) VALUES (@p0, 'R-1', @p1)", wh, Unique("B"))
+        Dim kit = Exec("INSERT INTO product (product_name, seller_sku, is_kit, active) VALUES ('Juego de jarras', @p0, 1, 1)", Unique("KIT-"))
+        Exec("INSERT INTO product_kit (product_id, kit_product_id, quantity) VALUES (@p0, @p1, 2)", kit, ProductId)
+        Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 10)", ProductId, rack)
+        Dim id = Pedido(27, "Fedex", status:=1)
+        TestSupport.Reset()
+        Dim detail = Scalar("SELECT sale_order_detail_id FROM sale_order_detail WHERE sale_order_id = @p0", id)
+        ModelWarehouse._asignarKit_2(id, detail, 27, "Fedex", "REF", "Proveedor", Now, "0", "0", kit, Sku, "Juego de jarras", 3, "Rosa", ModelWarehouse._getKitItems(kit), wh)
+        Assert.Equal(6, LineStatus(id))
+        Assert.Equal(4, CInt(Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = @p1", ProductId, rack)))
+        Assert.Equal(6, CInt(Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND source_location_id = @p1 AND destination_location_id = 1", ProductId, rack)))
+        Assert.Equal(rack, CLng(Scalar("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @p0", id)))
+    End Sub
+
+    <Fact>
     Public Sub J78_MakesAndDownloadsOrderBarcodes()
         Dim code = "0" & Now.ToString("HHmmssfff")
         ModelWarehouse._generateBarCode(code)
