@@ -26,5 +26,4 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 mkdir -p "run/C:\\MerchantExportCBT"
-PATH="$ROOT/scripts/host:$PATH"
 cd run && PRINT_SPOOL="$ROOT/run/spool" mono "$ROOT/002_FenroVan/src/bin/Debug/net48/FenroVan.exe"
