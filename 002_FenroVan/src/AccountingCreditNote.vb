@@ -64,7 +64,7 @@ Public Class AccountingCreditNote
                 .DataSource = myDS21.Tables(0)
                 .DisplayMember = "supplier_name"
                 .ValueMember = "supplier_id"
-                .SelectedIndex = 69
+                .SelectedValue = myDS.Tables(0).Rows(0).Item("supplier_id")
             End With
 
             myCmd.CommandText = "SELECT 0 as 'credit_note_type_id', '--Elija un opcion--' as 'description' UNION SELECT credit_note_type_id, description FROM credit_note_type"
@@ -74,7 +74,7 @@ Public Class AccountingCreditNote
                 .DataSource = myDS2.Tables(0)
                 .DisplayMember = "description"
                 .ValueMember = "credit_note_type_id"
-                .SelectedIndex = 2
+                .SelectedValue = myDS.Tables(0).Rows(0).Item("credit_note_type_id")
             End With
         End If
     End Sub

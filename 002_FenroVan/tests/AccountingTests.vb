@@ -176,13 +176,12 @@ Public Class AccountingTests
         Return folio
     End Function
 
+    ' The supplier and type the completion dialog showed.
+    Private Shown As String
+
     ' Completes the note with a PDF and an XML (Serie "NC", Folio xmlFolio) through a double-click on its row
     ' in the menu's "Cuentas por Pagar" list, which opens it with Label4 "1" and its folio.
     Private Function CompleteCreditNote(folio As String, xmlFolio As String) As Integer
-        ' Load of an existing note selects supplier index 69.
-        While CInt(Scalar("SELECT COUNT(*) FROM supplier")) < 70
-            Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", Unique("Proveedor "))
-        End While
         Dim dir = Path.Combine(Path.GetTempPath(), Unique("nc"))
         Directory.CreateDirectory(dir)
         File.WriteAllText(Path.Combine(dir, "nota.pdf"), "%PDF-1.4" & vbLf & "%" & folio & vbLf & "%%EOF")
@@ -191,6 +190,7 @@ Public Class AccountingTests
         Main.FacturasProveedorToolStripMenuItem.PerformClick()
         Dim list = Forms.AccountingInvoiceList
         WhenShown(Of AccountingCreditNote)(Sub(f)
+                                                Shown = f.SupplierIdCBX.Text & " / " & f.TypeRelCBX.Text
                                                 f.InvoicePDFPathTXT.Text = Path.Combine(dir, "nota.pdf")
                                                 f.InvoiceXMLPathTXT.Text = Path.Combine(dir, "nota.xml")
                                                 f.SaveCreditNoteBTN.PerformClick()
@@ -215,6 +215,7 @@ Public Class AccountingTests
         Assert.Equal(SupplierId, CInt(note.Rows(0)("supplier_id")))
 
         Dim id = CompleteCreditNote(folio, folio.Substring(2))
+        Assert.Equal(SupplierName & " / Descuento", Shown)
         Assert.Contains("Nota de credito modificada", TestSupport.Messages)
         Assert.Equal(2, CInt(Scalar("SELECT status_credit_note FROM credit_note WHERE id = @p0", id)))
         Dim grid = Forms.AccountingInvoiceList.DataGridView1
