@@ -200,7 +200,7 @@ Partial Public Class WarehouseDeliveryOrderList
                     Dim cmd As New MySqlCommand("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @sale_order_id")
                     cmd.Parameters.AddWithValue("@sale_order_id", row.Cells("sale_order_id").Value)
                     Dim location = _execScalar(cmd)
-                    If IsNothing(location) OrElse IsDBNull(location) OrElse CInt(location) = 0 Then
+                    If Val(location) = 0 Then
                         _log(row.Cells("sale_order_id").Value, "ERROR", "El pedido no tiene almacen de dropshipping")
                     Else
                         _enviaAlmacen(row, CInt(location), False)
@@ -211,7 +211,7 @@ Partial Public Class WarehouseDeliveryOrderList
                 Dim cmd As New MySqlCommand("SELECT location_id FROM mu_v_locationinfo WHERE location_type_id IN (1,3) AND (warehouse_name = @almacen OR reference = @almacen) ORDER BY location_id LIMIT 1")
                 cmd.Parameters.AddWithValue("@almacen", almacen)
                 Dim location = _execScalar(cmd)
-                If IsNothing(location) OrElse IsDBNull(location) Then
+                If Val(location) = 0 Then
                     MsgBox("No existe una ubicacion del almacen " & almacen, vbCritical, "Error")
                     Exit Sub
                 End If
@@ -231,7 +231,7 @@ Partial Public Class WarehouseDeliveryOrderList
                     Dim cmd As New MySqlCommand("SELECT flag FROM sale_order_detail WHERE sale_order_detail_id = @sale_order_detail_id")
                     cmd.Parameters.AddWithValue("@sale_order_detail_id", row.Cells("sale_order_detail_id").Value)
                     Dim oc = _execScalar(cmd)
-                    If IsNothing(oc) OrElse IsDBNull(oc) Then
+                    If Val(oc) = 0 Then
                         _log(row.Cells("sale_order_id").Value, "ERROR", "El pedido no tiene OC")
                     Else
                         _enviaBrilanex(row, oc)

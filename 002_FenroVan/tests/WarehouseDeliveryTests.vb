@@ -259,6 +259,23 @@ Public Class WarehouseDeliveryTests
         Assert.Contains(o("sale_order_id") & "|OK|Enviado a CTI/ALMACEN CTI", Log())
     End Sub
 
+    'What the action needs is missing: no location of SEVILLA, no dropshipping warehouse on the order, no purchase order on the line.
+    <Fact>
+    Public Sub AplicarWithoutLocationWarehouseOrPurchaseOrderChangesAndSendsNothing()
+        Dim a = Pedido()
+        Dim id = Orden(a)("sale_order_id")
+        Aplica(Salidas(a), "Asignar ==> SEVILLA")
+        Assert.Contains("No existe una ubicacion del almacen SEVILLA", TestSupport.Messages)
+        Aplica(Salidas(a), "ReenvioDrop")
+        Assert.Contains(id & "|ERROR|El pedido no tiene almacen de dropshipping", Log())
+        Aplica(Salidas(a), "DropBrilanex-Reenvio")
+        Assert.Contains(id & "|ERROR|El pedido no tiene OC", Log())
+        Dim o = Orden(a)
+        Assert.Equal(1, CInt(o("sale_order_status_id")))
+        Assert.True(IsDBNull(o("warehouse_id")))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = @p0", id)))
+    End Sub
+
     <Fact>
     Public Sub AsignarVallejoServesTheOrderFromVallejo()
         Dim a = Pedido()
