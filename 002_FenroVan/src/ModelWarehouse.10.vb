@@ -48,7 +48,8 @@ Partial Module ModelWarehouse
     ''' Records a stock move (batch as its source, reason as its comments) and applies it to
     ''' product_location. With the same source and target location it is an adjustment: that
     ''' location's stock becomes quantity. Otherwise quantity leaves the source and enters the
-    ''' target. The six cost arguments are not stored.
+    ''' target; a source location 0 (a purchase reception) takes from no location. The six cost
+    ''' arguments are not stored.
     ''' </summary>
     Public Sub _ProductStockUpdate(product_id As Integer, quantity As Integer, stock_move_type_id As Integer, batch As String, reason As String, source_location_id As Integer, target_location_id As Integer,
                                    cost1 As String, cost2 As String, cost3 As String, cost4 As String, cost5 As String, cost6 As String)
@@ -62,7 +63,7 @@ Partial Module ModelWarehouse
         If source_location_id = target_location_id Then
             cmd.CommandText &= String.Format(upsert, "@quantity", "@target_location_id", "@quantity")
         Else
-            cmd.CommandText &= String.Format(upsert, "quantity - @quantity", "@source_location_id", "-@quantity")
+            If source_location_id <> 0 Then cmd.CommandText &= String.Format(upsert, "quantity - @quantity", "@source_location_id", "-@quantity")
             cmd.CommandText &= String.Format(upsert, "quantity + @quantity", "@target_location_id", "@quantity")
         End If
         cmd.CommandText &= "COMMIT;"

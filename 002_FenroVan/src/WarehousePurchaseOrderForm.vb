@@ -54,7 +54,8 @@ Public Class WarehousePurchaseOrderForm
         End If
     End Sub
 
-    ''' <summary>Records the reception of the selected line (status 2, Recibida) with its invoice.</summary>
+    ''' <summary>Records the reception of the selected line (status 2, Recibida) with its invoice, and adds the received
+    ''' pieces to the stock of the chosen location as a purchase move (type 1) of the order.</summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         If location_id <= 0 Then
@@ -67,6 +68,8 @@ Public Class WarehousePurchaseOrderForm
         End If
         _updReceptionPurchaseOrderRowStatus(PurchaseOrderIdTXT.Text, DataGridView1.CurrentRow.Cells("purchase_order_detail_id").Value, 2,
                                             CInt(QuantityRecTXT.Text), InvoiceNbrTXT.Text, CDec(InvoiceAmountTXT.Text))
+        _ProductStockUpdate(DataGridView1.CurrentRow.Cells("product_id").Value, CInt(QuantityRecTXT.Text), 1, PurchaseOrderIdTXT.Text, "Recepcion OC", 0, location_id,
+                            "0.00", "0.00", "0.00", "0.00", "0.00", "0.00")
         LoadDataGridViewPurchaseOrderDetail()
     End Sub
 

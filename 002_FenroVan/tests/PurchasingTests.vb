@@ -246,10 +246,13 @@ Public Class PurchasingTests
         Dim po = NewPurchaseOrder(detail)
         Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference, active, warehouse_type_id) VALUES (@p0, @p0, 1, 1)", Unique("WH"))
         Dim loc = Exec("INSERT INTO location (warehouse_id, location_name, location_type_id, active) VALUES (@p0, 'REC-1', 1, 1)", wh)
+        Dim product = CInt(Scalar("SELECT product_id FROM purchase_order_detail WHERE purchase_order_detail_id = @p0", detail)), other = NewProduct()
+        Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 3)", product, loc)
+        Dim detail2 = Exec("INSERT INTO purchase_order_detail (purchase_order_id, product_id, quantity, purchase_order_status_id, date_add) VALUES (@p0, @p1, 2, 1, NOW())", po, other)
         Dim f = OpenReception(po)
         Assert.Equal(CStr(po), f.PurchaseOrderIdTXT.Text)
         SelectRow(f.DataGridView1, "purchase_order_detail_id", detail)
-        f.QuantityRecTXT.Text = "9"
+        f.QuantityRecTXT.Text = "8"
         f.InvoiceNbrTXT.Text = "F-100"
         f.InvoiceAmountTXT.Text = "1044"
         f.Button2.PerformClick() 'no location chosen yet
@@ -266,7 +269,21 @@ Public Class PurchasingTests
         SelectRow(f.DataGridView1, "purchase_order_detail_id", detail)
         f.Button2.PerformClick()
         Dim d = Table("SELECT quantity_rec, invoice_nbr, invoice_amount, purchase_order_status_id, reception_date IS NOT NULL FROM purchase_order_detail WHERE purchase_order_detail_id = @p0", detail).Rows(0)
-        Assert.Equal({"9", "F-100", "1044.00", "2", "1"}, d.ItemArray.Select(Function(v) CStr(v)))
+        Assert.Equal({"8", "F-100", "1044.00", "2", "1"}, d.ItemArray.Select(Function(v) CStr(v)))
+        SelectRow(f.DataGridView1, "purchase_order_detail_id", detail2)
+        f.QuantityRecTXT.Text = "2"
+        f.Button2.PerformClick()
+
+        'The received pieces are added to the location's stock, taken from no other location.
+        Assert.Equal(11, CInt(Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = @p1", product, loc)))
+        Assert.Equal(2, CInt(Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = @p1", other, loc)))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM product_location WHERE location_id = 0")))
+        'The Kardex of purchases lists the move with the order, its supplier and invoice.
+        Dim k As New WarehouseKardexStockMoves With {.kardex_product_id = product, .kardex_move_type_id = 1,
+            .kardex_fechaInicio = Date.Today.ToString("yyyy-MM-dd") & " 00:00:00", .kardex_fechaFinal = Date.Today.ToString("yyyy-MM-dd") & " 23:59:59"}
+        k.Show()
+        Dim move = k.DataGridView1.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({CStr(po), "F-100", "8"}, {"source", "reference_order_number", "quantity"}.Select(Function(c) CStr(move.Cells(c).Value)))
     End Sub
 
     <Fact>
