@@ -46,6 +46,7 @@ namespace PdfEdit.Pdf
     public class PdfPage
     {
         internal PSP.PdfPage Inner; PageSize size = PageSize.Undefined; PageOrientation orientation;
+        internal double OriginY;   // how far below the top edge the program's y = 0 lies
         internal PdfPage(PSP.PdfPage inner) { Inner = inner; }
         public PageOrientation Orientation { get => orientation; set { orientation = value; Apply(); } }
         public PageSize Size { get => size; set { size = value; Apply(); } }
@@ -61,9 +62,11 @@ namespace PdfEdit.Pdf
                 case PageSize.A7_105_x_148: w = 105 / 25.4 * 72; h = 148 / 25.4 * 72; break;
                 default: w = Inner.Width.Point; h = Inner.Height.Point; if (w > h) { var t = w; w = h; h = t; } break;
             }
+            // Landscape, as the program's drawings use it: the portrait sheet w x h, its origin (h - w) below the top edge.
             Inner.Orientation = PS.PageOrientation.Portrait;
-            Inner.Width = PSD.XUnit.FromPoint(orientation == PageOrientation.Landscape ? h : w);
-            Inner.Height = PSD.XUnit.FromPoint(orientation == PageOrientation.Landscape ? w : h);
+            Inner.Width = PSD.XUnit.FromPoint(w);
+            Inner.Height = PSD.XUnit.FromPoint(h);
+            OriginY = orientation == PageOrientation.Landscape ? h - w : 0;
         }
     }
 }
@@ -91,7 +94,13 @@ namespace PdfEdit.Drawing
     public sealed class XGraphics : IDisposable
     {
         PSD.XGraphics g;
-        public static XGraphics FromPdfPage(Pdf.PdfPage page) { LinuxFontResolver.Ensure(); return new XGraphics { g = PSD.XGraphics.FromPdfPage(page.Inner) }; }
+        public static XGraphics FromPdfPage(Pdf.PdfPage page)
+        {
+            LinuxFontResolver.Ensure();
+            var g = PSD.XGraphics.FromPdfPage(page.Inner);
+            if (page.OriginY != 0) g.TranslateTransform(0, page.OriginY);
+            return new XGraphics { g = g };
+        }
         public void DrawString(string s, XFont font, PSD.XBrush brush, System.Drawing.Point point) => g.DrawString(s ?? "", font.Inner, brush, new PSD.XPoint(point.X, point.Y));
         public void DrawLine(XPen pen, System.Drawing.Point pt1, System.Drawing.Point pt2) => g.DrawLine(pen.Inner, pt1.X, pt1.Y, pt2.X, pt2.Y);
         public void DrawImage(XImage image, System.Drawing.Point point) => g.DrawImage(image.Inner, point.X, point.Y);

@@ -300,10 +300,10 @@ Partial Module ModelWarehouse
 
 
         ' The SKU is drawn at size 50 so it can be read from a distance on the separator.
-        gfx.DrawString(seller_sku, font__1, Drawing.XBrushes.Black, New Point(140, -350))
+        gfx.DrawString(seller_sku, font__1, Drawing.XBrushes.Black, New Point(140, 350))
 
-        gfx.DrawString("(" & product_id & ")", font__, Drawing.XBrushes.Black, New Point(140, -360))
-        gfx.DrawString(cont, font, Drawing.XBrushes.Black, New Point(140, -370))
+        gfx.DrawString("(" & product_id & ")", font__, Drawing.XBrushes.Black, New Point(140, 360))
+        gfx.DrawString(cont, font, Drawing.XBrushes.Black, New Point(140, 370))
 
         gfx.DrawLine(blackPen, New System.Drawing.Point(5, 575), New System.Drawing.Point(600, 575))
         gfx.DrawString("Batch: " & batch, font, Drawing.XBrushes.Black, New Point(500, 585))

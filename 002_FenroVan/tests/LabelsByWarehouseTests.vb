@@ -85,8 +85,23 @@ Public Class LabelsByWarehouseTests
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
-    Private Shared Function PdfText(path As String) As String
-        Dim psi As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -dSAFER -sDEVICE=txtwrite -sOutputFile=- """ & IO.Path.GetFullPath(path) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+    'The text of the printed file drawn from a point outside its page (Ghostscript's text positions against the MediaBox), "|" between pieces.
+    Private Shared Function OffPage(archivo As String) As String
+        Dim pdf = Path.ChangeExtension(Directory.GetFiles(Spool(), "*.txt").Last(Function(p) File.ReadAllText(p).Contains("file=" & archivo & vbLf)), ".pdf")
+        Dim box = Text.RegularExpressions.Regex.Match(File.ReadAllText(pdf), "/MediaBox\s*\[\s*([-\d.]+)\s+([-\d.]+)\s+([-\d.]+)\s+([-\d.]+)").Groups
+        Dim n = Function(i As Integer) Double.Parse(box(i).Value, Globalization.CultureInfo.InvariantCulture)
+        Dim fuera As New List(Of String)
+        For Each span As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(PdfText(pdf, "-dTextFormat=1"), "<span bbox=""(-?\d+) (-?\d+) (-?\d+) (-?\d+)""[^>]*>(.*?)</span>", Text.RegularExpressions.RegexOptions.Singleline)
+            Dim b = Enumerable.Range(1, 4).Select(Function(i) CDbl(span.Groups(i).Value)).ToArray()
+            If b(0) < 0 OrElse b(1) < 0 OrElse b(0) > n(3) - n(1) OrElse b(1) > n(4) - n(2) Then
+                fuera.Add(String.Concat(Text.RegularExpressions.Regex.Matches(span.Groups(5).Value, " c=""([^""]*)""").Cast(Of Text.RegularExpressions.Match).Select(Function(c) c.Groups(1).Value)))
+            End If
+        Next
+        Return String.Join("|", fuera)
+    End Function
+
+    Private Shared Function PdfText(path As String, Optional format As String = "") As String
+        Dim psi As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -dSAFER -sDEVICE=txtwrite " & format & " -sOutputFile=- """ & IO.Path.GetFullPath(path) & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using p = Process.Start(psi)
             Dim text = p.StandardOutput.ReadToEnd()
             p.WaitForExit()
@@ -145,6 +160,7 @@ Public Class LabelsByWarehouseTests
         Dim batch = CStr(Scalar("SELECT batch FROM picking_list WHERE sale_order_id = @p0", ml))
         Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM picking_list WHERE batch = @p0", batch)))
         Assert.Contains(Sku, Job("C:\MerchantExportCBT\\picking_list_" & batch & "_0.pdf").Text)
+        Assert.Equal("", OffPage("C:\MerchantExportCBT\\picking_list_" & batch & "_0.pdf"))
         Assert.True(Forms.WarehouseDeliveryOrderListLog.Visible)
     End Sub
 
@@ -290,6 +306,7 @@ Public Class LabelsByWarehouseTests
         Next
         Assert.Contains("Linio - FedEx", Job("C:\MerchantExportCBT\guias\" & ln & ".pdf").Text)
         Assert.Contains("Walmart Pangea", Job("C:\MerchantExportCBT\guias\" & wm & ".pdf").Text)
+        Assert.Equal("", OffPage("C:\MerchantExportCBT\guias\" & wm & ".pdf"))
         Assert.Contains("Coppel", Job("C:\MerchantExportCBT\guias\" & cp & ".pdf").Text)
     End Sub
 
@@ -392,6 +409,7 @@ Public Class LabelsByWarehouseTests
         Assert.Contains("794000000123", Job("C:\MerchantExportGARTELIX\\_Fedex_" & batch & "_0.pdf").Text)
         ModelWarehouse._printSeparatorPickingList(ProductId, Sku, 3, batch)
         Assert.Contains(Sku, Job("C:\MerchantExportCBT\\separdor_" & ProductId & "_" & batch & ".pdf").Text)
+        Assert.Equal("", OffPage("C:\MerchantExportCBT\\separdor_" & ProductId & "_" & batch & ".pdf"))
     End Sub
 
     <Fact>

@@ -34,12 +34,14 @@ public static class Labels
     }
 
     // A 4 × 6 in label: carrier, tracking number, the lines given and the barcode of the code given.
-    static byte[] Label(string carrier, string tracking, string barcode, params string[] lines)
+    static byte[] Label(string carrier, string tracking, string barcode, params string[] lines) => Label(new Page(), carrier, tracking, barcode, lines);
+
+    // The same label on the page given.
+    static byte[] Label(Page page, string carrier, string tracking, string barcode, params string[] lines)
     {
-        var page = new Page();
-        page.Text(18, 400, 16, carrier);
-        page.Text(18, 380, 11, "Guia: " + tracking);
-        float y = 360;
+        page.Text(18, page.Height - 32, 16, carrier);
+        page.Text(18, page.Height - 52, 11, "Guia: " + tracking);
+        float y = page.Height - 72;
         foreach (var l in lines) { page.Text(18, y, 10, l); y -= 14; }
         page.Barcode(18, 60, 60, barcode);
         return Pdf(page);
@@ -142,12 +144,12 @@ public static class Labels
         app.MapGet("/linio/getlabel", (string shippment_id, string reference_order_number) => Linio(shippment_id, reference_order_number));
         app.MapGet("/labelservice/_dashboard/go/liniosync/getTrackingLabel.php", (string shippment_id, string reference_order_number) => Linio(shippment_id, reference_order_number));
 
-        // Walmart: label and shipping confirmation by order, Pangea label by tracking number.
+        // Walmart: label and shipping confirmation by order, Pangea label by tracking number; its labels are Letter pages.
         app.MapGet("/walmart/getlabel", (string order_id) =>
         {
             if (string.IsNullOrEmpty(order_id)) return Results.Json(new { error = "order_id requerido" }, statusCode: 400);
             string tracking = Issue("walmart", order_id, "79" + Digits("walmart" + order_id, 10), "Fedex");
-            return PdfFile(Label("Walmart - FedEx", tracking, tracking, "Orden: " + order_id));
+            return PdfFile(Label(new Page { Width = 612, Height = 792 }, "Walmart - FedEx", tracking, tracking, "Orden: " + order_id));
         });
         app.MapGet("/walmart/confirmshipping", (string order_id) =>
         {
@@ -161,7 +163,7 @@ public static class Labels
             if (string.IsNullOrEmpty(tracking_number) || tracking_number.Length < 6)
                 return Results.Json(new { error = "tracking_number invalido" }, statusCode: 404);
             Issue("walmart-pangea", tracking_number, tracking_number, "Fedex");
-            return PdfFile(Label("Walmart Pangea - FedEx", tracking_number, tracking_number));
+            return PdfFile(Label(new Page { Width = 612, Height = 792 }, "Walmart Pangea - FedEx", tracking_number, tracking_number));
         });
 
         // Mirakl (Liverpool, Coppel): documents uploaded for an order (OR74) and the zip of its
