@@ -46,7 +46,6 @@ namespace PdfEdit.Pdf
     public class PdfPage
     {
         internal PSP.PdfPage Inner; PageSize size = PageSize.Undefined; PageOrientation orientation;
-        internal double OriginY;   // how far below the top edge the program's y = 0 lies
         internal PdfPage(PSP.PdfPage inner) { Inner = inner; }
         public PageOrientation Orientation { get => orientation; set { orientation = value; Apply(); } }
         public PageSize Size { get => size; set { size = value; Apply(); } }
@@ -62,11 +61,10 @@ namespace PdfEdit.Pdf
                 case PageSize.A7_105_x_148: w = 105 / 25.4 * 72; h = 148 / 25.4 * 72; break;
                 default: w = Inner.Width.Point; h = Inner.Height.Point; if (w > h) { var t = w; w = h; h = t; } break;
             }
-            // Landscape, as the program's drawings use it: the portrait sheet w x h, its origin (h - w) below the top edge.
+            // Landscape too is the portrait sheet w x h: XGraphics.FromPdfPage moves its origin.
             Inner.Orientation = PS.PageOrientation.Portrait;
             Inner.Width = PSD.XUnit.FromPoint(w);
             Inner.Height = PSD.XUnit.FromPoint(h);
-            OriginY = orientation == PageOrientation.Landscape ? h - w : 0;
         }
     }
 }
@@ -98,7 +96,8 @@ namespace PdfEdit.Drawing
         {
             LinuxFontResolver.Ensure();
             var g = PSD.XGraphics.FromPdfPage(page.Inner);
-            if (page.OriginY != 0) g.TranslateTransform(0, page.OriginY);
+            // The program draws a landscape page with its origin (height - width) below the top edge.
+            if (page.Orientation == PageOrientation.Landscape) g.TranslateTransform(0, page.Height.Point - page.Width.Point);
             return new XGraphics { g = g };
         }
         public void DrawString(string s, XFont font, PSD.XBrush brush, System.Drawing.Point point) => g.DrawString(s ?? "", font.Inner, brush, new PSD.XPoint(point.X, point.Y));

@@ -73,11 +73,17 @@ Public Class LabelsByWarehouseTests
         Return PdfPrintingNet.PdfPrint.SpoolFolder
     End Function
 
+    'The settings file of the last print job of a file.
+    Private Shared Function JobSettings(archivo As String) As String
+        Dim settings = Directory.GetFiles(Spool(), "*.txt").LastOrDefault(Function(p) File.ReadAllText(p).Contains("file=" & archivo & vbLf))
+        Assert.False(settings Is Nothing, "no print job for " & archivo)
+        Return settings
+    End Function
+
     'The print job of a file: its settings and the text of the printed PDF (Ghostscript's text output).
     Private Shared Function Job(archivo As String) As (Settings As String, Text As String)
-        Dim settings = Directory.GetFiles(Spool(), "*.txt").Select(Function(p) (p, File.ReadAllText(p))).LastOrDefault(Function(t) t.Item2.Contains("file=" & archivo & vbLf))
-        Assert.False(settings.p Is Nothing, "no print job for " & archivo)
-        Return (settings.Item2, PdfText(Path.ChangeExtension(settings.p, ".pdf")))
+        Dim settings = JobSettings(archivo)
+        Return (File.ReadAllText(settings), PdfText(Path.ChangeExtension(settings, ".pdf")))
     End Function
 
     'Raises a control's event as the user's key or click does.
@@ -87,7 +93,7 @@ Public Class LabelsByWarehouseTests
 
     'The text of the printed file drawn from a point outside its page (Ghostscript's text positions against the MediaBox), "|" between pieces.
     Private Shared Function OffPage(archivo As String) As String
-        Dim pdf = Path.ChangeExtension(Directory.GetFiles(Spool(), "*.txt").Last(Function(p) File.ReadAllText(p).Contains("file=" & archivo & vbLf)), ".pdf")
+        Dim pdf = Path.ChangeExtension(JobSettings(archivo), ".pdf")
         Dim box = Text.RegularExpressions.Regex.Match(File.ReadAllText(pdf), "/MediaBox\s*\[\s*([-\d.]+)\s+([-\d.]+)\s+([-\d.]+)\s+([-\d.]+)").Groups
         Dim n = Function(i As Integer) Double.Parse(box(i).Value, Globalization.CultureInfo.InvariantCulture)
         Dim fuera As New List(Of String)

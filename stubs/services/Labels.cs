@@ -77,6 +77,7 @@ public static class Labels
     {
         public readonly StringBuilder Content = new();
         public int Width = 288, Height = 432;
+        public static Page Letter() => new() { Width = 612, Height = 792 };
         public void Text(float x, float y, float size, string text) =>
             Content.Append($"BT /F1 {size} Tf {x} {y} Td ({text.Replace("\\", "\\\\").Replace("(", "\\(").Replace(")", "\\)")}) Tj ET\n");
         // Code 128 bars of 1.5 pt a module.
@@ -149,7 +150,7 @@ public static class Labels
         {
             if (string.IsNullOrEmpty(order_id)) return Results.Json(new { error = "order_id requerido" }, statusCode: 400);
             string tracking = Issue("walmart", order_id, "79" + Digits("walmart" + order_id, 10), "Fedex");
-            return PdfFile(Label(new Page { Width = 612, Height = 792 }, "Walmart - FedEx", tracking, tracking, "Orden: " + order_id));
+            return PdfFile(Label(Page.Letter(), "Walmart - FedEx", tracking, tracking, "Orden: " + order_id));
         });
         app.MapGet("/walmart/confirmshipping", (string order_id) =>
         {
@@ -163,7 +164,7 @@ public static class Labels
             if (string.IsNullOrEmpty(tracking_number) || tracking_number.Length < 6)
                 return Results.Json(new { error = "tracking_number invalido" }, statusCode: 404);
             Issue("walmart-pangea", tracking_number, tracking_number, "Fedex");
-            return PdfFile(Label(new Page { Width = 612, Height = 792 }, "Walmart Pangea - FedEx", tracking_number, tracking_number));
+            return PdfFile(Label(Page.Letter(), "Walmart Pangea - FedEx", tracking_number, tracking_number));
         });
 
         // Mirakl (Liverpool, Coppel): documents uploaded for an order (OR74) and the zip of its
@@ -191,12 +192,12 @@ public static class Labels
                     if (Documents.TryGetValue(fam + ":" + id, out var docs)) { lock (docs) entries.AddRange(docs); continue; }
                     string tracking = Issue(fam, id, "7" + Digits(fam + id, 11), "Fedex");
                     // A letter sheet with the label in its upper right quarter.
-                    var label = new Page { Width = 612, Height = 792 };
+                    var label = Page.Letter();
                     label.Text(270, 740, 16, "FedEx - " + (fam == "liverpool" ? "Liverpool" : "Coppel"));
                     label.Text(270, 720, 11, "Guia: " + tracking);
                     label.Text(270, 706, 10, "Pedido: " + id);
                     label.Barcode(40, 420, 70, "9622" + Digits("fx" + id, 18) + tracking);
-                    var receipt = new Page { Width = 612, Height = 792 };
+                    var receipt = Page.Letter();
                     receipt.Text(40, 740, 14, "Comprobante de entrega");
                     receipt.Text(40, 720, 10, "Pedido: " + id + "  Guia: " + tracking);
                     entries.Add(("Guia_" + id + ".pdf", Pdf(label, receipt)));
