@@ -135,6 +135,7 @@ namespace MerchantBLLWPF.Modelos
                 MySqlDataAdapter da = new MySqlDataAdapter(consulta, cn);
                 da.SelectCommand.CommandTimeout = 0;
                 da.SelectCommand.CommandText = consulta;
+                da.SelectCommand.CommandType = tipo;
                 da.SelectCommand.Parameters.AddRange(parametros);
                 // Fill opens one table per result set. On error the DataSet may be empty or partly
                 // filled.
@@ -264,6 +265,7 @@ namespace MerchantBLLWPF.Modelos
                 MySqlDataAdapter da = new MySqlDataAdapter(consulta, cn);
                 da.SelectCommand.CommandTimeout = 0;
                 da.SelectCommand.CommandText = consulta;
+                da.SelectCommand.CommandType = tipo;
                 da.SelectCommand.Parameters.AddRange(parametros);
                 da.Fill(ds);
             }
