@@ -9,7 +9,7 @@ namespace MerchantBLLWPF.Modelos
     /// <summary>
     /// This class holds one connection, transaction and command per instance. Call Inicia or
     /// Inicia_MX before any query, then Termina or Cancela to finish. Without Inicia, cmd is null
-    /// and each query only logs an error.
+    /// and each query logs an error and throws.
     /// </summary>
     public class clsConexionTransaccion
     {
@@ -52,8 +52,8 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                // On failure it writes a log file and returns 0, so the caller cannot tell an
-                // error from "no rows". The name uses month, day, minute and second, so a log from
+                // On failure it writes a log file and then rethrows the exception to the caller.
+                // The name uses month, day, minute and second, so a log from
                 // the same second, or the same minute and second an hour later, overwrites an
                 // earlier one.
                 StreamWriter log_file = File.CreateText(Path.Combine(@"C:\MerchantExportCBT", @"errorlog_InsertUpdateData_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
@@ -64,6 +64,7 @@ namespace MerchantBLLWPF.Modelos
                 log_file.WriteLine("Query: " + consulta);
                 log_file.WriteLine("================================================");
                 log_file.Close();
+                throw;
             }
 
             return rowsAffected;
@@ -94,7 +95,7 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                // On failure this returns an empty table rather than throwing.
+                // On failure this writes a log file and then rethrows the exception.
                 StreamWriter log_file = File.CreateText(Path.Combine(@"C:\MerchantExportCBT", @"errorlog_GetDataTable_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString()  + ".txt"));
                 log_file.WriteLine("Title: " + ex.Source);
                 log_file.WriteLine("Message: " + ex.Message);
@@ -103,6 +104,7 @@ namespace MerchantBLLWPF.Modelos
                 log_file.WriteLine("Query: " + consulta);
                 log_file.WriteLine("================================================");
                 log_file.Close();
+                throw;
             }
 
             return dt;
@@ -171,6 +173,7 @@ namespace MerchantBLLWPF.Modelos
                 log_file.WriteLine("Query: " + consulta);
                 log_file.WriteLine("================================================");
                 log_file.Close();
+                throw;
             }
 
             return rowsAffected;
@@ -207,6 +210,7 @@ namespace MerchantBLLWPF.Modelos
                 log_file.WriteLine("Query: " + consulta);
                 log_file.WriteLine("================================================");
                 log_file.Close();
+                throw;
             }
 
             return dt;
