@@ -418,12 +418,11 @@ namespace MerchantBLLWPF.Modelos
                                 BarcodeReader reader = new BarcodeReader();
                                 Result[] Results = reader.DecodeMultiple(new System.Drawing.Bitmap(memStream));
 
-                                foreach (Result item in Results)
+                                foreach (Result item in Results ?? new Result[0])
                                 {
                                     // For carrier 5 only codes starting with "JJD" are taken.
                                     // Other carriers take 12 characters from offset 22 of any code
-                                    // shorter than 100 characters, and a code shorter than 34
-                                    // characters throws.
+                                    // of 34 to 99 characters; other codes are skipped.
                                     if (int.Parse(filaorden["carrier_id"].ToString()) == 5)
                                     {
                                         if (item.Text.StartsWith("JJD"))
@@ -434,7 +433,7 @@ namespace MerchantBLLWPF.Modelos
                                     }
                                     else
                                     {
-                                        if (item.Text.Length < 100)
+                                        if (item.Text.Length < 100 && item.Text.Length >= 34)
                                         {
                                             BuscaShippingLabelInfo(sale_order_id, item.Text.Substring(22, 12), user_id, int.Parse(filaorden["carrier_id"].ToString()));
                                             InsertaBase64(sale_order_id, item.Text.Substring(22, 12), archivos[i]);
@@ -469,7 +468,7 @@ namespace MerchantBLLWPF.Modelos
                                     origenBase64 = Convert.ToBase64String(File.ReadAllBytes(archivos[cont]));
 
                                 var encontro = false;
-                                foreach (Result item in Results)
+                                foreach (Result item in Results ?? new Result[0])
                                 {
                                     if (int.Parse(filaorden["carrier_id"].ToString()) == 5)
                                     {
@@ -485,7 +484,7 @@ namespace MerchantBLLWPF.Modelos
                                     }
                                     else
                                     {
-                                        if (item.Text.Length < 100)
+                                        if (item.Text.Length < 100 && item.Text.Length >= 34)
                                         {
                                             encontro = BuscaShippingLabelInfoXTrackingNumber(filaorden2["sale_order_id"].ToString(), item.Text.Substring(22, 12), user_id, int.Parse(filaorden["carrier_id"].ToString()));
                                             InsertaBase64(filaorden2["sale_order_id"].ToString(), item.Text.Substring(22, 12), archivos[cont]);
@@ -575,7 +574,7 @@ namespace MerchantBLLWPF.Modelos
 
                 document.Close();
 
-                return Convert.ToBase64String(memRes.GetBuffer());
+                return Convert.ToBase64String(memRes.ToArray());
             }
             catch (Exception)
             {

@@ -316,18 +316,28 @@ Public Class LabelsByWarehouseTests
         Assert.Contains("Coppel", Job("C:\MerchantExportCBT\guias\" & cp & ".pdf").Text)
     End Sub
 
-    'A label made by the test: a letter sheet with a FedEx barcode (tracking number at characters 22-33) and a receipt page.
-    Private Shared Function EtiquetaFedex(tracking As String) As String
+    'A label made by the test: a letter sheet with a FedEx barcode (tracking number at characters 22-33) and a receipt page;
+    'with a short code, an instructions page without a barcode and a page with that code come first.
+    Private Shared Function EtiquetaFedex(tracking As String, Optional codigoCorto As String = Nothing) As String
         Dim ms As New MemoryStream
         Dim doc As New iTextSharp.text.Document(iTextSharp.text.PageSize.Letter)
         Dim w = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, ms)
+        Dim barras = Sub(codigo As String)
+                         Dim modulos = New ZXing.OneD.Code128Writer().encode(codigo)
+                         For m = 0 To modulos.Length - 1
+                             If modulos(m) Then w.DirectContent.Rectangle(40 + m * 1.5F, 500, 1.5F, 70)
+                         Next
+                         w.DirectContent.Fill()
+                     End Sub
         doc.Open()
+        If codigoCorto IsNot Nothing Then
+            doc.Add(New iTextSharp.text.Paragraph("Instrucciones"))
+            doc.NewPage()
+            barras(codigoCorto)
+            doc.NewPage()
+        End If
         doc.Add(New iTextSharp.text.Paragraph("FedEx Ground - Liverpool"))
-        Dim modulos = New ZXing.OneD.Code128Writer().encode("9622001234567890123456" & tracking)
-        For m = 0 To modulos.Length - 1
-            If modulos(m) Then w.DirectContent.Rectangle(40 + m * 1.5F, 500, 1.5F, 70)
-        Next
-        w.DirectContent.Fill()
+        barras("9622001234567890123456" & tracking)
         doc.NewPage()
         doc.Add(New iTextSharp.text.Paragraph("Comprobante de entrega"))
         doc.Close()
@@ -347,6 +357,10 @@ Public Class LabelsByWarehouseTests
         Assert.Equal(tracking, CStr(Scalar("SELECT tracking_number FROM shipping_label_info WHERE sale_order_id = @p0 AND carrier_name = 'Fedex'", id)))
         Dim page = CStr(Scalar("SELECT tracking_base64 FROM sale_order_tracking_number WHERE sale_order_id = @p0 AND tracking_number = @p1", id, tracking))
         Assert.Contains("FedEx Ground", PdfText(Guardar(page)))
+        'Pages before the label, without a barcode or with a short one, are passed over.
+        Dim conInstrucciones = Pedido(100, "Fedex")
+        pdf.LeeCodigoBarrasDePDF(EtiquetaFedex(tracking, "PED" & conInstrucciones), conInstrucciones, UserId)
+        Assert.Equal(tracking, CStr(Scalar("SELECT tracking_number FROM shipping_label_info WHERE sale_order_id = @p0", conInstrucciones)))
         'Another customer's label is not read.
         Dim otro = Pedido(80, "Fedex")
         pdf.LeeCodigoBarrasDePDF(label, otro, UserId)
