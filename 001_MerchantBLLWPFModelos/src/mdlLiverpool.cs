@@ -362,6 +362,14 @@ namespace MerchantBLLWPF.Modelos
             return cm / 2.54f * 72f;
         }
 
+        private static void LeerCompleto(Stream stream, byte[] bytes)
+        {
+            int leido = 0;
+            int n;
+            while (leido < bytes.Length && (n = stream.Read(bytes, leido, bytes.Length - leido)) > 0)
+                leido += n;
+        }
+
         /// <summary>
         /// Downloads the "Guia" document zip for a Liverpool order. For DHL the first PDF in the
         /// zip is saved and returned unchanged; for other carriers every PDF is merged into one
@@ -395,9 +403,9 @@ namespace MerchantBLLWPF.Modelos
                         {
                             Stream stream = entry.Open();
                             byte[] bytes = new byte[entry.Length];
-                            // A single Read call is trusted to fill the buffer sized from
-                            // entry.Length; the number of bytes actually read is not checked.
-                            stream.Read(bytes, 0, bytes.Length);
+                            // The buffer sized from entry.Length is filled by repeated reads
+                            // until it is full or the entry ends.
+                            LeerCompleto(stream, bytes);
                             base64 = Convert.ToBase64String(bytes);
                             File.WriteAllBytes(@"C:\MerchantExportCBT\guias\" + sale_order_id + ".pdf", (bytes));
                             break;
@@ -412,7 +420,7 @@ namespace MerchantBLLWPF.Modelos
                         {
                             Stream stream = entry.Open();
                             byte[] bytes = new byte[entry.Length];
-                            stream.Read(bytes, 0, bytes.Length);
+                            LeerCompleto(stream, bytes);
                             base64 = Convert.ToBase64String(bytes);
                             lstLabels.Add(base64);
                         }
@@ -464,7 +472,7 @@ namespace MerchantBLLWPF.Modelos
                         {
                             Stream stream = entry.Open();
                             byte[] bytes = new byte[entry.Length];
-                            stream.Read(bytes, 0, bytes.Length);
+                            LeerCompleto(stream, bytes);
                             base64 = Convert.ToBase64String(bytes);
                             lstLabels.Add(base64);
 
@@ -491,7 +499,7 @@ namespace MerchantBLLWPF.Modelos
                         {
                             Stream stream = entry.Open();
                             byte[] bytes = new byte[entry.Length];
-                            stream.Read(bytes, 0, bytes.Length);
+                            LeerCompleto(stream, bytes);
                             base64 = Convert.ToBase64String(bytes);
                             lstLabels.Add(base64);
 
@@ -657,7 +665,7 @@ namespace MerchantBLLWPF.Modelos
                     {
                         Stream stream = entry.Open();
                         byte[] bytes = new byte[entry.Length];
-                        stream.Read(bytes, 0, bytes.Length);
+                        LeerCompleto(stream, bytes);
                         base64 = Convert.ToBase64String(bytes);
 
                         File.WriteAllBytes(@"C:\MerchantExportCBT\guias\" + sale_order_id + ".pdf", (bytes));
