@@ -1,4 +1,4 @@
-'Skeleton of a window the program opens; its job is written by the issue of its area.
+'The window of Compras > Lista de Ventas; nothing in the code says what it lists, so it is a plain window.
 Public Class PurchaseSaleOrderList
     Inherits Telerik.WinControls.UI.RadForm
 

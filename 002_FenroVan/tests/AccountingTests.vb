@@ -1,8 +1,8 @@
 Imports System.IO
 Imports FenroVan
 
-''' <summary>Contabilidad: supplier invoices (J37) and their payments (J38), advances (J39), credit notes (J40),
-''' pay notes (J41), each opened from the menu as the program does.</summary>
+''' <summary>Contabilidad: supplier invoices and their payments, advances, credit notes,
+''' pay notes, each opened from the menu as the program does.</summary>
 Public Class AccountingTests
     Implements IDisposable
 

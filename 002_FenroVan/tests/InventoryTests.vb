@@ -95,7 +95,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J60_InventoryOpensTheStockOfTheProductByLocation()
+    Public Sub InventoryOpensTheStockOfTheProductByLocation()
         TestSupport.Reset()
         Dim s = NewStock()
         Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 7), (@p0, @p2, 0)", s.ProductId, s.Loc1, s.Loc2)
@@ -117,7 +117,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J61_KardexShowsTheMovesOfTheProductBetweenTwoDates()
+    Public Sub KardexShowsTheMovesOfTheProductBetweenTwoDates()
         TestSupport.Reset()
         Dim s = NewStock()
         ModelWarehouse._ProductStockUpdate(s.ProductId, 5, 4, "K1", "Conteo", s.Loc1, s.Loc1, "0.00", "0.00", "0.00", "0.00", "0.00", "0.00")
@@ -145,7 +145,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J13_ManualAdjustmentFromTheProductFormSetsTheStockOfTheLocation()
+    Public Sub ManualAdjustmentFromTheProductFormSetsTheStockOfTheLocation()
         TestSupport.Reset()
         Dim s = NewStock()
         Dim reason = NewReason()
@@ -276,7 +276,7 @@ Public Class InventoryTests
     End Function
 
     <Fact>
-    Public Sub J19_MassUpdateFromExcelSetsStockAndLogsIt()
+    Public Sub MassUpdateFromExcelSetsStockAndLogsIt()
         TestSupport.Reset()
         Dim s = NewStock()
         Dim reason = NewReason()
@@ -323,7 +323,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J62_BinTransferMovesStockBetweenLocations()
+    Public Sub BinTransferMovesStockBetweenLocations()
         TestSupport.Reset()
         Dim s = NewStock()
         Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 10)", s.ProductId, s.Loc1)
@@ -351,7 +351,7 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
-    Public Sub J63_PickingPrintsTheSeparatorOfTheChosenProduct()
+    Public Sub PickingPrintsTheSeparatorOfTheChosenProduct()
         TestSupport.Reset()
         Dim s = NewStock()
         Dim batch = "PK" & s.ProductId

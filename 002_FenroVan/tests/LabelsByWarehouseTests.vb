@@ -3,9 +3,9 @@ Imports System.IO
 Imports System.Net
 Imports FenroVan
 
-''' <summary>Almacen > Salidas > Salidas x Almacen: Aplicar's actions on ticked orders (J70 labels and
-''' picking list, J71 label download, J58 carrier status, J72 Entregado/Embarcado), the list's links,
-''' export and Enter, and the label/model jobs with no caller (J73-J80).</summary>
+''' <summary>Almacen > Salidas > Salidas x Almacen: Aplicar's actions on ticked orders (labels and
+''' picking list, label download, carrier status, Entregado/Embarcado), the list's links,
+''' export and Enter, and the label/model jobs with no caller.</summary>
 Public Class LabelsByWarehouseTests
     Implements IDisposable
 
@@ -136,7 +136,7 @@ Public Class LabelsByWarehouseTests
     End Function
 
     <Fact>
-    Public Sub J70_PrintsTheLabelsOfTwoMarketplacesWithAPickingListAndLogsARefusedLabel()
+    Public Sub PrintsTheLabelsOfTwoMarketplacesWithAPickingListAndLogsARefusedLabel()
         Dim rechazado = Pedido(27, "MEL Distribution", shipping_id:="0")
         Dim ml = Pedido(27, "MEL Distribution", tracking:="MEL" & Unique(""), shipping_id:="4100" & Now.ToString("HHmmss"))
         Dim lp = Pedido(100, "Fedex", tracking:="LPG" & Unique(""), reference:=Unique("LP"))
@@ -171,7 +171,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J70_ReprintMakesNoPickingListAndAZebraSettingRoutesTheLabelToTheUsersPrinter()
+    Public Sub ReprintMakesNoPickingListAndAZebraSettingRoutesTheLabelToTheUsersPrinter()
         Exec("UPDATE m_configuration SET value = 'ZEBRA' WHERE name = 'LABEL_PRINT_CS_FEDEX'")
         Try
             Dim ref = Unique("CS")
@@ -194,7 +194,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J70_ALiverpoolZplLabelGoesRawToTheUsersZebra()
+    Public Sub ALiverpoolZplLabelGoesRawToTheUsersZebra()
         Dim ref = Unique("LZ")
         Dim id = Pedido(100, "DHL", tracking:="JJD" & Unique(""), reference:=ref)
         'The carrier's label for the order, uploaded to the marketplace as ZPL.
@@ -218,7 +218,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J71_DownloadsEachLabelIntoTheLabelsFolder()
+    Public Sub DownloadsEachLabelIntoTheLabelsFolder()
         Dim ml = Pedido(27, "MEL Distribution", shipping_id:="4200" & Now.ToString("HHmmss"))
         Dim ln = Pedido(23, "Fedex", shipping_id:=Unique("LN"))
         Dim ek = Pedido(96, "Fedex")
@@ -241,7 +241,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J58_TakesTheStatusOfEachCarrier()
+    Public Sub TakesTheStatusOfEachCarrier()
         Dim fedex = "7940" & Now.ToString("HHmmssfff"), estafeta = "8055" & Now.ToString("HHmmssfff"), paquetexpress = "PX" & Now.ToString("HHmmssfff")
         Post(Host("ClaroHost").Replace("/claro", "/carriers/events"), "{""carrier"":""Fedex"",""tracking_number"":""" & fedex & """,""status"":""En transito""}")
         Post(Host("ClaroHost").Replace("/claro", "/carriers/events"), "{""carrier"":""Estafeta"",""tracking_number"":""" & estafeta & """,""status"":""ENTREGADO""}")
@@ -261,7 +261,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J72_MarksTheTickedOrdersShippedOrDelivered()
+    Public Sub MarksTheTickedOrdersShippedOrDelivered()
         Dim a = Pedido(81, "Fedex", status:=7), b = Pedido(23, "DHL", status:=7)
         Aplica("Embarcado", a, b)
         Assert.Equal(11, LineStatus(a))
@@ -296,7 +296,7 @@ Public Class LabelsByWarehouseTests
         Assert.Contains(";" & a & ";", lines(1))
     End Sub
     <Fact>
-    Public Sub J70_LinioWalmartAndCoppelLabelsArePrintedStamped()
+    Public Sub LinioWalmartAndCoppelLabelsArePrintedStamped()
         Dim ln = Pedido(23, "Fedex", tracking:="79" & Now.ToString("HHmmssfff"), shipping_id:=Unique("LN"))
         Dim wm = Pedido(81, "Fedex", tracking:="79" & Now.ToString("HHmmssfff"), status:=7)
         Dim cp = Pedido(102, "Fedex", tracking:="CPG" & Unique(""), reference:=Unique("CP"))
@@ -345,7 +345,7 @@ Public Class LabelsByWarehouseTests
     End Function
 
     <Fact>
-    Public Sub J84_ReadsTheTrackingBarcodeOfALiverpoolLabelAndJ83StampsIt()
+    Public Sub ReadsTheTrackingBarcodeOfALiverpoolLabelAndStampsIt()
         Dim ref = Unique("LB")
         Dim id = Pedido(100, "Fedex", reference:=ref)
         Dim tracking = "7" & Now.ToString("HHmmssfff") & "42"
@@ -382,7 +382,7 @@ Public Class LabelsByWarehouseTests
     End Function
 
     <Fact>
-    Public Sub J80_ChecksOfStockCartMultilabelAndPickingList()
+    Public Sub ChecksOfStockCartMultilabelAndPickingList()
         Dim loc = CInt(Exec("INSERT INTO location (warehouse_id, location_name) VALUES (@p0, @p1)", Exec("INSERT INTO warehouse (warehouse_name, reference) VALUES (@p0, @p0)", Unique("W")), Unique("L")))
         Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 3)", ProductId, loc)
         Assert.True(ModelWarehouse._inStock(ProductId, loc, 3))
@@ -409,7 +409,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J73_J76_PrintsAPickTicketManifestsAndASeparatorSheet()
+    Public Sub PrintsAPickTicketManifestsAndASeparatorSheet()
         Dim id = Pedido(27, "Fedex", tracking:="794000000123")
         ModelWarehouse._getPTK_Laser(id, 1, 27, "REF-1", Sku, "Jarra de vidrio", "Proveedor", Now, 2, "Fedex", "794000000123", "Rosa Diaz", "A-01")
         Assert.Contains(Sku, Job("C:\MerchantExportCBT\ptk\ptk_0" & id & ".pdf").Text)
@@ -433,7 +433,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J77_AnOrderAlreadyAssignedIsNotAssignedAgain()
+    Public Sub AnOrderAlreadyAssignedIsNotAssignedAgain()
         Dim id = Pedido(27, "Fedex", status:=6)
         Dim moves = CLng(Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0", id))
         TestSupport.Reset()
@@ -444,7 +444,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J77_AssignsAKitOrderTakingEachComponentFromItsRack()
+    Public Sub AssignsAKitOrderTakingEachComponentFromItsRack()
         Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference) VALUES (@p0, @p0)", Unique("W"))
         Exec("INSERT IGNORE INTO location (location_id, warehouse_id, location_name) VALUES (1, @p0, 'Salida')", wh)   ' where assigned stock goes
         Dim rack = Exec("INSERT INTO location (warehouse_id, location_name, barcode) VALUES (@p0, 'R-1', @p1)", wh, Unique("B"))
@@ -462,7 +462,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J78_MakesAndDownloadsOrderBarcodes()
+    Public Sub MakesAndDownloadsOrderBarcodes()
         Dim code = "0" & Now.ToString("HHmmssfff")
         ModelWarehouse._generateBarCode(code)
         Assert.True(New FileInfo("C:\MerchantExportCBT\barcodes\bc_" & code & ".jpg").Length > 0)
@@ -474,7 +474,7 @@ Public Class LabelsByWarehouseTests
     End Sub
 
     <Fact>
-    Public Sub J79_LabelHelpersGetAStampedLabelOfEachMarketplace()
+    Public Sub LabelHelpersGetAStampedLabelOfEachMarketplace()
         Dim ml = Pedido(27, "MEL Distribution", shipping_id:="4300" & Now.ToString("HHmmss"))
         Assert.Equal("True", ModelWarehouse._download_MLLabel_BETA(ml, "4300" & Now.ToString("HHmmss"), ProductId, Sku, 1, "A-01"))
         Dim text = PdfText("C:\MerchantExportCBT\guias\" & ml & ".pdf")

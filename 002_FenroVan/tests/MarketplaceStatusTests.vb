@@ -2,7 +2,7 @@ Imports System.Configuration
 Imports System.Net
 
 ''' <summary>
-''' J09: BitacoraVentasBalance, action "ActualizarInfoML" on ticked orders, for each marketplace family;
+''' BitacoraVentasBalance, action "ActualizarInfoML" on ticked orders, for each marketplace family;
 ''' the orders are registered in the services stand-in first.
 ''' </summary>
 Public Class MarketplaceStatusTests

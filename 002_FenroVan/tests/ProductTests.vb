@@ -2,8 +2,8 @@ Imports System.Configuration
 Imports System.Net
 Imports FenroVan
 
-''' <summary>Catalogo > Nuevo Producto: create/update (J10, J12) with the Pegaso sync, load (J11), kits (J14),
-''' publications (J15), prices (J16), marketplace listings (J17, J18) and ModelProduct's own functions (J20-J24).</summary>
+''' <summary>Catalogo > Nuevo Producto: create/update with the Pegaso sync, load, kits,
+''' publications, prices, marketplace listings and ModelProduct's own functions.</summary>
 Public Class ProductTests
     Implements IDisposable
 
@@ -89,7 +89,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J10_CreatesProductSendsItToPegasoAndStoresFirstPrice()
+    Public Sub CreatesProductSendsItToPegasoAndStoresFirstPrice()
         Dim sku = Unique("sku-")
         Dim f = OpenProductForm()
         Assert.True(f.EsNuevo)
@@ -113,7 +113,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J10_PegasoRejectionShowsItsStatusAndKeepsTheProduct()
+    Public Sub PegasoRejectionShowsItsStatusAndKeepsTheProduct()
         Dim sku = Unique("sku-")
         Dim f = OpenProductForm()
         Fill(f, "Vaso de vidrio", sku, "50", "20", "123456789")
@@ -131,7 +131,7 @@ Public Class ProductTests
     <InlineData("Taza de ceramica", "0", "80", "El valor del precio de venta no es valido.")>
     <InlineData("Taza de ceramica", "100", "0", "El valor del costo con IVA no es valido.")>
     <InlineData("Taza", "100", "80", "Este campo es obligarorio y debe ser mayor a 5 caracteres.")>
-    Public Sub J10_InvalidValuesAreRefusedAndNothingIsWritten(name As String, price As String, cost As String, message As String)
+    Public Sub InvalidValuesAreRefusedAndNothingIsWritten(name As String, price As String, cost As String, message As String)
         Dim sku = Unique("sku-")
         Dim f = OpenProductForm()
         Fill(f, name, sku, price, cost)
@@ -143,7 +143,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J10_DuplicateSellerSkuIsRefused()
+    Public Sub DuplicateSellerSkuIsRefused()
         Dim sku = Unique("sku-")
         NewProduct(sku)
         Dim f = OpenProductForm()
@@ -156,7 +156,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J11_GoLoadsTheProductItsKitAndItsStock()
+    Public Sub GoLoadsTheProductItsKitAndItsStock()
         Dim sku = Unique("sku-")
         Dim id = NewProduct(sku, "Juego de tazas")
         Dim part = NewProduct(Unique("sku-"), "Taza suelta")
@@ -187,7 +187,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J12_UpdatesTheProductAndSendsItToPegaso()
+    Public Sub UpdatesTheProductAndSendsItToPegaso()
         Dim sku = Unique("sku-")
         Dim id = NewProduct(sku)
         Dim f = OpenProduct(id)
@@ -207,7 +207,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J14_AddsSavesAndDeletesKitComponents()
+    Public Sub AddsSavesAndDeletesKitComponents()
         Dim id = NewProduct(Unique("sku-"), "Paquete escolar")
         Dim partSku = Unique("sku-")
         Dim part = NewProduct(partSku, "Cuaderno rayado")
@@ -233,7 +233,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J15_AddsAPublicationThatTheOpenFormShowsAndDeletesIt()
+    Public Sub AddsAPublicationThatTheOpenFormShowsAndDeletesIt()
         Dim channel = Exec("INSERT INTO channel (channel_name) VALUES (@p0)", Unique("Canal "))
         Dim id = NewProduct(Unique("sku-"))
         Dim f = OpenProduct(id)
@@ -262,7 +262,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J15_PublicationNeedsAReference()
+    Public Sub PublicationNeedsAReference()
         Exec("INSERT INTO channel (channel_name) VALUES (@p0)", Unique("Canal "))
         Dim id = NewProduct(Unique("sku-"))
         Dim f = OpenProduct(id)
@@ -279,7 +279,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J16_AddsAPriceShownInTheHistoryAndTheOpenForm()
+    Public Sub AddsAPriceShownInTheHistoryAndTheOpenForm()
         Dim id = NewProduct(Unique("sku-"))
         Exec("INSERT INTO product_pricing (product_id, cost, date_created, user_id) VALUES (@p0, 70, NOW() - INTERVAL 1 DAY, @p1)", id, UserId)
         Dim f = OpenProduct(id)
@@ -299,7 +299,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J17_J18_ShowsTheSkusMarketplaceListingsAndTheApiResponseList()
+    Public Sub ShowsTheSkusMarketplaceListingsAndTheApiResponseList()
         Dim sku = Unique("sku-")
         Dim id = NewProduct(sku, "Lampara de escritorio")
         Exec("INSERT INTO m_meliitems (seller_custom_field, item_id, title, price, status) VALUES (@p0, 'MLM9001', 'Lampara LED', 299, 'paused')", sku)
@@ -328,7 +328,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J20_J24_FindsAProductBySkuAndTellsWhetherItExists()
+    Public Sub FindsAProductBySkuAndTellsWhetherItExists()
         Dim sku = Unique("sku-")
         Dim id = NewProduct(sku)
         Assert.Equal(id, ModelProduct._ProductSearchBySellerSku(sku))
@@ -338,7 +338,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J21_J22_UpdatesCostAndNameAndDimensions()
+    Public Sub UpdatesCostAndNameAndDimensions()
         Dim id = NewProduct(Unique("sku-"))
         Assert.Equal("UPDATED", ModelProduct._PrductSimpleUpdate(id, 99.5D, "Taza nueva"))
         ModelProduct._updProductDimension(2.5D, 10, 20, 30, id)
@@ -352,7 +352,7 @@ Public Class ProductTests
     End Sub
 
     <Fact>
-    Public Sub J23_LogsAChannelRequestAndResponse()
+    Public Sub LogsAChannelRequestAndResponse()
         Dim id = NewProduct(Unique("sku-"))
         ModelProduct._ProductChangeLog(id, "{""price"":10}", "{""status"":""ok""}", 3, UserId)
         Dim r = Table("SELECT * FROM product_change_log WHERE product_id = @p0", id)

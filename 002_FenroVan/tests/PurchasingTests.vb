@@ -1,7 +1,7 @@
 Imports System.Configuration
 Imports FenroVan
 
-''' <summary>Suppliers and purchasing (J25–J36), opened through the menu as a user would.</summary>
+''' <summary>Suppliers and purchasing, opened through the menu as a user would.</summary>
 Public Class PurchasingTests
     Implements IDisposable
 
@@ -69,7 +69,7 @@ Public Class PurchasingTests
     End Function
 
     <Fact>
-    Public Sub J25_J26_CreatesSupplierFromTheListAndFiltersIt()
+    Public Sub CreatesSupplierFromTheListAndFiltersIt()
         Dim name = Unique("PROV")
         Dim off = Exec("INSERT INTO supplier (supplier_type_id, supplier_name, fiscalname, active) VALUES (1, @p0, 'X', 0)", name & "x")
         Main.ProveedoresToolStripMenuItem.PerformClick()
@@ -102,7 +102,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J27_J28_J32_WritesOrderWithLinesMergedCostsAndLinkedSaleLine()
+    Public Sub WritesOrderWithLinesMergedCostsAndLinkedSaleLine()
         Dim supplier = NewSupplier()
         Dim a = NewProduct(), b = NewProduct()
         Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity) VALUES (@p0, @p1, 2)", Exec("INSERT INTO sale_order_header (customer_id) VALUES (27)"), b)
@@ -139,7 +139,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J28_J29_UpdatesLinesAndChangesStatusOfAnOpenedOrder()
+    Public Sub UpdatesLinesAndChangesStatusOfAnOpenedOrder()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
         Main.ComprasListadoComprasMenuItem.PerformClick()
@@ -167,7 +167,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J30_CancelsOrderWithTypeAndReasonAndReleasesSaleLines()
+    Public Sub CancelsOrderWithTypeAndReasonAndReleasesSaleLines()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
         Dim sale_line = Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, flag) VALUES (@p0, 1, 1, @p1)", Exec("INSERT INTO sale_order_header (customer_id) VALUES (27)"), po)
@@ -190,7 +190,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J30_CancelDialogClosedWithoutTypeCancelsNothing()
+    Public Sub CancelDialogClosedWithoutTypeCancelsNothing()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
         Main.ComprasListadoComprasMenuItem.PerformClick()
@@ -211,7 +211,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J33_AssignsRouteOperator()
+    Public Sub AssignsRouteOperator()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
         Dim name = Unique("OP")
@@ -241,7 +241,7 @@ Public Class PurchasingTests
     End Function
 
     <Fact>
-    Public Sub J31_J34_ReceivesLineIntoChosenLocation()
+    Public Sub ReceivesLineIntoChosenLocation()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail)
         Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference, active, warehouse_type_id) VALUES (@p0, @p0, 1, 1)", Unique("WH"))
@@ -287,7 +287,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J36_SendsReceiptOfTheContainerToCti()
+    Public Sub SendsReceiptOfTheContainerToCti()
         Dim detail As Long
         Dim po = NewPurchaseOrder(detail, Unique("MSKU"))
         Dim f = OpenReception(po)
@@ -306,7 +306,7 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
-    Public Sub J35_SendsTestMailThroughTheConfiguredHost()
+    Public Sub SendsTestMailThroughTheConfiguredHost()
         ModelPurchase._sendEmail()
         Assert.Contains("mail send", Messages)
         Dim mails = StandIn("/smtp/messages")

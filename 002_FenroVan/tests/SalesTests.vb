@@ -3,8 +3,8 @@ Imports System.Reflection
 Imports FenroVan
 
 ''' <summary>
-''' Sales: new sale order (J04), sales balance log and its export (J06/J07), order detail (J08) and
-''' the payment change reached from it (J05), and the status writers of ModelSales.
+''' Sales: new sale order, sales balance log and its export, order detail and
+''' the payment change reached from it, and the status writers of ModelSales.
 ''' </summary>
 Public Class SalesTests
 

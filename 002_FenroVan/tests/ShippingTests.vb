@@ -1,6 +1,6 @@
 Imports FenroVan
 
-''' <summary>Creacion de Envios (J47 Cotizar, J48 Crear Guia), opened for an order as its detail dialog opens it.</summary>
+''' <summary>Creacion de Envios (Cotizar, Crear Guia), opened for an order as its detail dialog opens it.</summary>
 Public Class ShippingTests
     Implements IDisposable
 
@@ -70,7 +70,7 @@ Public Class ShippingTests
     End Function
 
     <Fact>
-    Public Sub J47_CotizarQuotesEveryCarrierAndMarksTheCheapest()
+    Public Sub CotizarQuotesEveryCarrierAndMarksTheCheapest()
         Dim so As Integer
         Dim f = Quoted(so)
         Dim providers = Rows(f).Select(Function(r) CStr(r.Cells("provider").Value)).Distinct().ToList()
@@ -92,7 +92,7 @@ Public Class ShippingTests
     <InlineData("99Min", "99Min")>
     <InlineData("PAQUETEXPRESS", "PAQUETEXPRESS")>
     <InlineData("IENVIOS", "iEnvios")>
-    Public Sub J48_CrearGuiaCreatesTheLabelOfTheTickedCarrier(provider As String, carrier_name As String)
+    Public Sub CrearGuiaCreatesTheLabelOfTheTickedCarrier(provider As String, carrier_name As String)
         Dim so As Integer
         Dim f = Quoted(so)
         Dim row = Rows(f).First(Function(r) CStr(r.Cells("provider").Value) = provider)
@@ -121,7 +121,7 @@ Public Class ShippingTests
     <Theory>
     <InlineData("HANDU")>
     <InlineData("HANDU-NAL")>
-    Public Sub J48_CrearGuiaWithHandU(provider As String)
+    Public Sub CrearGuiaWithHandU(provider As String)
         Dim wh, pid As Integer
         Dim so = NewOrder(wh, pid)
         Dim f = OpenShipping(so, pid, wh)
@@ -135,7 +135,7 @@ Public Class ShippingTests
     End Sub
 
     <Fact>
-    Public Sub J48_CrearGuiaWithNoRowTickedIsRefused()
+    Public Sub CrearGuiaWithNoRowTickedIsRefused()
         Dim so As Integer
         Dim f = Quoted(so)
         f.btnCreateLabel.PerformClick()
@@ -145,7 +145,7 @@ Public Class ShippingTests
 
     'Sr. Envios answers status ERROR for a rate it never quoted: the message shows, nothing is written, the answer is logged.
     <Fact>
-    Public Sub J48_CarrierErrorIsShownAndNothingStored()
+    Public Sub CarrierErrorIsShownAndNothingStored()
         Dim wh, pid As Integer
         Dim so = NewOrder(wh, pid)
         Dim f = OpenShipping(so, pid, wh)
@@ -158,7 +158,7 @@ Public Class ShippingTests
     End Sub
 
     <Fact>
-    Public Sub J49_FedexBridgeRatesAndLabelsAPackage()
+    Public Sub FedexBridgeRatesAndLabelsAPackage()
         Dim parcel = "{""origin_zipcode"":""06000"",""destination_zipcode"":""44100"",""weight"":2.5,""length"":30,""width"":20,""height"":10,""reference"":""SO-49""}"
         Dim rates = Newtonsoft.Json.Linq.JObject.Parse(ModelFedex._getFedexRate(parcel))
         Dim heavier = Newtonsoft.Json.Linq.JObject.Parse(ModelFedex._getFedexRate(parcel.Replace("2.5", "12")))
@@ -169,7 +169,7 @@ Public Class ShippingTests
     End Sub
 
     <Fact>
-    Public Sub J50_EstafetaRatesAPackageOverSoap()
+    Public Sub EstafetaRatesAPackageOverSoap()
         Dim services = ModelEstafeta._getEstafetaRate("50", 30, 20, 10, 2.5, "06000", "44100")
         Assert.Equal(2, services.Count)
         Assert.Equal("Terrestre", services(0)("DescripcionServicio").InnerText)
@@ -177,7 +177,7 @@ Public Class ShippingTests
     End Sub
 
     <Fact>
-    Public Sub J51_ElektraStartHandlingMovesTheOrderToHandling()
+    Public Sub ElektraStartHandlingMovesTheOrderToHandling()
         Dim orders = CStr(Scalar("SELECT value FROM m_configuration WHERE name = 'ENDPOINT_EK_ORDERS'"))
         Dim reference = Unique("EK-")
         Using web As New Net.WebClient

@@ -1,6 +1,6 @@
 Imports FenroVan
 
-''' <summary>Almacen > Configuracion: warehouses (J52, J53) and locations (J54, J55, J56), opened through the menu.</summary>
+''' <summary>Almacen > Configuracion: warehouses and locations, opened through the menu.</summary>
 Public Class WarehouseConfigTests
     Implements IDisposable
 
@@ -71,7 +71,7 @@ Public Class WarehouseConfigTests
     End Sub
 
     <Fact>
-    Public Sub J52_ListsFindsAndAppliesActionsToWarehouses()
+    Public Sub ListsFindsAndAppliesActionsToWarehouses()
         Dim name = Unique("WH")
         Dim id = Exec("INSERT INTO warehouse (warehouse_name, reference, active, warehouse_type_id) VALUES (@p0, @p1, 1, 1)", name, name & "R")
         Dim off = Exec("INSERT INTO warehouse (warehouse_name, reference, active, warehouse_type_id) VALUES (@p0, @p1, 0, 1)", name & "x", name & "xR")
@@ -109,7 +109,7 @@ Public Class WarehouseConfigTests
     End Sub
 
     <Fact>
-    Public Sub J53_CreatesWarehouseFromTheList()
+    Public Sub CreatesWarehouseFromTheList()
         Dim name = Unique("WH")
         Dim f = OpenWarehouses()
         WhenShown(Of WarehouseFormfrm)(Sub(w)
@@ -132,7 +132,7 @@ Public Class WarehouseConfigTests
     End Sub
 
     <Fact>
-    Public Sub J54_ListsFindsAndAppliesActionsToLocations()
+    Public Sub ListsFindsAndAppliesActionsToLocations()
         Dim name = Unique("WH")
         Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference, warehouse_type_id) VALUES (@p0, @p1, 1)", name, name & "R")
         Dim loc = Exec("INSERT INTO location (warehouse_id, location_name, location_type_id, x, active) VALUES (@p0, 'A-1', 1, '1', 1)", wh)
@@ -168,7 +168,7 @@ Public Class WarehouseConfigTests
     End Sub
 
     <Fact>
-    Public Sub J55_J56_CreatesLocationInWarehouseChosenFromTheList()
+    Public Sub CreatesLocationInWarehouseChosenFromTheList()
         Dim name = Unique("WH")
         Dim wh = Exec("INSERT INTO warehouse (warehouse_name, reference, warehouse_type_id) VALUES (@p0, @p1, 2)", name, name & "R")
         Dim f = OpenLocations()
