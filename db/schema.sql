@@ -3,7 +3,7 @@
 -- Added beyond the code's table list, for views and fixed ids: accounts_payable, paynote_header, location_type,
 -- return_status, move_type.
 -- Names qualified with `merchantu`. in the code (run only in a database of that name): SaleOrderFormfrm order
--- header query, WarehouseDeliveryOrderListByWarehouse.3 delivery list, ModelReturns UPDATE merchantu.return.
+-- header query, WarehouseDeliveryOrderListByWarehouse.Search delivery list, ModelReturns UPDATE merchantu.return.
 SET NAMES utf8mb4;
 
 CREATE TABLE `99Minutos_deliveryType` (id INT AUTO_INCREMENT PRIMARY KEY, DeliveryType_code VARCHAR(100), serviceType_status TINYINT NOT NULL DEFAULT 1) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
