@@ -13,7 +13,7 @@ namespace MerchantBLLWPF
 {
     /// <summary>
     /// SOAP 1.1 call shared by the service clients of the library (wsRedPack,
-    /// SERVERParametrosPortTypeClient). The operation element carries the service namespace; the
+    /// SERVERParametrosPortTypeClient, clsFedex). The operation element carries the service namespace; the
     /// arguments are unqualified elements in the order given. A fault becomes a SoapException.
     /// </summary>
     internal static class ClienteSoap

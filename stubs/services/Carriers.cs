@@ -184,9 +184,9 @@ public static class Carriers
             XNamespace est = "http://www.estafeta.com/";
             var result = new XElement(est + "Respuesta", new XElement(est + "Error", kg > 0 && from != "" && to != "" ? "000" : "010"));
             if (kg > 0 && from != "" && to != "")
-                foreach (var (name, b, perKg) in new[] { ("Terrestre", 95m, 14m), ("Dia Siguiente", 160m, 22m) })
+                foreach (var (name, baseCost, perKg) in new[] { ("Terrestre", 95m, 14m), ("Dia Siguiente", 160m, 22m) })
                     result.Add(new XElement(est + "TipoServicio", new XElement(est + "DescripcionServicio", name),
-                        new XElement(est + "CostoTotal", Price(b, perKg, kg, l, w, h, from, to).ToString(Inv))));
+                        new XElement(est + "CostoTotal", Price(baseCost, perKg, kg, l, w, h, from, to).ToString(Inv))));
             return Soap(new XElement(est + "FrecuenciaCotizadorResponse", new XElement(est + "FrecuenciaCotizadorResult", result)));
         });
 
@@ -201,10 +201,10 @@ public static class Carriers
             if (kg <= 0 || string.IsNullOrEmpty(from) || string.IsNullOrEmpty(to))
                 return Results.Json(new { errors = new { parcels = new[] { "weight and zip codes are required" } } }, statusCode: 422);
             var included = new List<object>();
-            foreach (var (provider, service, days, b0, perKg) in new[] { ("ESTAFETA", "Terrestre", 4, 90m, 13m), ("PAQUETEXPRESS", "STD", 3, 105m, 15m) })
+            foreach (var (provider, service, days, baseCost, perKg) in new[] { ("ESTAFETA", "Terrestre", 4, 90m, 13m), ("PAQUETEXPRESS", "STD", 3, 105m, 15m) })
             {
                 long id = Interlocked.Increment(ref nextRate);
-                var rate = new Rate(provider, service, Price(b0, perKg, kg, l, w, h, from, to), from, to, kg);
+                var rate = new Rate(provider, service, Price(baseCost, perKg, kg, l, w, h, from, to), from, to, kg);
                 SrEnviosRates[id] = rate;
                 included.Add(new { id = id.ToString(), type = "rates", attributes = new { provider, service_level_name = service, days, total_pricing = rate.Price.ToString(Inv), currency_local = "MXN" } });
             }

@@ -170,9 +170,8 @@ public static class Labels
         // Mirakl (Liverpool, Coppel): documents uploaded for an order (OR74) and the zip of its
         // documents (OR73). With no document uploaded, the carrier's label is made: a FedEx label whose
         // barcode holds the tracking number at characters 22 to 33, and a delivery receipt page.
-        foreach (var family in new[] { "liverpool", "coppel" })
+        foreach (var fam in new[] { "liverpool", "coppel" })
         {
-            var fam = family;
             app.MapPost("/" + fam + "/api/orders/{id}/documents", async (string id, HttpRequest req) =>
             {
                 var form = await req.ReadFormAsync();
@@ -191,7 +190,7 @@ public static class Labels
                 {
                     if (Documents.TryGetValue(fam + ":" + id, out var docs)) { lock (docs) entries.AddRange(docs); continue; }
                     string tracking = Issue(fam, id, "7" + Digits(fam + id, 11), "Fedex");
-                    // A letter sheet with the label in its upper right quarter.
+                    // A letter sheet with the label in its upper half.
                     var label = Page.Letter();
                     label.Text(270, 740, 16, "FedEx - " + (fam == "liverpool" ? "Liverpool" : "Coppel"));
                     label.Text(270, 720, 11, "Guia: " + tracking);

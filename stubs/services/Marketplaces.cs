@@ -55,9 +55,8 @@ public static class Marketplaces
 
     public static void Map(WebApplication app)
     {
-        foreach (var family in Families)
+        foreach (var fam in Families)
         {
-            var fam = family;
             app.MapPost("/" + fam + "/orders", (JsonObject body) =>
             {
                 var reference = (string)body["reference"];
@@ -94,9 +93,8 @@ public static class Marketplaces
         });
 
         // Mirakl (Liverpool, Coppel): OR23 tracking, OR24 ship, OR11 order list.
-        foreach (var family in new[] { "liverpool", "coppel" })
+        foreach (var fam in new[] { "liverpool", "coppel" })
         {
-            var fam = family;
             app.MapPut("/" + fam + "/api/orders/{id}/tracking", (string id, JsonObject body) =>
             {
                 var o = Find(fam, id);

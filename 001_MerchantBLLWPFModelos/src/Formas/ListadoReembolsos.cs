@@ -3,7 +3,8 @@ using System.Windows.Controls;
 namespace MerchantBLLWPF.Formas
 {
     /// <summary>
-    /// Refunds list, hosted by frmListadoReembolsos through an ElementHost. Built in code.
+    /// Refunds list, hosted by frmListadoReembolsos through an ElementHost. Nothing in the code says
+    /// what it shows, so it is empty.
     /// </summary>
     public class ListadoReembolsos : UserControl
     {
