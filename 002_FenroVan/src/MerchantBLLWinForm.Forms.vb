@@ -1,4 +1,4 @@
-'Returns and refunds windows that the menu opens (Devoluciones and Reembolsos): no code of the program needs more
+'Windows that the menu opens for returns and refunds (Devoluciones, Reembolsos) and for Facturación > Conciliación Facturación: no code of the program needs more
 'of them than the user and mode the menu hands on.
 Namespace Global.MerchantBLLWinForm
 

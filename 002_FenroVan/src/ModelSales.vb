@@ -142,10 +142,10 @@ Module ModelSales
     ''' <summary>
     ''' Stores the list of locations the kit components were taken from (e.g. "12,15,").
     ''' </summary>
-    Public Sub _updateSaleOrderLocation_Kit(sale_order_id As String, location_barcode As String)
+    Public Sub _updateSaleOrderLocation_Kit(sale_order_id As String, location_ids As String)
         Dim cmdSaleOrderLocation As New MySqlCommand
         cmdSaleOrderLocation.CommandText = "UPDATE sale_order_header SET location_id_kit = @location_id_kit WHERE sale_order_id = @sale_order_id"
-        cmdSaleOrderLocation.Parameters.AddWithValue("@location_id_kit", location_barcode)
+        cmdSaleOrderLocation.Parameters.AddWithValue("@location_id_kit", location_ids)
         cmdSaleOrderLocation.Parameters.AddWithValue("@sale_order_id", sale_order_id)
         _InsertUpdateData(cmdSaleOrderLocation)
     End Sub

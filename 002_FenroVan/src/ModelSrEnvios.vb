@@ -13,7 +13,7 @@ Module ModelSrEnvios
         Try
             Dim cmd As New MySqlCommand
             cmd.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_SKYDROPTRACKING';"
-            Dim request As Net.HttpWebRequest = Net.WebRequest.Create(CStr(ModelMain._execScalar(cmd)))
+            Dim request As Net.HttpWebRequest = Net.WebRequest.Create(ModelMain._execScalar(cmd))
             request.Headers("Authorization") = "Bearer YOUR_SRENVIOS_API_TOKEN"
             request.Method = "POST"
             request.ContentType = "application/json"

@@ -30,15 +30,15 @@ Partial Module ModelWarehouse
     End Function
 
     ''' <summary>
-    ''' The locations of a warehouse (the callers' location_id is the warehouse) holding at least
+    ''' The locations of a warehouse holding at least
     ''' the requested quantity of the product, the fullest first.
     ''' </summary>
-    Public Function _getLocation(location_id As Integer, product_id As Object, quantity As Object) As DataSet
+    Public Function _getLocation(warehouse_id As Integer, product_id As Object, quantity As Object) As DataSet
         Dim cmd As New MySqlCommand
         cmd.CommandText = "SELECT pl.location_id, w.reference, l.location_name, l.barcode, pl.quantity " &
             "FROM product_location AS pl INNER JOIN location AS l ON l.location_id = pl.location_id INNER JOIN warehouse AS w ON w.warehouse_id = l.warehouse_id " &
             "WHERE l.warehouse_id = @warehouse_id AND pl.product_id = @product_id AND pl.quantity >= @quantity ORDER BY pl.quantity DESC, pl.location_id"
-        cmd.Parameters.AddWithValue("@warehouse_id", location_id)
+        cmd.Parameters.AddWithValue("@warehouse_id", warehouse_id)
         cmd.Parameters.AddWithValue("@product_id", product_id)
         cmd.Parameters.AddWithValue("@quantity", quantity)
         Return _GetDataSet(cmd, "ds_location")

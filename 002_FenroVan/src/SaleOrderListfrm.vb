@@ -1,4 +1,4 @@
-'Window opened by the menu item "Listado de Ventas": no code of the program needs more of it than to open.
+'Window opened by MDIParent1.ListaOrdenesDeVentaToolStripMenuItem_Click, which no menu item is wired to: no code of the program needs more of it than to open.
 Public Class SaleOrderListfrm
     Inherits Telerik.WinControls.UI.RadForm
 

@@ -246,7 +246,7 @@ Public Class SalesTests
     <Fact>
     Public Sub SalesLogFindsTheOrderWithTotalsAndColours()
         Dim c = NewCatalog(2)
-        Dim id = NewLoggedOrder(c, Login(c.Tag))
+        NewLoggedOrder(c, Login(c.Tag))
         TestSupport.Reset()
         Dim f = SearchLog(c.Ref)
         Dim g = f.DataGridView1

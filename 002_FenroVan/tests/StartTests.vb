@@ -44,7 +44,7 @@ Public Class StartTests
         Dim id = AddUser("login.ok@test", "menu_sales=1")
         Dim refused = StartAndLogin("login.ok@test", "mala")
         Assert.Contains(TestSupport.Messages, Function(m) m.Contains("incorrectos"))
-        Assert.True(refused.IsDisposed)   ' the login was cancelled after the refusal, so the main window closed   ' the login was cancelled, so the main window closed
+        Assert.True(refused.IsDisposed)   ' the login was cancelled after the refusal, so the main window closed
 
         StartAndLogin("login.ok@test", "clave")
         Assert.Equal(CStr(id), Forms.MDIParent1.UserID_lbl.Text)

@@ -241,7 +241,7 @@ Public Class WarehouseDeliveryTests
         Assert.Contains("Partida invalida", CStr(Scalar("SELECT response_str FROM pcg_request WHERE sale_order_id = @p0", o("sale_order_id"))))
 
         'Almex refuses an order without tracking number before sending it.
-        Dim almex = Ubicacion("ALMEX", "ALMEX")
+        Ubicacion("ALMEX", "ALMEX")
         Aplica(Salidas(sinGuia), "Asignar ==> ALMEX")
         Assert.Equal(1, CInt(Orden(sinGuia)("sale_order_status_id")))
         Assert.Contains(Orden(sinGuia)("sale_order_id") & "|ERROR|No se puede enviar, falta numero de guia", Log())
