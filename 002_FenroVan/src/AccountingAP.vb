@@ -97,9 +97,9 @@ Public Class AccountingAP
             If FromDate = ToDate Then
                 Cmd.CommandText += " AND (a.date_created like '%" & FromDate & "%')"
             Else
-                ' A date-only bound is read as midnight, so rows created on ToDate after 00:00 are
-                ' excluded.
-                Cmd.CommandText += " AND (a.date_created between '" & FromDate & "' AND '" & ToDate & "')"
+                ' The upper bound is the midnight after ToDate, so every row created on ToDate is
+                ' included.
+                Cmd.CommandText += " AND (a.date_created >= '" & FromDate & "' AND a.date_created < DATE_ADD('" & ToDate & "', INTERVAL 1 DAY))"
             End If
         End If
         Cmd.CommandText += " ORDER BY date_created"
@@ -210,7 +210,7 @@ Public Class AccountingAP
             ' Cells are read by column name, so their order on screen does not matter.
             Dim SelectedAP_ID As Integer = DataGridView1.CurrentRow.Cells("ap_id").Value
             AccountingPoPayments.InvoiceNbrTXT.Text = DataGridView1.CurrentRow.Cells("invoice_nbr").Value
-            AccountingPoPayments.PayNoteiDLBL.Text = DataGridView1.CurrentRow.Cells("paynote_id").Value
+            AccountingPoPayments.PayNoteiDLBL.Text = Convert.ToString(DataGridView1.CurrentRow.Cells("paynote_id").Value)
             AccountingPoPayments.Ap_IdTxt.Text = SelectedAP_ID
             AccountingPoPayments.Show()
         End If

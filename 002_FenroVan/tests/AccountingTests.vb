@@ -115,6 +115,14 @@ Public Class AccountingTests
 
         ap.Button3.PerformClick()
         Assert.Equal("Pagada", ap.DataGridView1.Rows(0).Cells("accounts_payable_status_name").Value)
+
+        'a date range that ends today takes in the invoice created today after midnight
+        ap.DateTimePicker1.Value = Today.AddDays(-2)
+        ap.DateTimePicker2.Value = Today
+        ap.chb_FilterByDate.Checked = True
+        ap.Button3.PerformClick()
+        Assert.Equal(1, ap.DataGridView1.Rows.Count)
+        ap.chb_FilterByDate.Checked = False
     End Sub
 
     <Fact>
