@@ -102,7 +102,7 @@ Public Class AccountingAdvanceSupplierList
                 sp_CMDf.CommandText &= " AND (a.date_payed like '%" & DateStr1 & "%')"
             Else
                 ' SHOW DETAILS BETWEEN 2 DATES BOTH, ONLY IF DATE 1 IS SMALLER THAN DATE 2
-                sp_CMDf.CommandText &= " AND (a.date_payed between '" & DateStr1 & "' AND '" & DateStr2 & "')"
+                sp_CMDf.CommandText &= " AND (a.date_payed >= '" & DateStr1 & "' AND a.date_payed < DATE_ADD('" & DateStr2 & "', INTERVAL 1 DAY))"
             End If
         End If
         ' Newest advances come first.
@@ -189,8 +189,8 @@ Public Class AccountingAdvanceSupplierList
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' Only a double-click on the id column opens the advance.
-        If e.ColumnIndex = 0 Then
-            Dim adv_id As String = DataGridView1.CurrentRow.Cells("advance_supplier_id").Value
+        If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
+            Dim adv_id As String = DataGridView1.Rows(e.RowIndex).Cells("advance_supplier_id").Value
             AccountingAdvanceSupplierForm.AdvanceIdTXT.Text = adv_id
             AccountingAdvanceSupplierForm.Show()
         End If
