@@ -91,7 +91,7 @@ Public Class AccountingPayNotesList
             If fd_dtvalue = sd_dtvalue Then
                 cmd.CommandText += " AND (a.date_created like '%" & fd_dtvalue & "%')"
             Else
-                cmd.CommandText += " AND (a.date_created between '" & fd_dtvalue & "' AND '" & sd_dtvalue & "')"
+                cmd.CommandText += " AND (DATE(a.date_created) between '" & fd_dtvalue & "' AND '" & sd_dtvalue & "')"
             End If
         End If
 
