@@ -19,13 +19,17 @@ Public Class AccountingPaymentForm
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' These implicit conversions throw on blank or non-numeric text, before either check below
+        ' Blank or non-numeric text is rejected here, before either check below
         ' runs.
-        Dim vApID As Integer = ApIdTXT.Text
-        Dim vAmount As Decimal = AmountTXT.Text
+        Dim vApID As Integer
+        Dim vAmount As Decimal
+        If Not Integer.TryParse(ApIdTXT.Text, vApID) OrElse Not Decimal.TryParse(AmountTXT.Text, vAmount) Then
+            MsgBox("Ingrese un valor numérico válido", vbCritical)
+            Exit Sub
+        End If
         Dim vPaymentForm As Integer = PaymentFormCB.SelectedValue.ToString
         Dim vInvoiceNbr As String = InvoiceNbrTXT.Text
-        Dim vBankName As String = BankNameCB.SelectedItem.ToString
+        Dim vBankName As String = Convert.ToString(BankNameCB.SelectedItem)
         Dim vReference As String = ReferenceTXT.Text
         Dim vComments As String = CommentsTXT.Text
 
