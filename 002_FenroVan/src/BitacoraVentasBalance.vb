@@ -101,7 +101,7 @@ Public Class BitacoraVentasBalance
 
         'Establece las fechas iniciales
         Me.DateTimePicker1.Value = DateTime.Now.AddDays(0)
-        ' The end is set a day ahead so the start and end texts differ and the BETWEEN branch
+        ' The end is set a day ahead so the start and end texts differ and the range branch
         ' covers all of today. Setting both pickers to the same day takes the LIKE branch instead.
         Me.DateTimePicker2.Value = DateTime.Now.AddDays(1)
 
@@ -166,7 +166,7 @@ Public Class BitacoraVentasBalance
                             ELSE
 	                            '0'
                             END AS 'id_return',
-                            (SELECT GROUP_CONCAT(c.comments SEPARATOR ' | ') FROM sale_order_comments AS c WHERE c.sale_order_id = a.sale_order_id ORDER BY date_created DESC) as last_comment
+                            (SELECT GROUP_CONCAT(c.comments ORDER BY c.date_created DESC SEPARATOR ' | ') FROM sale_order_comments AS c WHERE c.sale_order_id = a.sale_order_id) as last_comment
                             FROM mu_v_bitacoraventas_light AS a 
                             LEFT JOIN sale_order_statement AS b ON b.sale_order_id = a.sale_order_id  WHERE 1=1"
         ' Text of four or more characters enables the free search. It is split on commas and each
@@ -229,13 +229,12 @@ Public Class BitacoraVentasBalance
         'begin and end date
         If StartDateValue <> "0" And EndDateValue <> "0" Then
             ' Equal dates switch to a text match, date_add like '%yyyy-MM-dd%', which catches
-            ' every time of that day. With different dates BETWEEN compares the date-only end as
-            ' midnight, so later times on the end day fall outside. This is why the load event
-            ' puts the end one day ahead.
+            ' every time of that day. With different dates the range runs to the end of the end
+            ' day, so every time on the end day is included.
             If StartDateValue = EndDateValue Then
                 Command.CommandText = Command.CommandText + " AND (a.date_add like '%" + StartDateValue + "%')"
             Else
-                Command.CommandText = Command.CommandText + " AND (a.date_add between '" + StartDateValue + "' AND '" + EndDateValue + "')"
+                Command.CommandText = Command.CommandText + " AND (a.date_add >= '" + StartDateValue + "' AND a.date_add < DATE_ADD('" + EndDateValue + "', INTERVAL 1 DAY))"
             End If
         Else
             Command.CommandText = Command.CommandText + " AND (a.date_add >= (DATE_SUB(CURDATE(), INTERVAL 2 MONTH)))"
@@ -587,9 +586,9 @@ Public Class BitacoraVentasBalance
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim fecha As Date = DateTime.Now
-        ' The name joins month, day and minute without padding or hour, so it repeats each hour.
+        ' The name joins the padded year, month, day, hour, minute and second.
         ' File.CreateText overwrites a file with the same name.
-        Dim sFileDate As String = CStr(fecha.Month) + CStr(fecha.Day) + CStr(fecha.Minute)
+        Dim sFileDate As String = fecha.ToString("yyyyMMddHHmmss")
         Dim sPath As String = "C:\MerchantExportCBT"
         If Not System.IO.Directory.Exists(sPath) Then
             System.IO.Directory.CreateDirectory(sPath)
@@ -748,7 +747,7 @@ Public Class BitacoraVentasBalance
         ' clear and the rebuild in the search, so each block checks first.
         If Me.DataGridView1.Columns("mediation_status") Is Nothing Then
         Else
-            MedStatus = Me.DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value
+            MedStatus = Convert.ToString(Me.DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value)
 
             If MedStatus = "claim_opened" Or MedStatus = "dispute_opened" Then
                 Me.DataGridView1.Rows.Item(e.RowIndex).Cells("sale_order_id").Style.BackColor = Color.IndianRed
@@ -829,7 +828,7 @@ Public Class BitacoraVentasBalance
                     If CBool(row.Cells("chk").Value) Then
                         'Assing values
                         SaleOrderId = row.Cells("sale_order_id").Value
-                        ReferenceId = row.Cells("reference_order_number").Value
+                        ReferenceId = Convert.ToString(row.Cells("reference_order_number").Value)
                         Ordercustomerid = row.Cells("customer_id").Value
                         ' A missing tracking number is sent as "0". Only the 100 and 102 cases use
                         ' it.
@@ -838,7 +837,7 @@ Public Class BitacoraVentasBalance
                         Else
                             TrackingNumber = row.Cells("tracking_number").Value
                         End If
-                        Carrier = row.Cells("carrier_name").Value
+                        Carrier = Convert.ToString(row.Cells("carrier_name").Value)
 
                         ' Ticked rows whose customer_id matches no case are skipped without
                         ' notice.
