@@ -167,11 +167,12 @@ Public Class LocationListfrm
                     ' listar must equal the item text set in the designer, or the row is skipped
                     ' with no message.
                     If listar = "Actualizar" Then
-                        cmd.CommandText = "UPDATE location SET location_name = @location_name,is_scrap = @is_scrap, is_return = @is_return, x = @x, y = @y, z = @z WHERE location_id = @location_id"
+                        cmd.CommandText = "UPDATE location SET location_name = @location_name,is_scrap = @is_scrap, is_return = @is_return, pasillo = @pasillo, x = @x, y = @y, z = @z WHERE location_id = @location_id"
                         cmd.Parameters.AddWithValue("@location_id", location_id)
                         cmd.Parameters.AddWithValue("@location_name", location_name)
                         cmd.Parameters.AddWithValue("@is_scrap", is_scrap)
                         cmd.Parameters.AddWithValue("@is_return", is_return)
+                        cmd.Parameters.AddWithValue("@pasillo", pasillo)
                         cmd.Parameters.AddWithValue("@x", x)
                         cmd.Parameters.AddWithValue("@y", y)
                         cmd.Parameters.AddWithValue("@z", z)
@@ -194,9 +195,9 @@ Public Class LocationListfrm
                     End If
                 End If
             Next
-            ' Reloads the full list whatever filter is selected. Rebuilding the columns also
+            ' Reloads the list for the selected filter. Rebuilding the columns also
             ' clears all ticks.
-            LoadDataGridViewLocationList("Todos")
+            LoadDataGridViewLocationList(If(RadioButton1.IsChecked, "Activos", If(RadioButton2.IsChecked, "Inactivos", "Todos")))
         End If
     End Sub
 

@@ -154,9 +154,11 @@ Public Class WarehouseConfigTests
         row.Cells("location_name").Value = "B-7"
         row.Cells("is_scrap").Value = 1
         row.Cells("z").Value = "3"
+        row.Cells("pasillo").Value = "P2"
         Apply(f.DataGridView1, f.ActionCB, f.Button2, "Actualizar", row)
-        Dim dt = Table("SELECT location_name, is_scrap, is_return, x, z FROM location WHERE location_id = @p0", loc)
+        Dim dt = Table("SELECT location_name, is_scrap, is_return, pasillo, x, z FROM location WHERE location_id = @p0", loc)
         Assert.Equal("B-7", dt.Rows(0)("location_name"))
+        Assert.Equal("P2", dt.Rows(0)("pasillo"))
         Assert.Equal(1, CInt(dt.Rows(0)("is_scrap")))
         Assert.Equal("1", dt.Rows(0)("x"))
         Assert.Equal("3", dt.Rows(0)("z"))
