@@ -163,11 +163,14 @@ Module ModelDropshippingAlmex
             res = False
             Return res
         Catch ex As Exception
-            _addRequestTrack(data, ex.ToString, "0", sale_order_id, "CTI")
+            _addRequestTrack(data, ex.ToString, "0", sale_order_id, "Almex")
             row  = New String() {sale_order_id,"ERROR",ex.ToString}
             WarehouseDeliveryOrderListLog.DataGridView1.Rows.Add(row)             
             res = False
             Return res
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
