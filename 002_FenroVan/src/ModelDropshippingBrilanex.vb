@@ -47,8 +47,8 @@ Module ModelDropshippingBrilanex
         strSoap &= "<destinoColonia>Centro</destinoColonia>"
         strSoap &= "<destinoDireccion>Calle Ejemplo 100</destinoDireccion>"
         strSoap &= "<anexo2>" & tracking_number & "</anexo2>"  '//tracking number
-        strSoap &= "<doctoFecha>20/03/2018</doctoFecha>"
-        strSoap &= "<doctoFechaVigencia>20/03/2018</doctoFechaVigencia>"
+        strSoap &= "<doctoFecha>" & Date.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "</doctoFecha>"
+        strSoap &= "<doctoFechaVigencia>" & Date.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "</doctoFechaVigencia>"
         ' The reference is sent as "MKZ" plus the given value, so 123 becomes "MKZ123". The same
         ' form is repeated in detallesPedido. The request log keeps the unprefixed value.
         strSoap &= "<doctoReferencia>MKZ" & doctoReferencia & "</doctoReferencia>"
@@ -140,6 +140,7 @@ Module ModelDropshippingBrilanex
             End If
 
         Catch ex As Net.WebException
+            If ex.Response IsNot Nothing Then ex.Response.Close()
             ' The full exception text is stored in place of a response body.
             _addRequestTrack(strSoap, ex.ToString, doctoReferencia, sale_order_id, "Brilanex")
             Dim row As String() = {CStr(sale_order_id), "ERROR", ex.ToString}
