@@ -15,9 +15,9 @@ Module ModelDropshippingCtiGroup
             XMLData,
             url_content As String
         Dim myHttpWebRequest As System.Net.WebRequest
-        Dim myHttpWebResponse As System.Net.WebResponse
-        Dim responseStream As IO.Stream
-        Dim responseStreamReader As IO.StreamReader
+        Dim myHttpWebResponse As System.Net.WebResponse = Nothing
+        Dim responseStream As IO.Stream = Nothing
+        Dim responseStreamReader As IO.StreamReader = Nothing
         Dim cmd As New MySqlCommand("")
 
         cmd.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_CTIGROUP';"
@@ -29,7 +29,7 @@ Module ModelDropshippingCtiGroup
                    <soapenv:Body>
                       <tem:InsertarPedidos>
                          <tem:pedido>
-                            <tem:sale_order_id>" & sale_order_id & "</tem:sale_order_id>
+                            <tem:sale_order_id>" & _xmlText(sale_order_id) & "</tem:sale_order_id>
                             <tem:items>"
 
         ' A kit sends one Items entry per component, with lowercased SKUs. A plain product sends a
@@ -38,22 +38,22 @@ Module ModelDropshippingCtiGroup
             For x = 0 To KitItems.Tables(0).Rows.Count - 1 Step 1
                 XMLData &=
                     "<tem:Items>
-                                    <tem:sku>" & LCase(KitItems.Tables(0).Rows(x).Item("P_kit_product_id")) & "</tem:sku>
+                                    <tem:sku>" & _xmlText(LCase(KitItems.Tables(0).Rows(x).Item("P_kit_product_id"))) & "</tem:sku>
                                     <tem:quantity>" & KitItems.Tables(0).Rows(x).Item("P_quantity") * quantity & "</tem:quantity>
                                 </tem:Items>"
             Next
         Else
             XMLData &=
                     "<tem:Items>
-                                    <tem:sku>" & product_id & "</tem:sku>
+                                    <tem:sku>" & _xmlText(product_id) & "</tem:sku>
                                     <tem:quantity>" & quantity & "</tem:quantity>
                                 </tem:Items>"
         End If
         XMLData &=
                         "</tem:items>
-                        <tem:tracking_number>" & tracking_number & "</tem:tracking_number>
+                        <tem:tracking_number>" & _xmlText(tracking_number) & "</tem:tracking_number>
                         <tem:tracking>" & base64_tracking_number & "</tem:tracking>
-                        <tem:carrier>" & carrier_name & "</tem:carrier>
+                        <tem:carrier>" & _xmlText(carrier_name) & "</tem:carrier>
                         </tem:pedido>
                     </tem:InsertarPedidos>
                 </soapenv:Body>
@@ -120,6 +120,7 @@ Module ModelDropshippingCtiGroup
             Return _continue
         Catch err As System.Net.WebException
             _addRequestTrack(XMLData, err.ToString, "0", sale_order_id, "CTI")
+            If err.Response IsNot Nothing Then err.Response.Close()
             Dim row() = New String() {sale_order_id, "ERROR", err.ToString}
             WarehouseDeliveryOrderListLog.DataGridView1.Rows.Add(row)
             _continue = 0
@@ -130,6 +131,10 @@ Module ModelDropshippingCtiGroup
             WarehouseDeliveryOrderListLog.DataGridView1.Rows.Add(row)
             _continue = 0
             Return _continue
+        Finally
+            If responseStreamReader IsNot Nothing Then responseStreamReader.Close()
+            If responseStream IsNot Nothing Then responseStream.Close()
+            If myHttpWebResponse IsNot Nothing Then myHttpWebResponse.Close()
         End Try
 
     End Function

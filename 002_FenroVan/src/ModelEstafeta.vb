@@ -498,7 +498,7 @@ Module ModelEstafeta
     ''' Nothing and DBNull become an empty string. Other values go through CStr, and then &amp;,
     ''' &lt;, &gt;, " and ' are replaced by XML entities.
     ''' </summary>
-    Private Function _xmlText(ByVal value As Object) As String
+    Friend Function _xmlText(ByVal value As Object) As String
         If value Is Nothing OrElse IsDBNull(value) Then Return ""
         Return System.Security.SecurityElement.Escape(CStr(value))
     End Function
