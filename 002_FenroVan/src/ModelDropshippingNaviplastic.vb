@@ -27,10 +27,12 @@ Module ModelDropshippingNaviplastic
 
             Dim streamWriter As IO.Stream = request.GetRequestStream
             streamWriter.Write(System.Text.Encoding.UTF8.GetBytes(strParams), 0, System.Text.Encoding.UTF8.GetByteCount(strParams))
+            streamWriter.Close()
 
             response = request.GetResponse
             myReader = New System.IO.StreamReader(response.GetResponseStream)
             strms = myReader.ReadToEnd()
+            myReader.Close()
             response.Close()
             ModelMain._addRequestTrack(strParams, strms, "0", sale_order_id, "Naviplastic")
 
