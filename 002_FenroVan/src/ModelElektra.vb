@@ -27,10 +27,13 @@ Module ModelElektra
 
             Dim sendstream As System.IO.Stream = request.GetRequestStream
             sendstream.Write(bytes, 0, bytes.Count)
+            sendstream.Close()
 
             response = request.GetResponse
             myReader = New System.IO.StreamReader(response.GetResponseStream)
             strms = myReader.ReadToEnd()
+            myReader.Close()
+            response.Close()
 
         Catch ex As Exception
             strms = ex.Message
