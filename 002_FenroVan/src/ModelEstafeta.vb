@@ -221,6 +221,10 @@ Module ModelEstafeta
             reader = New StreamReader(dataStream)
             Dim responseFromServer As String = reader.ReadToEnd()
 
+            dataStream.Close()
+            reader.Close()
+            response.Close()
+
             ' The masked request is logged before the response is parsed, so a reply that fails to
             ' parse or lacks resultCode is still recorded. Only WebException is caught below, so
             ' such a failure reaches the caller.
@@ -241,10 +245,6 @@ Module ModelEstafeta
 
                 _result = responseFromServer
             End If
-
-            dataStream.Close()
-            reader.Close()
-            response.Close()
 
             Return _result
 
@@ -335,6 +335,10 @@ Module ModelEstafeta
             Dim responseFromServer As String = reader.ReadToEnd()
 
             _addRequestTrack(_maskCredentials(_final_xml), responseFromServer, "0", sale_order_id, "Estafeta")
+
+            dataStream.Close()
+            reader.Close()
+            response.Close()
 
             XMLRes.LoadXml(responseFromServer)
 
@@ -463,6 +467,10 @@ Module ModelEstafeta
 
             _addRequestTrack(_maskCredentials(_final_xml), responseFromServer, "0", sale_order_id, "Estafeta")
 
+            dataStream.Close()
+            reader.Close()
+            response.Close()
+
             XMLRes.LoadXml(responseFromServer)
 
             Dim _code As String = XMLRes.GetElementsByTagName("errorCode").Item(0).InnerXml
@@ -476,10 +484,6 @@ Module ModelEstafeta
 
                 _result = responseFromServer
             End If
-
-            dataStream.Close()
-            reader.Close()
-            response.Close()
 
             Return _result
 
