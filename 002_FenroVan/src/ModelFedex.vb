@@ -41,11 +41,14 @@ Module ModelFedex
             ' The length is a UTF-8 byte count rather than a character count, so multibyte
             ' characters are written whole.
             POSTstream.Write(POSTbuffer, 0, Encoding.UTF8.GetByteCount(strParams))
+            POSTstream.Close()
 
-            Dim response As HttpWebResponse = request.GetResponse()
-            reader = New StreamReader(response.GetResponseStream())
-            Dim resp As String = reader.ReadToEnd()
-            Return resp
+            Using response As HttpWebResponse = request.GetResponse()
+                reader = New StreamReader(response.GetResponseStream())
+                Dim resp As String = reader.ReadToEnd()
+                reader.Close()
+                Return resp
+            End Using
         Catch ex As System.Exception
             ' Every failure, including a missing endpoint (which comes back as "0" and cannot be
             ' used as a URI), returns "0". Callers must treat "0" as an error.
@@ -67,11 +70,14 @@ Module ModelFedex
             Dim POSTstream As Stream = request.GetRequestStream()
             Dim POSTbuffer As Byte() = Encoding.UTF8.GetBytes(strParams)
             POSTstream.Write(POSTbuffer, 0, Encoding.UTF8.GetByteCount(strParams))
+            POSTstream.Close()
 
-            Dim response As HttpWebResponse = request.GetResponse()
-            reader = New StreamReader(response.GetResponseStream())
-            Dim resp As String = reader.ReadToEnd()
-            Return resp
+            Using response As HttpWebResponse = request.GetResponse()
+                reader = New StreamReader(response.GetResponseStream())
+                Dim resp As String = reader.ReadToEnd()
+                reader.Close()
+                Return resp
+            End Using
         Catch ex As System.Exception
             ' Failures return "0", the same as the rate call.
             Return "0"
@@ -94,11 +100,14 @@ Module ModelFedex
             Dim POSTstream As Stream = request.GetRequestStream()
             Dim POSTbuffer As Byte() = Encoding.UTF8.GetBytes(strParams)
             POSTstream.Write(POSTbuffer, 0, Encoding.UTF8.GetByteCount(strParams))
+            POSTstream.Close()
 
-            Dim response As HttpWebResponse = request.GetResponse()
-            reader = New StreamReader(response.GetResponseStream())
-            Dim resp As String = reader.ReadToEnd()
-            Return resp
+            Using response As HttpWebResponse = request.GetResponse()
+                reader = New StreamReader(response.GetResponseStream())
+                Dim resp As String = reader.ReadToEnd()
+                reader.Close()
+                Return resp
+            End Using
         Catch ex As System.Exception
             ' Failures return "0", the same as the other courier calls.
             Return "0"
