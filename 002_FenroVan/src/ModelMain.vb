@@ -106,6 +106,7 @@ Module ModelMain
         Try
 
             Dim Start As Integer = InStr(1, HtmlBody, StartString)
+            If Start = 0 Then Return ""
             Dim HtmlLength As String = HtmlBody.Substring(Start)
             Dim EndLn As Integer = InStr(1, HtmlLength, EndString)
             HtmlLength = HtmlLength.Substring(Len(StartString) - 1, EndLn - Len(StartString))
