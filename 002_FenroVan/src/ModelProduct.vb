@@ -183,6 +183,7 @@ Module ModelProduct
                             `width`, 
                             `length`, 
                             `upc`,
+                            `is_kit`,
                             `package_quantity`,
                             `avoid_packing_count`,
                             `box_weight`, 
@@ -198,7 +199,7 @@ Module ModelProduct
                             @product_name,
                             @seller_sku,
                             @seller_sku,
-                            @seller_sku,
+                            @partnumber,
                             @cost_tax_inc,
                             @cost_tax_exc,
                             @discount,
@@ -216,6 +217,7 @@ Module ModelProduct
                             @width,
                             @length,
                             @upc,
+                            @is_kit,
                             @package_quantity,
                             @avoid_packing_count,
                             @box_weight,
@@ -246,6 +248,8 @@ Module ModelProduct
         _command.Parameters.AddWithValue("@width", width)
         _command.Parameters.AddWithValue("@length", lenght)
         _command.Parameters.AddWithValue("@upc", upc)
+        _command.Parameters.AddWithValue("@partnumber", partnumber)
+        _command.Parameters.AddWithValue("@is_kit", is_kit)
         _command.Parameters.AddWithValue("@package_quantity", package_quantity)
         _command.Parameters.AddWithValue("@avoid_packing_count", avoid_packing_count)
         _command.Parameters.AddWithValue("@box_weight", box_weight)
