@@ -75,7 +75,7 @@ Module ModelPurchase
 
         ' Only a discount above zero changes the cost. Otherwise the entered cost is sent as both
         ' the new and the current cost, with discount 0.
-        If IsNumeric(discount) And discount > 0 Then
+        If IsNumeric(discount) AndAlso discount > 0 Then
             Dim current_unit_cost_tax_inc = unit_cost_tax_inc
             Dim current_unit_cost_tax_exc = unit_cost_tax_exc
             ' Here the rate is taken off the entered cost: 100 at discount 10 gives 100 * 0.9 =
@@ -316,10 +316,11 @@ Module ModelPurchase
     ''' nothing reaches the caller.
     ''' </summary>
     Public Sub _sendEmail()
+        Dim smtp As Net.Mail.SmtpClient = Nothing
+        Dim mail As Net.Mail.MailMessage = Nothing
         Try
             ''''''''smtp mail server credentials
-            Dim smtp As New Net.Mail.SmtpClient
-            Dim mail As New Net.Mail.MailMessage
+            smtp = New Net.Mail.SmtpClient
             smtp.Credentials = New System.Net.NetworkCredential("purchasing@mail.example", "<smtp-password>")
             smtp.Port = 465
             smtp.Host = System.Configuration.ConfigurationManager.AppSettings("ZohoSmtpHost")
@@ -341,6 +342,9 @@ Module ModelPurchase
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If mail IsNot Nothing Then mail.Dispose()
+            If smtp IsNot Nothing Then smtp.Dispose()
         End Try
     End Sub
 
