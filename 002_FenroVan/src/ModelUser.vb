@@ -181,6 +181,8 @@ Module ModelUser
             Return True
 
         Catch ex As Exception
+            MDIParent1.UserID_lbl.Text = "0"
+            MsgBox(ex.Message, vbCritical, "Error")
             Return False
         End Try
     End Function
@@ -202,6 +204,8 @@ Module ModelUser
             End If
             Return True
         Catch ex As Exception
+            MDIParent1.AlphaLevelLBL.Text = "0"
+            MsgBox(ex.Message, vbCritical, "Error")
             Return False
         End Try
     End Function
