@@ -37,7 +37,7 @@ INSERT INTO m_configuration (name, value) VALUES
 ('ENDPOINT_WM_PANGEA_GETLABEL', 'http://127.0.0.1:5080/walmart/pangea/getlabel/'),
 ('ENDPOINT_EK_TOKEN', 'http://127.0.0.1:5080/elektra/oauth/token'), ('ENDPOINT_LN_ORDERS', 'http://127.0.0.1:5080/linio/orders/'),
 ('ENDPOINT_WM_TOKEN', 'http://127.0.0.1:5080/walmart/token'), ('ENDPOINT_WM_ORDERS', 'http://127.0.0.1:5080/walmart/orders/'),
-('MLM_ACCESS_TOKEN_MLCBT', 'local-mlcbt-token'), ('MLM_ACCESS_TOKEN_MLCBTMLCBT', 'local-mlcbt-token'),
+('MLM_ACCESS_TOKEN_MLCBT', 'local-mlcbt-token'),
 ('RedPack_ID', '1001'), ('RedPack_PIN', '1234'), ('RedPack_Cliente', '1001'),
 ('LABEL_PRINT_ML_FEDEX', 'LASER'), ('LABEL_PRINT_ML_ESTAFETA', 'LASER'), ('LABEL_PRINT_ML_PAQUETEXPRESS', 'LASER'), ('LABEL_PRINT_ML_HANDU', 'LASER'),
 ('LABEL_PRINT_ML_MelDistribucion', 'LASER'), ('LABEL_PRINT_ML_IENVIOS', 'LASER'), ('LABEL_PRINT_ML_99MIN', 'LASER'),

@@ -88,7 +88,7 @@ namespace PdfEdit.Drawing
     }
     public static class XColors { public static PSD.XColor Black => PSD.XColors.Black; }
     public static class XBrushes { public static PSD.XBrush Black => PSD.XBrushes.Black; }
-    public sealed class XImage { internal PSD.XImage Inner; public static XImage FromFile(string path) => new XImage { Inner = PSD.XImage.FromFile(path) }; }
+    public sealed class XImage : IDisposable { internal PSD.XImage Inner; public static XImage FromFile(string path) => new XImage { Inner = PSD.XImage.FromFile(path) }; public void Dispose() => Inner.Dispose(); }
     public sealed class XGraphics : IDisposable
     {
         PSD.XGraphics g;

@@ -57,6 +57,7 @@ Partial Module ModelWarehouse
 
 
         gfx.DrawImage(image_barcode, New Point(5, -40))
+        image_barcode.Dispose()
 
         Dim date_add_f As String = String.Format("{0:yyyy-MM-dd}", date_add)
         gfx.DrawString("*" & date_add_f & "*", text_font, XBrushes.Black, New Point(150, -40))
@@ -197,7 +198,7 @@ Partial Module ModelWarehouse
         result = oLabelPrinter.Print(dataToPrint)
 
         If result <> 0 Then
-
+            MsgBox("No se pudo imprimir el ticket: " & result.ToString(), vbInformation, "Aviso")
 
         Else
 
@@ -340,16 +341,16 @@ Partial Module ModelWarehouse
             web_dest = _execScalar(MYSQL_CMD)
             bc_url = web_dest & "?code=" & BarCodeString
 
-            Dim client_bc_ext As WebClient = New WebClient()
-            ' This first response is saved with an extra ".x" suffix and is not read again here.
-            ' The image kept is the second download.
-            client_bc_ext.DownloadFile(bc_url, barcodes_output_folder & "\" & final_image & ".x")
+            Using client_bc_ext As WebClient = New WebClient()
+                ' This first response is saved with an extra ".x" suffix and is not read again here.
+                ' The image kept is the second download.
+                client_bc_ext.DownloadFile(bc_url, barcodes_output_folder & "\" & final_image & ".x")
 
-            MYSQL_CMD.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_MKZ_BARCODEFOLDER';"
-            web_dest = _execScalar(MYSQL_CMD)
-            bc_url = web_dest & "_" & BarCodeString & ".jpg"
-            client_bc_ext.DownloadFile(bc_url, barcodes_output_folder & "\" & final_image)
-            client_bc_ext.Dispose()
+                MYSQL_CMD.CommandText = "SELECT value FROM m_configuration WHERE name = 'ENDPOINT_MKZ_BARCODEFOLDER';"
+                web_dest = _execScalar(MYSQL_CMD)
+                bc_url = web_dest & "_" & BarCodeString & ".jpg"
+                client_bc_ext.DownloadFile(bc_url, barcodes_output_folder & "\" & final_image)
+            End Using
 
 
             _downloadBarCode = True
@@ -366,7 +367,7 @@ Partial Module ModelWarehouse
         account_name = "MLCBT"
         ' This lookup is outside the Try block, so a database failure reaches the caller instead
         ' of returning a result.
-        MYSQL_CMD.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_MLCBT" & account_name & "'"
+        MYSQL_CMD.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_" & account_name & "'"
         access_token = _execScalar(MYSQL_CMD)
 
 
@@ -382,8 +383,9 @@ Partial Module ModelWarehouse
 
             final_pdf = sale_order_id & ".pdf"
             final_url = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
-            Dim client As WebClient = New WebClient()
-            client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
+            Using client As WebClient = New WebClient()
+                client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
+            End Using
             System.Threading.Thread.Sleep(250)
             _generateBarCode("0" & sale_order_id)
 
@@ -416,6 +418,7 @@ Partial Module ModelWarehouse
                     ' Matches the "0"-prefixed barcode generated just above for this order.
                     Dim image_barcode As XImage = XImage.FromFile("C:\MerchantExportCBT\barcodes\bc_0" & sale_order_id & ".jpg")
                     gfx.DrawImage(image_barcode, New Point(hb, 10))
+                    image_barcode.Dispose()
                 Else
                     gfx.DrawString(("SO: " & sale_order_id), custom_font, XBrushes.Black, New Point(hb, 10))
                 End If
@@ -467,14 +470,15 @@ Partial Module ModelWarehouse
         account_name = "MLCBT"
         ' This token lookup is outside the Try block, so its failure propagates to the caller
         ' instead of showing the message below.
-        MYSQL_CMD.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_MLCBT" & account_name & "'"
+        MYSQL_CMD.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_" & account_name & "'"
         access_token = _execScalar(MYSQL_CMD)
 
         Try
 
             final_url = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id & "&response_type=pdf&access_token=" & access_token
-            Dim client As WebClient = New WebClient()
-            client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
+            Using client As WebClient = New WebClient()
+                client.DownloadFile(final_url, guias_folder_path & "\" & final_pdf)
+            End Using
             System.Threading.Thread.Sleep(250)
             _download_MLLabel = True
 
