@@ -59,6 +59,7 @@ Partial Module ModelWarehouse
 
                 Dim img4 As XImage = XImage.FromFile("C:\MerchantExportCBT\barcodes\bc_0" & sale_order_id & ".jpg")
                 e.DrawImage(img4, New Point(page_width, 10))
+                img4.Dispose()
                 e.DrawString("SKU: " & product_id, font, XBrushes.Black, New Point(page_width, 65))
                 e.DrawString("SELLER_SKU: " & seller_sku, font, XBrushes.Black, New Point(page_width, 75))
                 e.DrawString("QTY: " & quantity, font, XBrushes.Black, New Point(page_width, 85))
