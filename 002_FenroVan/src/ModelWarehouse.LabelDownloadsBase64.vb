@@ -107,7 +107,7 @@ Partial Module ModelWarehouse
             ' Catch and the caller receives the exception.
             Dim fs As New IO.FileStream(_strPath & "\" & _strSO, IO.FileMode.Open)
             Dim aBuffer() As Byte
-            ReDim aBuffer(fs.Length)
+            ReDim aBuffer(fs.Length - 1)
             fs.Read(aBuffer, 0, fs.Length)
             fs.Close()
             Dim NewBase64String As String = Convert.ToBase64String(aBuffer)
@@ -228,7 +228,7 @@ Partial Module ModelWarehouse
 
             Dim fs As New IO.FileStream(_strPath & "\" & _strSO, IO.FileMode.Open)
             Dim aBuffer() As Byte
-            ReDim aBuffer(fs.Length)
+            ReDim aBuffer(fs.Length - 1)
             fs.Read(aBuffer, 0, fs.Length)
             fs.Close()
             Dim NewBase64String As String = Convert.ToBase64String(aBuffer)
