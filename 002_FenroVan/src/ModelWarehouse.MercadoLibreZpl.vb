@@ -22,8 +22,8 @@ Partial Module ModelWarehouse
         Try
             Dim unZipTargetPath As String = "C:\MerchantExportCBT\guias\" & sale_order_id
             ' The extracted folder marks the cache, so the label is downloaded only once. If
-            ' extraction fails after the folder is created, later calls skip the download and
-            ' return "0".
+            ' extraction fails, the folder is removed so a later call downloads the label
+            ' again.
             If Not IO.Directory.Exists(unZipTargetPath) Then
                 ' With name_account "MLCBT" this reads the row named MLM_ACCESS_TOKEN_MLCBT.
                 cmd.CommandText = "select `value` from m_configuration where `name` = 'MLM_ACCESS_TOKEN_" & name_account & "'"
@@ -31,12 +31,18 @@ Partial Module ModelWarehouse
                 rq = System.Configuration.ConfigurationManager.AppSettings("MercadoLibreHost") & "/shipment_labels?shipment_ids=" & shipment_id &
                      "&response_type=zpl2" &
                      "&access_token=" & MLM_ACCESS_TOKEN
-                Dim webclientDownloadLabel As New Net.WebClient()
-                ' The response is written to disk as a zip and unzipped below, so a body that is
-                ' not a zip archive ends in "0".
-                webclientDownloadLabel.DownloadFile(rq, targetPath & "\" & csvFileName)
+                Using webclientDownloadLabel As New Net.WebClient()
+                    ' The response is written to disk as a zip and unzipped below, so a body that is
+                    ' not a zip archive ends in "0".
+                    webclientDownloadLabel.DownloadFile(rq, targetPath & "\" & csvFileName)
+                End Using
                 IO.Directory.CreateDirectory(unZipTargetPath)
-                ZipFile.ExtractToDirectory(targetPath & "\" & csvFileName, unZipTargetPath)
+                Try
+                    ZipFile.ExtractToDirectory(targetPath & "\" & csvFileName, unZipTargetPath)
+                Catch
+                    IO.Directory.Delete(unZipTargetPath, True)
+                    Throw
+                End Try
             End If
             ' The file name must match the entry inside the downloaded archive.
             Using reader As New IO.StreamReader(IO.Path.Combine(unZipTargetPath, "Etiqueta de envio.txt"))
@@ -97,11 +103,11 @@ Partial Module ModelWarehouse
                             result = result.Replace("^FO478,240^AdN,0,0^FWN^FH^FDBILL THIRD PARTY^FS", "^FO478,240^AdN,0,0^FWN^FH^FDBILL THIRD PARTY^FS ^FO478,460^AdN,0,0^FWN^FH\^FDso: " & sale_order_id & "^FS ^FO478,480^AdN,0,0^FWN^FH\^FDsku: " & product_id & "^FS ^FO478,500^AdN,0,0^FWN^FH\^FD" & seller_sku & "^FS ^FO478,520^AdN,0,0^FWN^FH\^FDqty: " & quantity & "^FS") & vbNewLine
                         ElseIf InStr(1, result, "^FO135,365^A0N,23,23^FWN^FH\^FDOTROS^FS") > 0 Then ' serial
                             result = result.Replace("^FO135,365^A0N,23,23^FWN^FH\^FDOTROS^FS", "^FO135,365^A0N,23,23^FWN^FH\^FDOTROS^FS ^FO135,385^A0N,23,23^FWN^FH\^FDso:" & sale_order_id & "^FS ^FO135,405^A0N,23,23^FWN^FH\^FDsku:" & product_id & "^FS ^FO135,425^A0N,23,23^FWN^FH\^FD" & seller_sku & "^FS ^FO135,445^A0N,23,23^FWN^FH\^FDqty:" & quantity & "^FS") & vbNewLine
-                        ElseIf InStr(1, line, "^FX CUSTOM_DATA") > 0 Then
-                            result += line.Replace("^FX CUSTOM_DATA", "^FX CUSTOM_DATA ^FO235,585^A0N,23,23^FWN^FH\^FDso:" & sale_order_id & "^FS ^FO235,605^A0N,23,23^FWN^FH\^FDsku:" & product_id & "^FS ^FO235,625^A0N,23,23^FWN^FH\^FD" & seller_sku & "^FS ^FO235,645^A0N,23,23^FWN^FH\^FDqty:" & quantity & "^FS") & vbNewLine
+                        ElseIf InStr(1, result, "^FX CUSTOM_DATA") > 0 Then
+                            result = result.Replace("^FX CUSTOM_DATA", "^FX CUSTOM_DATA ^FO235,585^A0N,23,23^FWN^FH\^FDso:" & sale_order_id & "^FS ^FO235,605^A0N,23,23^FWN^FH\^FDsku:" & product_id & "^FS ^FO235,625^A0N,23,23^FWN^FH\^FD" & seller_sku & "^FS ^FO235,645^A0N,23,23^FWN^FH\^FDqty:" & quantity & "^FS") & vbNewLine
                             eti = True
-                        ElseIf InStr(1, line, "^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS") > 0 Then  ' xa,b
-                            result += line.Replace("^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS", "^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS ^FO235,685^A0N,23,23^FWN^FH\^FDso:" & sale_order_id & "^FS ^FO235,705^A0N,23,23^FWN^FH\^FDsku:" & product_id & "^FS ^FO235,725^A0N,23,23^FWN^FH\^FD" & seller_sku & "^FS ^FO235,745^A0N,23,23^FWN^FH\^FDqty:" & quantity & "^FS") & vbNewLine
+                        ElseIf InStr(1, result, "^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS") > 0 Then  ' xa,b
+                            result = result.Replace("^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS", "^FO28,415^A0N,40,35^FWN^FH^FDDESTINATARIO^FS ^FO235,685^A0N,23,23^FWN^FH\^FDso:" & sale_order_id & "^FS ^FO235,705^A0N,23,23^FWN^FH\^FDsku:" & product_id & "^FS ^FO235,725^A0N,23,23^FWN^FH\^FD" & seller_sku & "^FS ^FO235,745^A0N,23,23^FWN^FH\^FDqty:" & quantity & "^FS") & vbNewLine
                             eti = True
                         ElseIf InStr(1, result, "^FDRef:^FS") > 0 Then ' xa,d
                             result = result.Replace("^FDRef:^FS", "^FDRef:^FS ^FT12,662^A0N,,21^FDso:" & sale_order_id & "^FS ^FT12,682^A0N,,21^FDsku:" & product_id & "^FS ^FT12,702^A0N,,21^FD" & seller_sku & "^FS ^FT12,722^A0N,,21^FDqty:" & quantity & "^FS") & vbNewLine
