@@ -48,7 +48,7 @@ Partial Module ModelWarehouse
                         ' Lines holding this ^GFB graphic command are dropped from the output.
                         If InStr(1, str, "^GFB,192,192,3", CompareMethod.Binary) > 0 Then
                             str = str
-                        Else
+                        ElseIf temp OrElse InStr(1, str, "^FO478,262^AdN,0,0^FWN^FH^FDBILL SENDER^FS", CompareMethod.Binary) = 0 Then
                             zpl = zpl + (str + (ControlChars.Cr + ControlChars.Lf))
                         End If
                         ' Only the first BILL SENDER line gets the order, reference, SKU, seller
@@ -100,10 +100,9 @@ Partial Module ModelWarehouse
         End Try
     End Function
     Sub _printTrackingNumberList(carrier_name, batch, dataset_list)
-        ' "/" divides as floating point and then rounds to Integer. The loop runs contador + 1
-        ' times, so 100 rows give 2.22 -> 2, which is 3 pages. 45 rows give 1, which is 2 pages,
-        ' the second with no rows.
-        Dim contador As Integer = dataset_list.Tables(0).Rows.Count / 45
+        ' contador is the index of the last page. The loop runs contador + 1 times, so 100 rows
+        ' give 2, which is 3 pages. 45 rows give 0, which is 1 page.
+        Dim contador As Integer = (dataset_list.Tables(0).Rows.Count - 1) \ 45
         Dim count As Integer = 0
         Dim count2 As Integer = 0
 
