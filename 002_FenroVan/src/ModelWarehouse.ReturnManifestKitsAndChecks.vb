@@ -116,6 +116,8 @@ Partial Module ModelWarehouse
 
             result = pp.Print(PDFFileName)
             If result = PdfPrintingNet.PdfPrint.Status.OK Then
+            Else
+                MsgBox("No se pudo imprimir el manifiesto " & PDFFileName & ": " & result.ToString(), MsgBoxStyle.Information, "Error")
             End If
         Next
     End Sub
@@ -222,7 +224,7 @@ Partial Module ModelWarehouse
                     ElseIf carrier_name.ToString().StartsWith("MEL") Then
                         label_style = "1-1"
                         competitorLayout = False
-                    ElseIf carrier_name.ToString().IndexOf("ESTAFETA", StringComparison.CurrentCultureIgnoreCase) <> 0 Then
+                    ElseIf carrier_name.ToString().IndexOf("ESTAFETA", StringComparison.CurrentCultureIgnoreCase) >= 0 Then
                         label_style = "1-1"
                         competitorLayout = False
                     Else
