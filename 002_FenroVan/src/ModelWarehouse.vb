@@ -58,6 +58,7 @@ Partial Module ModelWarehouse
             'print barcode image
             objImage = XImage.FromFile("C:\MerchantExportCBT\barcodes\bc_" & sale_order_id & ".jpg")
             gfx.DrawImage(objImage, New Point(5, -60))
+            objImage.Dispose()
         Else
             gfx.DrawString("SO:" & sale_order_id, smallFont, XBrushes.Black, New Point(5, -60))
         End If
@@ -134,9 +135,12 @@ Partial Module ModelWarehouse
         gfx.DrawLine(pen, New Point(5, 145), New Point(300, 145))
 
 
+        If IsDBNull(location_name) Then location_name = "NA"
         gfx.DrawString(location_name, smallFont, XBrushes.Black, New Point(5, 160))
         gfx.DrawString(seller_sku, bigFont, XBrushes.Black, New Point(75, 160))
+        If IsDBNull(product_name) Then product_name = "NA"
         gfx.DrawString(product_name, verySmallFont, XBrushes.Black, New Point(75, 170)) 'nombre del producto
+        If IsDBNull(supplier_name) Then supplier_name = "NA"
         gfx.DrawString(supplier_name, verySmallFont, XBrushes.Black, New Point(75, 180))
         gfx.DrawString(quantity, veryBigFont, XBrushes.Black, New Point(230, 160))
         gfx.DrawLine(pen, New Point(5, 190), New Point(300, 190))
@@ -186,6 +190,7 @@ Partial Module ModelWarehouse
 
         If status = PdfPrint.Status.StatusOK Then
         Else
+            MsgBox("No se pudo imprimir la etiqueta: " & status.ToString(), vbInformation, "Aviso")
         End If
 
     End Sub
@@ -231,6 +236,7 @@ Partial Module ModelWarehouse
         objImage = XImage.FromFile("C:\MerchantExportCBT\barcodes\bc_" & sale_order_id & ".jpg")
         ' Drawn at -40 here, while the single-item label draws it at -60.
         gfx.DrawImage(objImage, New Point(5, -40))
+        objImage.Dispose()
 
         'sale_order_date
         Dim date_add_str As String
@@ -347,6 +353,7 @@ Partial Module ModelWarehouse
 
         If status = PdfPrint.Status.StatusOK Then
         Else
+            MsgBox("No se pudo imprimir la etiqueta: " & status.ToString(), vbInformation, "Aviso")
         End If
 
     End Sub
