@@ -143,6 +143,7 @@ Public Class ProductFormfrm
                 _loadKitItems(product_id)
             Else
                 KitCHKB.Checked = False
+                DataGridView3.Rows.Clear()
             End If
 
 
@@ -829,9 +830,8 @@ Public Class ProductFormfrm
             kit_seller_sku = DataGridView3.Rows(o).Cells("kit_seller_sku").Value
 
             ' A kit_id of 0 means insert and any other value means update. The first duplicate
-            ' stops the loop, so earlier rows stay saved and is_kit is not written. Inserted rows
-            ' keep kit_id 0 in the grid, so saving again meets them through _existKit and stops
-            ' there.
+            ' stops the loop, so earlier rows stay saved and is_kit is not written. After a save
+            ' the grid is reloaded, so inserted rows carry their stored kit_id.
             If DataGridView3.Rows(o).Cells("kit_id").Value = 0 Then
                 If _existKit(product_id, kit_product_id) = False Then
                     _addKitProduct(product_id, kit_product_id, kit_quantity)
@@ -854,6 +854,7 @@ Public Class ProductFormfrm
         End If
 
         ModelMain._InsertUpdateData(_command)
+        _loadKitItems(product_id)
         MsgBox("Se guardo correctamente la información")
 
     End Sub
@@ -879,10 +880,11 @@ Public Class ProductFormfrm
     End Sub
 
     ''' <summary>
-    ''' Called only for products marked as kits. Rows are appended to DataGridView3, and kit_id is
-    ''' kept so later saves update rather than insert.
+    ''' Called for products marked as kits and after saving components. DataGridView3 is cleared
+    ''' and refilled, and kit_id is kept so later saves update rather than insert.
     ''' </summary>
     Sub _loadKitItems(ByVal main_product_id)
+        DataGridView3.Rows.Clear()
         Dim _SearchCommand As New MySqlCommand
         ' The inner join leaves out any component that has no row in v_getProductListFull_2.
         _SearchCommand.CommandText = "SELECT a.kit_id, a.product_id, a.kit_product_id, a.quantity, a.date_created, a.user_id, b.seller_sku, b.product_name, b.cost_tax_inc " &

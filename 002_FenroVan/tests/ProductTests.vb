@@ -227,6 +227,13 @@ Public Class ProductTests
         Assert.Contains("Se guardo correctamente la información", Messages)
         Assert.Equal(3, Scalar("SELECT quantity FROM product_kit WHERE product_id = @p0 AND kit_product_id = @p1", id, part))
         Assert.Equal(1, CInt(Scalar("SELECT is_kit FROM product WHERE product_id = @p0", id)))
+        'a second save updates the saved component instead of taking it for a duplicate
+        f.DataGridView3.Rows(0).Cells("kit_quantity").Value = "4"
+        Messages.Clear()
+        f.Button5.PerformClick()
+        Pump()
+        Assert.Contains("Se guardo correctamente la información", Messages)
+        Assert.Equal(4, Scalar("SELECT quantity FROM product_kit WHERE product_id = @p0 AND kit_product_id = @p1", id, part))
 
         Raise(f, "DataGridView3_UserDeletingRow", New DataGridViewRowCancelEventArgs(f.DataGridView3.Rows(0)))
         Assert.Equal(0L, Scalar("SELECT COUNT(*) FROM product_kit WHERE product_id = @p0", id))
