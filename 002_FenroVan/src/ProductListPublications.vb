@@ -261,6 +261,7 @@ Public Class ProductListPublications
         _res = ds.Tables(0).Rows.Count
         If _res <= 0 Then
             GroupBox9.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             Exit Sub
         End If
         GroupBox9.Text = "Resultado: " & _res & " registros"
