@@ -232,7 +232,7 @@ Public Class ProductStockUpdateCSV2
                             'Capturo error
                             product_id = 0
                             product_name = "ERROR"
-                            seller_sku = CType(ds.Tables(0).Rows(0)("seller_sku"), Object)
+                            seller_sku = ds.Tables(0).Rows(0)("seller_sku").ToString
                             supplier_name = "NA"
                             location_count = 0
                             location_name = "NA"
