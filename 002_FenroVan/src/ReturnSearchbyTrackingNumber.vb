@@ -272,6 +272,7 @@ Public Class ReturnSearchbyTrackingNumber
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         ' ColumnIndex is the position in the Columns collection, not DisplayIndex. Letting users
         ' reorder columns does not change which column opens which form.
         If e.ColumnIndex = 7 Then
@@ -281,6 +282,10 @@ Public Class ReturnSearchbyTrackingNumber
             If IsDBNull(DataGridView1.CurrentRow.Cells("id_return").Value) Then
                 'creo la devolucion
                 return_id = 0
+                If IsDBNull(DataGridView1.CurrentRow.Cells("product_id").Value) Then
+                    MsgBox("El pedido no tiene detalle para crear la devolucion", MsgBoxStyle.Critical, "Sin detalle")
+                    Exit Sub
+                End If
                 Dim DialogResult As Integer
                 DialogResult = Telerik.WinControls.RadMessageBox.Show("¿Desea crear una devolucion de este pedido?", "Aviso", MessageBoxButtons.YesNo, Telerik.WinControls.RadMessageIcon.Question)
                 If DialogResult = System.Windows.Forms.DialogResult.No Then
@@ -337,6 +342,7 @@ Public Class ReturnSearchbyTrackingNumber
             ' reused instance would already be missing tabs from an earlier order.
             SaleOrderDetailForm.Dispose()
 
+            If IsDBNull(DataGridView1.CurrentRow.Cells("sale_order_id").Value) Then Exit Sub
             Dim sale_order_id As Integer
             sale_order_id = DataGridView1.CurrentRow.Cells("sale_order_id").Value
             Dim ds As DataSet
