@@ -34,7 +34,7 @@ Public Class SaleOrderDetailChangePayForm
             cmd.CommandText = SQLString
             cmd.Parameters.AddWithValue("@payment_id", PaymentID)
             _InsertUpdateData(cmd)
-            SaleOrderDetailForm.PaymentNameTxt.Text = PaymentID
+            SaleOrderDetailForm.PaymentNameTxt.Text = Me.NewPaymentForm.Text
             Me.Dispose()
         Else
             MsgBox("No se seleccino un pedido de venta", vbInformation, "Aviso")

@@ -344,7 +344,7 @@ Public Class SalesTests
         Assert.Equal(1, kit.Rows.Count)
         Assert.Equal({"Cable " & c.Tag, "2"}, {CStr(kit.Rows(0)("Producto")), CStr(kit.Rows(0)("Cantidad"))})
         Assert.Equal(3, cart.Rows.Count)                      ' both lines of this order and the other order's line
-        Assert.Equal("2", seen("after"))
+        Assert.Equal("Transferencia", seen("after"))
         Assert.Equal(2L, CLng(Scalar("SELECT payment_id FROM sale_order_header WHERE sale_order_id = @p0", id)))
 
         ' The dialog is gone once closed; the next one opens fresh.
