@@ -26,6 +26,7 @@ Partial Public Class ShippmentList
         ' and the exception reaches the caller.
         str2 = ShipmentFormCB.SelectedValue.ToString()
         numberSearchString2 = Me.ProductIdLbl.Text
+        ErrorMessage = "sale_order_id: " & Convert.ToString(sale_order_id) & ", warehouse_id: " & str2 & ", product_id: " & numberSearchString2
         'Cabecera
         cmdDest.CommandText = "select a.warehouse_id,
        a.warehouse_name,a.reference,a.address_1,a.address_2,a.active,a.warehouse_type_id,a.company,
@@ -290,25 +291,29 @@ Partial Public Class ShippmentList
                             ""label_format"": ""pdf""
                           }"
             ' The body is sent as UTF-8. The count is the length of that same byte array.
-            myWebrequest.GetRequestStream().Write(
+            Using reqStream As System.IO.Stream = myWebrequest.GetRequestStream()
+                reqStream.Write(
   System.Text.Encoding.UTF8.GetBytes(textPost), 0,
      Enumerable.Count(System.Text.Encoding.UTF8.GetBytes(textPost)))
+            End Using
 
 
             ' A non-success HTTP status raises a WebException here. The catch below logs it with
             ' the request body.
-            Dim myresponse As System.Net.HttpWebResponse =
+            Using myresponse As System.Net.HttpWebResponse =
     CType(myWebrequest.GetResponse(), System.Net.HttpWebResponse)
 
-            Dim rdr As New System.IO.StreamReader(
+                Using rdr As New System.IO.StreamReader(
               myresponse.GetResponseStream())
 
-            response = rdr.ReadToEnd()
+                    response = rdr.ReadToEnd()
+                End Using
+            End Using
             Dim jsonEST As String = response
             Dim jsondeserialized As MerchantBLLWPF.Modelos.clsRespuestaEtiquetaSrEnvios =
                Newtonsoft.Json.JsonConvert.DeserializeObject(Of MerchantBLLWPF.Modelos.clsRespuestaEtiquetaSrEnvios)(jsonEST)
             warningFlag = jsondeserialized.data.attributes.status
-            If IsNothing(warningFlag) And warningFlag <> "ERROR" Then
+            If IsNothing(warningFlag) OrElse warningFlag <> "ERROR" Then
                 trackingNumber = jsondeserialized.data.attributes.tracking_number
                 donwloadLink = jsondeserialized.data.attributes.label_url
                 trakingurl = jsondeserialized.data.attributes.tracking_url_provider
@@ -362,6 +367,9 @@ Partial Public Class ShippmentList
                 ModelMain._addRequestTrack(textPost, response, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch Sr. Envios")
                 Return True
             Else
+                If IsNothing(jsondeserialized.data.attributes.error_message) Then
+                    Throw New Exception(warningFlag)
+                End If
                 Throw New Exception(jsondeserialized.data.attributes.error_message.Item(0).message)
             End If
 
