@@ -75,7 +75,7 @@ Partial Public Class ShippmentList
         Dim contenido As String = productRow.Item("seller_sku") & ", " & productRow.Item("product_id") & ", " & quantity
 
         Dim parameter As New JObject(
-            New JProperty("registro", "29/09/2020"),
+            New JProperty("registro", DateTime.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)),
             New JProperty("remitente", Convert.ToString(fromRow.Item("contact_name"))),
             New JProperty("compania", Convert.ToString(fromRow.Item("company"))),
             New JProperty("direccion", Convert.ToString(fromRow.Item("address_1"))),
@@ -142,13 +142,18 @@ Partial Public Class ShippmentList
 
             ' The length passed is the UTF-8 byte count, not the string length. These differ when
             ' names or addresses contain accented characters.
-            wrGETURL.GetRequestStream().Write(System.Text.Encoding.UTF8.GetBytes(reciever_info), 0, System.Text.Encoding.UTF8.GetBytes(reciever_info).Count)
+            Using requestStream As Stream = wrGETURL.GetRequestStream()
+                requestStream.Write(System.Text.Encoding.UTF8.GetBytes(reciever_info), 0, System.Text.Encoding.UTF8.GetBytes(reciever_info).Count)
+            End Using
 
             myHttpWebResponse = wrGETURL.GetResponse()
-            Dim receiveStream As Stream = myHttpWebResponse.GetResponseStream()
-            Dim readStream As New StreamReader(receiveStream)
-
-            label64 = readStream.ReadToEnd()
+            Using myHttpWebResponse
+                Using receiveStream As Stream = myHttpWebResponse.GetResponseStream()
+                    Using readStream As New StreamReader(receiveStream)
+                        label64 = readStream.ReadToEnd()
+                    End Using
+                End Using
+            End Using
             Dim stocld As String = CStr(label64)
 
             Dim jsnobj As JObject = JObject.Parse(stocld)
@@ -267,27 +272,27 @@ Partial Public Class ShippmentList
 
     Private Sub _handu_nacional_quote(sale_order_id, info_to, info_from, info_product)
 
-        ' Only whole-number bands are covered. A weight of 5.5, below 1 or above 200 matches no
-        ' band, so the cost stays 0 and no quote row is added.
+        ' A weight of 0 or less, or above 200, matches no band, so the cost stays 0 and no
+        ' quote row is added.
         Dim kgs As Double = info_product.Tables.Item(0).Rows.Item(0).Item("weight")
         Dim shipment_cost As Double
         Dim cp_dest As String = info_to.Tables.Item(0).Rows.Item(0).Item("shipping_zipcode")
 
         shipment_cost = 0
 
-        If kgs >= 1 And kgs <= 5 Then
+        If kgs > 0 And kgs <= 5 Then
             shipment_cost = 130.00
-        ElseIf kgs >= 6 And kgs <= 20 Then
+        ElseIf kgs > 5 And kgs <= 20 Then
             shipment_cost = 180.00
-        ElseIf kgs >= 21 And kgs <= 40 Then
+        ElseIf kgs > 20 And kgs <= 40 Then
             shipment_cost = 245.00
-        ElseIf kgs >= 41 And kgs <= 60 Then
+        ElseIf kgs > 40 And kgs <= 60 Then
             shipment_cost = 380.00
-        ElseIf kgs >= 61 And kgs <= 100 Then
+        ElseIf kgs > 60 And kgs <= 100 Then
             shipment_cost = 530.00
-        ElseIf kgs >= 101 And kgs <= 150 Then
+        ElseIf kgs > 100 And kgs <= 150 Then
             shipment_cost = 620.0
-        ElseIf kgs >= 151 And kgs <= 200 Then
+        ElseIf kgs > 150 And kgs <= 200 Then
             shipment_cost = 760.0
         End If
 
