@@ -131,6 +131,7 @@ Partial Public Class ShippmentList
 
             Dim stream = request.GetRequestStream()
             stream.Write(System.Text.Encoding.UTF8.GetBytes(jsonstring), 0, System.Text.Encoding.UTF8.GetBytes(jsonstring).Count)
+            stream.Close()
             ' A non-success HTTP status makes GetResponse throw a WebException. It is then logged
             ' with the exception message instead of the response body.
             response = request.GetResponse
@@ -138,6 +139,8 @@ Partial Public Class ShippmentList
             Dim reader As StreamReader = New StreamReader(response.GetResponseStream())
 
             dataString = reader.ReadToEnd()
+            reader.Close()
+            response.Close()
             Dim result As String = dataString
             Dim objJson As JObject = JObject.Parse(result)
             ' Either of the two status texts counts as success. Anything else, including a missing
@@ -269,7 +272,9 @@ Partial Public Class ShippmentList
             envia.destinatario.direccion.num_int = ""
 
             Dim resultado As MerchantBLLWPF.Modelos.clsRespuestaEnviaIEnvios
+            ret = JObject.FromObject(envia).ToString()
             resultado = iEnviosInfo.CreaGuia(envia)
+            retError = JObject.FromObject(resultado).ToString()
 
             If resultado.error = False Then
 
