@@ -163,7 +163,7 @@ Partial Public Class ShippmentList
             ' g is still the request object here. The service response is in ListaGuias until g is
             ' reassigned below.
             Dim respuestajsoncobertura As String = JsonConvert.SerializeObject(g)
-            _addRequestTrack(respuestajsoncobertura, JsonConvert.SerializeObject(guias), "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch Cobertura RedPack")
+            _addRequestTrack(respuestajsoncobertura, JsonConvert.SerializeObject(ListaGuias), "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch Cobertura RedPack")
 
             g = ListaGuias(0)
             Dim cobertura As Boolean = False
