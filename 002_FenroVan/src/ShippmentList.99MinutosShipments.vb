@@ -90,11 +90,15 @@ Partial Public Class ShippmentList
                               ""country"": ""MEX""}
                             }"
 
-            request.GetRequestStream().Write(Encoding.UTF8.GetBytes(param), 0, Encoding.UTF8.GetBytes(param).Count)
+            Using requestStream = request.GetRequestStream()
+                requestStream.Write(Encoding.UTF8.GetBytes(param), 0, Encoding.UTF8.GetBytes(param).Count)
+            End Using
 
-            Dim response = DirectCast(request.GetResponse(), HttpWebResponse)
-            Dim reader = New StreamReader(response.GetResponseStream())
-            html = reader.ReadToEnd()
+            Using response = DirectCast(request.GetResponse(), HttpWebResponse)
+                Using reader = New StreamReader(response.GetResponseStream())
+                    html = reader.ReadToEnd()
+                End Using
+            End Using
             Dim objectJson = html
 
             Dim result = JObject.Parse(objectJson)
