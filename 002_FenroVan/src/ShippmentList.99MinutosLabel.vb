@@ -511,8 +511,8 @@ Partial Public Class ShippmentList
                         "                        ""receivedId"": """"," & vbCrLf &
                         "                        ""origin"": {" & vbCrLf &
                         "                             ""sender"": """ & JsonStringContent(OriginNombre) & """," & vbCrLf &
-                        "                             ""nameSender"": """ & JsonStringContent(OriginNombre) & """," & vbCrLf &
-                        "                             ""lastNameSender"": """ & JsonStringContent(OriginNombre) & """," & vbCrLf &
+                        "                             ""nameSender"": """ & JsonStringContent(OriginAPaterno) & """," & vbCrLf &
+                        "                             ""lastNameSender"": """ & JsonStringContent(OriginAMaterno) & """," & vbCrLf &
                         "                             ""emailSender"":""" & JsonStringContent(OriginEmail) & """," & vbCrLf &
                         "                             ""phoneSender"": """ & JsonStringContent(OriginTelefono) & """," & vbCrLf &
                         "                             ""addressOrigin"": """ & JsonStringContent(OriginHaciaEsquemaAddress) & """," & vbCrLf &
@@ -539,13 +539,19 @@ Partial Public Class ShippmentList
             ' The body is sent as UTF-8. The length written is the byte count, which is larger
             ' than the character count whenever the text contains accented characters.
             Dim dataS As Byte() = UTF8Encoding.UTF8.GetBytes(source)
-            request.GetRequestStream.Write(dataS, 0, dataS.Count)
+            Using requestStream As Stream = request.GetRequestStream()
+                requestStream.Write(dataS, 0, dataS.Count)
+            End Using
 
             ' A non-success HTTP status makes GetResponse throw WebException, which is handled by
             ' the Catch below.
             response = request.GetResponse()
-            reader = New StreamReader(response.GetResponseStream())
-            respStr = reader.ReadToEnd()
+            Using response
+                reader = New StreamReader(response.GetResponseStream())
+                Using reader
+                    respStr = reader.ReadToEnd()
+                End Using
+            End Using
 
             Dim respuesta99Min As Modelos.AttributesRespuestaEtiqueta99Minutos = JsonConvert.DeserializeObject(Of Modelos.AttributesRespuestaEtiqueta99Minutos)(respStr)
             ' First() throws if the response has no messages, and that exception goes to the
