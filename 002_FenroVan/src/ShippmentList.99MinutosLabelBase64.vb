@@ -54,10 +54,16 @@ Partial Public Class ShippmentList
                               ""orientation"": ""vertical""
                             }"
             Dim ArrayParams = Encoding.UTF8.GetBytes(orderData)
-            wReq99Minuto.GetRequestStream().Write(ArrayParams, 0, Encoding.UTF8.GetBytes(orderData).Count)
+            Using reqStream99Minutos As System.IO.Stream = wReq99Minuto.GetRequestStream()
+                reqStream99Minutos.Write(ArrayParams, 0, Encoding.UTF8.GetBytes(orderData).Count)
+            End Using
             wResp99Minutos = DirectCast(wReq99Minuto.GetResponse(), System.Net.HttpWebResponse)
-            response99Minutos = New System.IO.StreamReader(wResp99Minutos.GetResponseStream())
-            respStr99Minutos = response99Minutos.ReadToEnd
+            Using wResp99Minutos
+                response99Minutos = New System.IO.StreamReader(wResp99Minutos.GetResponseStream())
+                Using response99Minutos
+                    respStr99Minutos = response99Minutos.ReadToEnd
+                End Using
+            End Using
             Dim respGoEnvio99Minutos = respStr99Minutos
 
             Dim respObjGoEnvio = JsonConvert.DeserializeObject(Of MerchantBLLWPF.Modelos.AttributesRespuestaEtiquetaPdf99Minutos)(respGoEnvio99Minutos)
@@ -74,6 +80,7 @@ Partial Public Class ShippmentList
             End If
 
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
             respStr99Minutos = ex.Message
             MsgBox("Ocurrio un error al crear guia: " + Environment.NewLine + ex.Message, MsgBoxStyle.Critical, "Error")
             ' If the failure comes before the body is built, orderData is still Nothing here.
