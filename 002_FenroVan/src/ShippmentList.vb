@@ -284,17 +284,18 @@ Partial Public Class ShippmentList
 
         '' <Shipment_Form>
         Dim mySqlCommand1 As New MySqlCommand With {
-            .CommandText = "select warehouse_id,reference from warehouse where warehouse_type_id =1 and active = 1"
+            .CommandText = "select warehouse_id,reference from warehouse where warehouse_type_id =1 and active = 1 order by warehouse_id"
         }
         Dim dt As DataTable = ModelMain._GetDataTable(mySqlCommand1)
         With ShipmentFormCB
             .DataSource = dt
             .DisplayMember = "reference"
             .ValueMember = "warehouse_id"
-            ' Preselects the third active warehouse. The query has no ORDER BY, so which warehouse
-            ' that is depends on the row order the server returns, and it needs at least three
-            ' rows.
-            .SelectedIndex = 2
+            ' Preselects the third active warehouse, ordered by warehouse_id, when at least three
+            ' rows are returned.
+            If dt IsNot Nothing AndAlso dt.Rows.Count > 2 Then
+                .SelectedIndex = 2
+            End If
         End With
         '' </Shipment_Form>
 
