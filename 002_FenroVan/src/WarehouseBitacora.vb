@@ -69,8 +69,8 @@ Public Class WarehouseBitacora
             .SelectedIndex = 0
         End With
 
-        ' The search uses only the date part. With the end set to tomorrow, the default BETWEEN
-        ' range covers all of today.
+        ' The search uses only the date part. With the end set to tomorrow, the default range
+        ' covers all of today.
         DateTimePicker1.Value = Date.Now.AddDays(0)
         DateTimePicker2.Value = Date.Now.AddDays(1)
     End Sub
@@ -208,13 +208,13 @@ Public Class WarehouseBitacora
         End If
 
         ' "0" marks the date filter as off, and then only the last two months are searched. A
-        ' single day is matched with LIKE on the datetime text. Otherwise BETWEEN compares against
-        ' midnight of each day, so the end day contributes only rows stamped exactly 00:00:00.
+        ' single day is matched with LIKE on the datetime text. Otherwise the range runs from
+        ' midnight of the first day up to midnight after the end day, so the whole end day counts.
         If d__from <> "0" And d_until <> "0" Then
             If d__from = d_until Then
                 mysql_cmd.CommandText &= " AND (a.date_created like '%" & d__from & "%')"
             Else
-                mysql_cmd.CommandText &= " AND (a.date_created between '" & d__from & "' AND '" & d_until & "')"
+                mysql_cmd.CommandText &= " AND (a.date_created >= '" & d__from & "' AND a.date_created < DATE_ADD('" & d_until & "', INTERVAL 1 DAY))"
             End If
         Else
             mysql_cmd.CommandText &= " AND (a.date_created >= (DATE_SUB(CURDATE(), INTERVAL 2 MONTH)))"
@@ -469,10 +469,9 @@ Public Class WarehouseBitacora
             Directory.CreateDirectory(export_folder)
         End If
 
-        ' The name joins month, day and minute without padding: month 3, day 14, minute 5 give
-        ' bitacora_ventas_3145.txt. Different times can give the same name (1, 12, 5 and 11, 2, 5
-        ' both give 1125), and CreateText overwrites an existing file.
-        Dim createFile As IO.StreamWriter = File.CreateText(export_folder & "\bitacora_ventas_" & boot_now.Month & boot_now.Day & boot_now.Minute & ".txt")
+        ' The name carries the padded date and time down to the millisecond, e.g.
+        ' bitacora_ventas_20240314100507123.txt; CreateText overwrites an existing file.
+        Dim createFile As IO.StreamWriter = File.CreateText(export_folder & "\bitacora_ventas_" & boot_now.ToString("yyyyMMddHHmmssfff") & ".txt")
         Dim DelimiterField As String = ";"
         Dim num As Int32 = DataGridView1.Columns.Count - 1
         Dim dataTemp As String = ""
@@ -518,6 +517,9 @@ Public Class WarehouseBitacora
     ''' change which column opens the detail form or the purchase order page.
     ''' </summary>
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 Then
+            Exit Sub
+        End If
         If e.ColumnIndex = 2 Then
             Dim SelectedID As Integer = DataGridView1.CurrentRow.Cells("sale_order_id").Value
             SaleOrderDetailForm.SaleOrderDetailIdLBL.Text = DataGridView1.CurrentRow.Cells("sale_order_detail_id").Value
