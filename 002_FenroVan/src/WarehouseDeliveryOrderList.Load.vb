@@ -81,14 +81,14 @@ Partial Public Class WarehouseDeliveryOrderList
 
         Dim ActionDt As New DataTable
         ' There is no placeholder row. If no active action exists for this form, the table is
-        ' empty and SelectedIndex = 0 throws ArgumentOutOfRangeException.
+        ' empty and no item is selected.
         V_GetSaleOrderHeaderListQuery.CommandText = "select action_name from merchant_action where action_active = 1 and action_form = 'WarehouseDeliveryOrderList' order by action_order;"
         ActionDt = _GetDataTable(V_GetSaleOrderHeaderListQuery)
         With ActionMerchantCB
             .DataSource = ActionDt
             .DisplayMember = "action_name"
             .ValueMember = "action_name"
-            .SelectedIndex = 0
+            If ActionDt.Rows.Count > 0 Then .SelectedIndex = 0
         End With
 
         'Carrier
