@@ -37,19 +37,19 @@ Partial Public Class WarehouseDeliveryOrderList
             customer += row.Row.ItemArray(0) & ","
             Next
             ' Cut the trailing comma left by the loop, so "3,7," becomes "3,7".
-            customer = customer.Substring(0, customer.Length - 1)
+            If customer.Length > 0 Then customer = customer.Substring(0, customer.Length - 1)
 
             supplier = ""
             For Each row In Me.SupplierIdLB.SelectedItems
                 supplier += row.Row.ItemArray(0) & ","
             Next
-            supplier = supplier.Substring(0, supplier.Length - 1)
+            If supplier.Length > 0 Then supplier = supplier.Substring(0, supplier.Length - 1)
 
             status = ""
             For Each row In Me.StatusIdLB.SelectedItems
                 status += row.Row.ItemArray(0) & ","
             Next
-            status = status.Substring(0, status.Length - 1)
+            If status.Length > 0 Then status = status.Substring(0, status.Length - 1)
 
             channelstatus = ""
             For Each row In Me.ChannelStatusLB.SelectedItems
@@ -58,7 +58,7 @@ Partial Public Class WarehouseDeliveryOrderList
             ' Each value is followed by "','" and the last two characters are cut, leaving a
             ' trailing quote. For example, A and B give "A','B','", which is cut to "A','B'". The
             ' filter below opens it with "('" to form ('A','B').
-            channelstatus = channelstatus.Substring(0, channelstatus.Length - 2)
+            If channelstatus.Length > 0 Then channelstatus = channelstatus.Substring(0, channelstatus.Length - 2)
 
             ' The selected value is converted from its string form to an Integer, so the combo box
             ' values must be numeric.
@@ -263,7 +263,7 @@ Partial Public Class WarehouseDeliveryOrderList
 
             If Not carrier_name = "--Todos--" Then
                 cmd.Parameters.AddWithValue("@carrier_name", "%" & carrier_name & "%")
-                cmd.CommandText += (" AND carrier_name like @carrier_name")
+                cmd.CommandText += (" AND (case when ((`soh`.`shipment_provider` = '') or isnull(`soh`.`shipment_provider`)) then convert((select `s`.`carrier_name` from `shipping_label_info` `s` where (`s`.`sale_order_id` = `soh`.`sale_order_id`) order by `s`.`date_created` desc limit 1) using utf8) when (`sod`.`sale_order_status_id` in (6, 8, 2) and `soh`.`customer_id` <> 81) then convert(if((`soh`.`shipment_provider` = 'custom'), convert((select `s`.`carrier_name` from `shipping_label_info` `s` where (`s`.`sale_order_id` = `soh`.`sale_order_id`) order by `s`.`date_created` desc limit 1) using utf8), `soh`.`shipment_provider`) using utf8) else (case when ((`soh`.`customer_id` = 23) or (`soh`.`customer_id` = 80) or (`soh`.`customer_id` = 27) or (`soh`.`customer_id` = 53)) then `soh`.`shipment_provider` when (`soh`.`customer_id` = 81) then `carrier`.`carrier_name` else `carrier`.`carrier_name` end) end) like @carrier_name")
             End If
 
             ' Stock filter on the summed quantity in the listed warehouses and location types. SQL
@@ -319,6 +319,8 @@ Partial Public Class WarehouseDeliveryOrderList
             If dd1 > dd2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                System.Windows.Forms.Application.UseWaitCursor = False
+                FenroVan.MDIParent1.MDIMessage_lbl.Text = "..."
                 Telerik.WinControls.RadMessageBox.Show("La fecha final debe ser posterior a la inicial.", "Fecha incorrecta", Windows.Forms.MessageBoxButtons.OK, Telerik.WinControls.RadMessageIcon.Error)
                 Exit Sub
 
@@ -335,7 +337,7 @@ Partial Public Class WarehouseDeliveryOrderList
                 If dd1 = dd2 Then
                     cmd.CommandText = cmd.CommandText & " AND sod.date_add like '%" & dd1 & "%'"
                 Else
-                    cmd.CommandText = cmd.CommandText & " AND sod.date_add between '" & dd1 & "' AND '" & dd2 & "'"
+                    cmd.CommandText = cmd.CommandText & " AND sod.date_add >= '" & dd1 & "' AND sod.date_add < DATE_ADD('" & dd2 & "', INTERVAL 1 DAY)"
                 End If
             Else
                 ' Without a date filter, results are limited to lines added in the last two
