@@ -18,7 +18,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
         Dim ds_form_action_list As DataSet
         Dim ds_warehouse_list As DataSet
 
-        command.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_name ORDER BY 2;"
+        command.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_id, customer_name ORDER BY 2;"
         ds_channel_list = _GetDataSet(command, "ds_channel_list")
 
         With CustomerIdLB
