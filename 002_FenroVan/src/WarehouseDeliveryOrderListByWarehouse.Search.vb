@@ -34,16 +34,16 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
         auxFilterDate_fin = String.Format("{0:yyyy-MM-dd}", date2)
 
         ' Builds "id1,id2," and the next line drops the trailing comma. With no customer selected
-        ' the aggregate is empty and Substring(0, -1) throws, so the list box must always have a
-        ' selection.
+        ' the aggregate is empty and value stays empty, so no customer filter is
+        ' applied.
         Dim aggregate = CustomerIdLB.SelectedItems.Aggregate("", Function(current, SelectItems) current + (SelectItems.Item("customer_id") & ","))
-        value = aggregate.Substring(0, aggregate.Length - 1)
+        value = aggregate.Substring(0, Math.Max(aggregate.Length - 1, 0))
 
         Dim aggregate_setstatus = StatusIdLB.SelectedItems.Aggregate("", Function(current, SelectItems) current + (SelectItems.Item("sale_order_status_id") & ","))
-        value_setstatus = aggregate_setstatus.Substring(0, aggregate_setstatus.Length - 1)
+        value_setstatus = aggregate_setstatus.Substring(0, Math.Max(aggregate_setstatus.Length - 1, 0))
 
         Dim aggregate_setstatus_channel = ChannelStatusLB.SelectedItems.Aggregate("", Function(current, SelectItems) current + (SelectItems.Item("status_name") & "','"))
-        value_setstatus_channel = aggregate_setstatus_channel.Substring(0, aggregate_setstatus_channel.Length - 2)
+        value_setstatus_channel = aggregate_setstatus_channel.Substring(0, Math.Max(aggregate_setstatus_channel.Length - 2, 0))
 
         warehouse_id = CInt((WarehouseIdCB.SelectedValue).ToString)
         carrierid = CarrierListLB.SelectedValue.ToString
@@ -317,9 +317,9 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                 ' A same-day range uses LIKE on the date prefix, so any time on that day matches.
                 Asql.CommandText = Asql.CommandText & " AND sod.date_add like '%" & auxFilterDate_init & "%'"
             Else
-                ' BETWEEN with date-only bounds is inclusive. If date_add holds times, the end
-                ' bound is midnight at the start of the final day.
-                Asql.CommandText = Asql.CommandText & " AND sod.date_add between '" & auxFilterDate_init & "' AND '" & auxFilterDate_fin & "'"
+                ' The range starts at midnight of the first day and runs up to, but not
+                ' including, midnight after the final day, so any time on the final day matches.
+                Asql.CommandText = Asql.CommandText & " AND sod.date_add >= '" & auxFilterDate_init & "' AND sod.date_add < DATE_ADD('" & auxFilterDate_fin & "', INTERVAL 1 DAY)"
             End If
         Else
             Asql.CommandText = Asql.CommandText & " AND sod.date_add >= (DATE_SUB(CURDATE(), INTERVAL 2 MONTH))"
