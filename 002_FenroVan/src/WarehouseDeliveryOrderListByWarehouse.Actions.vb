@@ -269,15 +269,14 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                             Else
                                                 If is_combo = 1 Then
                                                     Dim skuKit As String = ""
-                                                    Dim quant As String = ""
                                                     For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
                                                         ' This builds "+"-joined lists with a trailing "+".
                                                         ' Example: a kit of 2 × A and 1 × B with order
-                                                        ' quantity 3 gives skuKit "A+B+" and quant "6+3+".
-                                                        skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                                        quant += (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
+                                                        ' quantity 3 gives skuKit "A:6+B:3+", stamped with
+                                                        ' the order's quantity 3.
+                                                        skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
                                                     Next
-                                                    content = ModelWarehouse._base64converter(content, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                                    content = ModelWarehouse._base64converter(content, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                                 Else
                                                     content = ModelWarehouse._base64converter(content, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                                 End If
@@ -307,14 +306,12 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                         Else
                                             If is_combo = 1 Then
                                                 Dim skuKit As String = ""
-                                                Dim p_quant As String = ""
 
                                                 For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                                    skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                                    p_quant += (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
+                                                    skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
                                                 Next
 
-                                                content = ModelWarehouse._base64converter(content, id, product_id, skuKit, p_quant, action, customer_id, reference_order_number)
+                                                content = ModelWarehouse._base64converter(content, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                             Else
                                                 content = ModelWarehouse._base64converter(content, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                             End If
@@ -878,15 +875,13 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                             Case 80, 103 'claro CS
                                 Dim isMultiguia = ModelWarehouse._isMultiguia(id, 1)
 
-                                ' A multi-label that cannot be merged ends the whole run here.
-                                ' Later checked orders are not processed, and the final message,
-                                ' the log window and the grid refresh never happen.
+                                ' A multi-label that cannot be merged is logged here, and the
+                                ' stored label below is still tried for this order.
                                 If isMultiguia >= 1 Then
                                     resultado = ModelWarehouse._mergeTrackingLabelBase4(id, isMultiguia, 1, action)
                                     If resultado = "0" Then
                                         Dim line2 As String() = New [String]() {id, "ERROR", "No se pudo unir multiguia, revise que todas las guias esten correctas"}
                                         WarehouseDeliveryOrderListLog.DataGridView1.Rows.Add(line2)
-                                        Exit Sub
                                     End If
                                 Else
                                     If is_combo = 1 Then
@@ -1024,12 +1019,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                     If isLiverpool = True Then
                                         If is_combo = 1 Then
                                             Dim skuKit As String = ""
-                                            Dim quant As String = ""
                                             For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                                skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                                quant = (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
+                                                skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
                                             Next
-                                            resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                            resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                         Else
                                             resultado = ModelWarehouse._base64converter(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                         End If
@@ -1066,12 +1059,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                                     resultado = etiqueta
                                                     If is_combo = 1 Then
                                                         Dim skuKit As String = ""
-                                                        Dim quant As String = ""
                                                         For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                                            skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                                            quant = (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
+                                                            skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
                                                         Next
-                                                        resultado = ModelWarehouse._base64converterZPL(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                                        resultado = ModelWarehouse._base64converterZPL(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                                     Else
                                                         resultado = ModelWarehouse._base64converterZPL(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                                     End If
@@ -1205,12 +1196,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                 Else
                                     If is_combo = 1 Then
                                         Dim skuKit As String = ""
-                                        Dim quant As String = ""
                                         For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                            skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                            quant = (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
+                                            skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
                                         Next
-                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                     Else
                                         resultado = ModelWarehouse._base64converter(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                     End If
@@ -1312,12 +1301,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                 Else
                                     If is_combo = 1 Then
                                         Dim skuKit As String = ""
-                                        Dim quant As String = ""
                                         For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                            skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                            quant = (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
+                                            skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
                                         Next
-                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                     Else
                                         resultado = ModelWarehouse._base64converter(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                     End If
@@ -1355,12 +1342,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                 Else
                                     If is_combo = 1 Then
                                         Dim skuKit As String = ""
-                                        Dim quant As String = ""
                                         For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                            skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                            quant = (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
+                                            skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("quantity") * quantity) & "+"
                                         Next
-                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                     Else
                                         resultado = ModelWarehouse._base64converter(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                     End If
@@ -1399,12 +1384,10 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
                                 Else
                                     If is_combo = 1 Then
                                         Dim skuKit As String = ""
-                                        Dim quant As String = ""
                                         For i = 0 To isComboPackage.Tables(0).Rows.Count - 1
-                                            skuKit = isComboPackage.Tables(0).Rows(i).Item("seller_sku") & "+"
-                                            quant = (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
+                                            skuKit += isComboPackage.Tables(0).Rows(i).Item("seller_sku") & ":" & (isComboPackage.Tables(0).Rows(i).Item("p_quantity") * quantity) & "+"
                                         Next
-                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quant, action, customer_id, reference_order_number)
+                                        resultado = ModelWarehouse._base64converter(resultado, id, product_id, skuKit, quantity, action, customer_id, reference_order_number)
                                     Else
                                         resultado = ModelWarehouse._base64converter(resultado, id, product_id, seller_sku, quantity, action, customer_id, reference_order_number)
                                     End If

@@ -168,6 +168,19 @@ Public Class LabelsByWarehouseTests
         Assert.Contains(Sku, Job("C:\MerchantExportCBT\\picking_list_" & batch & "_0.pdf").Text)
         Assert.Equal("", OffPage("C:\MerchantExportCBT\\picking_list_" & batch & "_0.pdf"))
         Assert.True(Forms.WarehouseDeliveryOrderListLog.Visible)
+
+        'A Liverpool kit's label lists every component with its quantity.
+        Dim otherSku = Unique("SKU-")
+        Dim kit = Exec("INSERT INTO product (supplier_id, product_name, seller_sku, is_kit, active) SELECT supplier_id, 'Juego de jarras', @p0, 1, 1 FROM product WHERE product_id = @p1", Sku & "-K", ProductId)
+        Exec("INSERT INTO product_kit (product_id, kit_product_id, quantity) VALUES (@p0, @p1, 2), (@p0, @p2, 1)", kit,
+             ProductId, Exec("INSERT INTO product (product_name, seller_sku, is_kit, active) VALUES ('Tapa de jarra', @p0, 0, 1)", otherSku))
+        Dim lpKit = Pedido(100, "Fedex", tracking:="LPG" & Unique(""), reference:=Unique("LP"))
+        Exec("UPDATE sale_order_detail SET product_id = @p0 WHERE sale_order_id = @p1", kit, lpKit)
+        Aplica("ImprimirGuia", lpKit)
+        Assert.Equal("OK:Guia impresa correctamente", Log(lpKit))
+        Dim kitLabel = Job("C:\MerchantExportCBT\guias\" & lpKit & ".pdf").Text
+        Assert.Contains(Sku & ":2+", kitLabel)
+        Assert.Contains(otherSku & ":1+", kitLabel)
     End Sub
 
     <Fact>
