@@ -140,8 +140,8 @@ Public Class WarehouseListfrm
                     End If
                 End With
             Next
-            ' This always reloads the full list, whichever filter button is selected.
-            LoadDataGridViewWarehouseList("Todos")
+            ' This reloads the list with the filter of the selected button.
+            LoadDataGridViewWarehouseList(If(RadioButton1.IsChecked, "Activos", If(RadioButton2.IsChecked, "Inactivos", "Todos")))
         End If
     End Sub
 
