@@ -128,6 +128,7 @@ Public Class WarehousePickingProductSelection
 
             WarehousePickingForm.ScannedProductIdLbl.Text = _ds.Tables(0).Rows(0).Item("product_id")
             WarehousePickingForm.ProductNameTxt.Text = _ds.Tables(0).Rows(0).Item("product_name")
+            WarehousePickingForm._productSelected(_ds.Tables(0).Rows(0).Item("product_id"))
             Me.Dispose()
 
         End If
