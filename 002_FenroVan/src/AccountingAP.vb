@@ -206,7 +206,7 @@ Public Class AccountingAP
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' ColumnIndex is the column's index, not its display position, so 2 stays invoice_nbr even
         ' if the user drags columns.
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = 2 AndAlso e.RowIndex >= 0 Then
             ' Cells are read by column name, so their order on screen does not matter.
             Dim SelectedAP_ID As Integer = DataGridView1.CurrentRow.Cells("ap_id").Value
             AccountingPoPayments.InvoiceNbrTXT.Text = DataGridView1.CurrentRow.Cells("invoice_nbr").Value

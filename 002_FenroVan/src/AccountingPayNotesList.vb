@@ -178,7 +178,7 @@ Public Class AccountingPayNotesList
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' Column 1 is paynote_id only after the check column has been inserted at index 0.
-        If (e.ColumnIndex = 1) Then
+        If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 Then
             Dim paynote_id As Integer = DataGridView1.CurrentRow.Cells("paynote_id").Value
             ' The default form instance is reused, so each double-click overwrites the note number
             ' shown on the single detail screen.

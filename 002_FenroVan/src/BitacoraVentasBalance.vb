@@ -650,7 +650,7 @@ Public Class BitacoraVentasBalance
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' Index 2 is the sale_order_id column built in the search, so only that cell opens the
         ' detail form.
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = 2 AndAlso e.RowIndex >= 0 Then
             Dim DelOrderID As Integer
             DelOrderID = CInt(Me.DataGridView1.CurrentRow.Cells("sale_order_id").Value)
             ' Only the fields tested with IsDBNull below may be null. The others are assigned

@@ -58,7 +58,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
 
     ' A double-click on the #SO_iD column opens the order's detail, as in the sales log.
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        If e.ColumnIndex <> 2 Then
+        If e.ColumnIndex <> 2 OrElse e.RowIndex < 0 Then
             Exit Sub
         End If
         Dim fila As DataGridViewRow = Me.DataGridView1.CurrentRow
