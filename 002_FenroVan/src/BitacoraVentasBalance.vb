@@ -41,7 +41,7 @@ Public Class BitacoraVentasBalance
                                            "WHERE 1=1 " & _
                                               "AND (sale_order_type_id = 1) " & _
                                               "AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) " & _
-                                            "GROUP BY customer_name ORDER BY 2;"
+                                            "GROUP BY customer_id, customer_name ORDER BY 2;"
         Dim DS_customer_list As DataSet = _GetDataSet(Command, "ds_channel_list")
         With CustomerIdLB
             .DataSource = DS_customer_list.Tables(0)

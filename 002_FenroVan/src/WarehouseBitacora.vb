@@ -18,7 +18,7 @@ Public Class WarehouseBitacora
         ' Only customers with type 1 orders added in the last month appear, one row per name. No
         ' SelectedIndex is set, so nothing is selected at first and the customer filter starts
         ' off.
-        mysql_cmd = New MySqlConnector.MySqlCommand With {.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_name ORDER BY 2;"}
+        mysql_cmd = New MySqlConnector.MySqlCommand With {.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_id, customer_name ORDER BY 2;"}
         Dim ds_customer As DataSet = _GetDataSet(mysql_cmd, "ds_channel_list")
         With CustomerIdLB
             .DataSource = ds_customer.Tables(0)

@@ -33,9 +33,7 @@ Partial Public Class WarehouseDeliveryOrderList
         Dim V_GetSaleOrderHeaderListQuery As New MySqlCommand
         Dim V_GetSaleOrderHeaderListTbl As New DataTable
         ' Only customers with a type 1 order added in the last month appear. GROUP BY
-        ' customer_name keeps one row per name, so two customers sharing a name show as a single
-        ' entry.
-        V_GetSaleOrderHeaderListQuery.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_name ORDER BY 2;"
+        V_GetSaleOrderHeaderListQuery.CommandText = "SELECT 0 AS 'customer_id', '--Todos--' AS 'customer_name' UNION SELECT customer_id,customer_name FROM v_getSaleOrderHeaderList WHERE 1=1 AND (sale_order_type_id = 1) AND (date_add>=CURDATE() + INTERVAL '-1' MONTH) GROUP BY customer_id, customer_name ORDER BY 2;"
         V_GetSaleOrderHeaderListTbl = _GetDataTable(V_GetSaleOrderHeaderListQuery)
         With CustomerIdLB
             .DataSource = V_GetSaleOrderHeaderListTbl
