@@ -96,7 +96,7 @@ Public Class BitacoraVentasBalance
             .DisplayMember = "action_name"
             .ValueMember = "action_name"
             ' The first entry picked is the active action with the lowest action_order.
-            .SelectedIndex = 0
+            If DS_form_action_list.Tables(0).Rows.Count > 0 Then .SelectedIndex = 0
         End With
 
         'Establece las fechas iniciales

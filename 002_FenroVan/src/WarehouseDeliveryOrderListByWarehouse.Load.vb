@@ -64,7 +64,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
             .DataSource = ds_form_action_list.Tables(0)
             .DisplayMember = "action_name"
             .ValueMember = "action_name"
-            .SelectedIndex = 0
+            If ds_form_action_list.Tables(0).Rows.Count > 0 Then .SelectedIndex = 0
         End With
 
         ' A user whose warehouse_id is 0 is not tied to a warehouse and gets an "all" row (id 0)
