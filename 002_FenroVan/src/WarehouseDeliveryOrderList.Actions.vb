@@ -41,7 +41,7 @@ Partial Public Class WarehouseDeliveryOrderList
         If Not Directory.Exists(sPath) Then
             Directory.CreateDirectory(sPath)
         End If
-        Dim objWriter As StreamWriter = File.CreateText(sPath & "\salidas_" & fecha.Month & fecha.Day & fecha.Minute & ".txt")
+        Dim objWriter As StreamWriter = File.CreateText(sPath & "\salidas_" & fecha.ToString("yyyyMMddHHmmssfff") & ".txt")
         Dim separador As String = ";"
         Dim ColumnsCount As Integer = Me.DataGridView1.Columns.Count - 1
         Dim campos As New List(Of String)

@@ -29,7 +29,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
         If Not Directory.Exists(sPath) Then
             Directory.CreateDirectory(sPath)
         End If
-        Dim objWriter As StreamWriter = File.CreateText(sPath & "\salidas_almacen_" & fecha.Month & fecha.Day & fecha.Minute & ".txt")
+        Dim objWriter As StreamWriter = File.CreateText(sPath & "\salidas_almacen_" & fecha.ToString("yyyyMMddHHmmssfff") & ".txt")
         Dim separador As String = ";"
         Dim num As Integer = DataGridView1.Columns.Count - 1
         Dim rowstring As String = ""
