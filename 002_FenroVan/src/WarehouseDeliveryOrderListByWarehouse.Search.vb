@@ -227,10 +227,9 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
 
         If carrierid <> "--Todos--" Then
             Asql.Parameters.AddWithValue("@carrier", "%" & carrierid & "%")
-            ' WHERE cannot see the computed carrier_name alias, so this tests a base-table column
-            ' named carrier_name and not the CASE result that is shown in the grid. The % wrapping
-            ' makes it a substring match.
-            Asql.CommandText = Asql.CommandText & " AND carrier_name like @carrier"
+            ' WHERE cannot see the computed carrier_name alias, so this repeats the CASE of the
+            ' select list; both copies must stay identical. The % wrapping makes it a substring match.
+            Asql.CommandText = Asql.CommandText & " AND (case when ((`soh`.`shipment_provider` = '') or isnull(`soh`.`shipment_provider`)) then convert((select `s`.`carrier_name` from `merchantu`.`shipping_label_info` `s` where (`s`.`sale_order_id` = `soh`.`sale_order_id`) order by `s`.`date_created` desc limit 1) using utf8) when (`sod`.`sale_order_status_id` in (6, 8, 2) and `soh`.`customer_id` <> 81) then convert(if((`soh`.`shipment_provider` = 'custom'), convert((select `s`.`carrier_name` from `merchantu`.`shipping_label_info` `s` where (`s`.`sale_order_id` = `soh`.`sale_order_id`) order by `s`.`date_created` desc limit 1) using utf8), `soh`.`shipment_provider`) using utf8) else (case when ((`soh`.`customer_id` = 23) or (`soh`.`customer_id` = 80) or (`soh`.`customer_id` = 27) or (`soh`.`customer_id` = 53)) then `soh`.`shipment_provider` when (`soh`.`customer_id` = 81) then `merchantu`.`carrier`.`carrier_name` else `merchantu`.`carrier`.`carrier_name` end) end) like @carrier"
         End If
 
         ' 0 means no warehouse was chosen. w joins the location view on soh.warehouse_id =
