@@ -77,6 +77,7 @@ Public Class AccountingAP
             If FromDate > ToDate Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.", vbOKOnly)
                 Exit Sub
             End If
@@ -107,6 +108,7 @@ Public Class AccountingAP
         Dim primary_rows As Integer = Dts.Tables(0).Rows.Count
         If primary_rows <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & primary_rows & " registros"

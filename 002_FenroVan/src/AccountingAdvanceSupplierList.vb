@@ -82,6 +82,7 @@ Public Class AccountingAdvanceSupplierList
                 ' MUESTRO UN MENSAJE Y CAMBIO LOS CONTROLES A LA FECHA DE HOY
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.", vbCritical, "Aviso")
                 Exit Sub
             End If
@@ -114,6 +115,7 @@ Public Class AccountingAdvanceSupplierList
         ' SETTING STYLES TO DATAGRID AND SHOWING DATA SET RECORDS
         If rowcounter = 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & rowcounter & " registros"

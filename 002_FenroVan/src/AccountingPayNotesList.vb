@@ -73,6 +73,7 @@ Public Class AccountingPayNotesList
             If fd_dtvalue > sd_dtvalue Then
                 Me.DateTimePicker1.Value = Today
                 Me.DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -172,6 +173,7 @@ Public Class AccountingPayNotesList
             MDIParent1.MDIMessage_lbl.Text = "..."
         Else
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
         End If
     End Sub

@@ -191,6 +191,7 @@ Public Class BitacoraVentasBalance
             If StartDateValue > EndDateValue Then
                 Me.DateTimePicker1.Value = Today
                 Me.DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -253,10 +254,11 @@ Public Class BitacoraVentasBalance
         Dim Response_DS As DataSet = _GetDataSet(Command, "ds_orderlist") 'sends the query and returns a dataset
         Dim Records As Integer = Response_DS.Tables(0).Rows.Count
 
-        ' With no rows, the status label keeps "Ejecutando query..." and TXTTotalAmount keeps the
-        ' previous total. Both are only updated in the Else branch.
+        ' With no rows, TXTTotalAmount keeps the previous total. It is only updated in the Else
+        ' branch.
         If Records <= 0 Then
             Me.GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Return
         Else

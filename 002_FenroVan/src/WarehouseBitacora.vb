@@ -176,6 +176,7 @@ Public Class WarehouseBitacora
             If d__from > d_until Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -230,6 +231,7 @@ Public Class WarehouseBitacora
         ' 0 + 16 + 0 is an OK button with the critical icon.
         If ds_qty <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", 0 + 16 + 0, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & ds_qty & " registros"

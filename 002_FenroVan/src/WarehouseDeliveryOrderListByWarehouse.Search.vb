@@ -300,6 +300,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
             If auxFilterDate_init > auxFilterDate_fin Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -333,6 +334,7 @@ Partial Public Class WarehouseDeliveryOrderListByWarehouse
         ' Zero rows sets the result label, shows a message and leaves, and the grid stays unbound.
         If count_i <= 0 Then
             Me.GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Exit Sub
         End If
