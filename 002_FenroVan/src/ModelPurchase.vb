@@ -115,7 +115,7 @@ Module ModelPurchase
         Call _InsertUpdateData(cmdPurchaseOrderRow)
 
         '_updProductCost
-        If IsNumeric(discount) And discount > 0 Then
+        If IsNumeric(discount) AndAlso discount > 0 Then
 
             Dim current_unit_cost_tax_inc = unit_cost_tax_inc
             Dim current_unit_cost_tax_exc = unit_cost_tax_exc
@@ -176,7 +176,7 @@ Module ModelPurchase
         Call _InsertUpdateData_MX(cmdPurchaseOrderRow)
 
         '_updProductCost
-        If IsNumeric(discount) And discount > 0 Then
+        If IsNumeric(discount) AndAlso discount > 0 Then
 
             Dim current_unit_cost_tax_inc = unit_cost_tax_inc
             Dim current_unit_cost_tax_exc = unit_cost_tax_exc
