@@ -71,7 +71,7 @@ Module ModelDropshippingAlmex
                 data = data & "<cantidad>" & (KitItems.Tables(0).Rows(irem).Item("P_quantity") * quantity) & "</cantidad>"
                 ' Line numbers start at 1 and follow the kit row order.
                 data = data & "<idPartida>" & (irem + 1) & "</idPartida>"
-                data = data & "<skuId>" & (LCase(KitItems.Tables(0).Rows(irem).Item("seller_sku"))) & "</skuId>"
+                data = data & "<skuId>" & _xmlText(LCase(KitItems.Tables(0).Rows(irem).Item("seller_sku"))) & "</skuId>"
                 data = data & "</partidaList>"
             Next irem
         Else
@@ -79,7 +79,7 @@ Module ModelDropshippingAlmex
             data = data & "<partidaList>"
             data = data & "<cantidad>" & quantity & "</cantidad>"
             data = data & "<idPartida>1</idPartida>"
-            data = data & "<skuId>" & (LCase(seller_sku)) & "</skuId>"
+            data = data & "<skuId>" & _xmlText(LCase(seller_sku)) & "</skuId>"
             data = data & "</partidaList>"
         End If
 
@@ -97,8 +97,8 @@ Module ModelDropshippingAlmex
             data = data & "<guiaPdf>" & base64_tracking_number & "</guiaPdf>"
         End If        
         
-        data = data & "<guia>" & tracking_number & "</guia>"
-        data = data & "<claveTransporte>" & carrier_name & "</claveTransporte>"
+        data = data & "<guia>" & _xmlText(tracking_number) & "</guia>"
+        data = data & "<claveTransporte>" & _xmlText(carrier_name) & "</claveTransporte>"
         data = data & "<referenciaSalidaCliente></referenciaSalidaCliente>"
         data = data & "<salidaPrioridad>1</salidaPrioridad>"
         data = data & "</output>"

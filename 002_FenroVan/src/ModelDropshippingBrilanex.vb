@@ -46,7 +46,7 @@ Module ModelDropshippingBrilanex
         strSoap &= "<destinoCodigoPostal>01000</destinoCodigoPostal>"
         strSoap &= "<destinoColonia>Centro</destinoColonia>"
         strSoap &= "<destinoDireccion>Calle Ejemplo 100</destinoDireccion>"
-        strSoap &= "<anexo2>" & tracking_number & "</anexo2>"  '//tracking number
+        strSoap &= "<anexo2>" & _xmlText(tracking_number) & "</anexo2>"  '//tracking number
         strSoap &= "<doctoFecha>" & Date.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "</doctoFecha>"
         strSoap &= "<doctoFechaVigencia>" & Date.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "</doctoFechaVigencia>"
         ' The reference is sent as "MKZ" plus the given value, so 123 becomes "MKZ123". The same
@@ -63,10 +63,10 @@ Module ModelDropshippingBrilanex
         strSoap &= "<detallesPedido>"
         strSoap &= "<cantidadSolicitada>" & quantity & "</cantidadSolicitada>"
         strSoap &= "<claveLinea>1</claveLinea>"
-        strSoap &= "<claveProducto>" & codebar & "</claveProducto>"
+        strSoap &= "<claveProducto>" & _xmlText(codebar) & "</claveProducto>"
         strSoap &= "<doctoReferencia>MKZ" & doctoReferencia & "</doctoReferencia>"
         strSoap &= "<unidadMedida>2</unidadMedida>"
-        strSoap &= "<anexo6>" & seller_sku & "</anexo6>"
+        strSoap &= "<anexo6>" & _xmlText(seller_sku) & "</anexo6>"
         strSoap &= "<anexo7>1</anexo7>"
         strSoap &= "<anexo3></anexo3>"
         strSoap &= "<claveCaja>1</claveCaja>"

@@ -206,7 +206,7 @@ Public Class WarehouseDeliveryTests
     <InlineData("CARGOWISE", "cargowise", "CTI-CargoWise")>
     <InlineData("NAVIPLASTIC", "naviplastic", "Naviplastic")>
     Public Sub DropshippingSendsTheOrderToTheWarehouseOfTheChosenLocation(referencia As String, familia As String, fuente As String)
-        Dim a = Pedido()
+        Dim a = Pedido(tracking:="GUIA&")   'an ampersand that the XML senders must escape
         Dim destino = Ubicacion("Almacen " & referencia, referencia)
         EnDialogo(Of DropshippingWarehouseList)(Sub(d)
                                                     d.WarehouseIdCB.SelectedValue = destino
@@ -219,7 +219,7 @@ Public Class WarehouseDeliveryTests
         Assert.Equal(6, CInt(o("sale_order_status_id")))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = @p0 AND source = @p1", o("sale_order_id"), fuente)))
         Dim recibido = Recibidos(familia).Single(Function(r) CStr(r("order")) = CStr(o("sale_order_id")))
-        Assert.Equal("GUIA" & a, CStr(recibido("tracking")))
+        Assert.Equal("GUIA&" & a, CStr(recibido("tracking")))
         Assert.Equal(2, CInt(recibido("lines")(0)("quantity")))
         Assert.Contains(o("sale_order_id") & "|OK|Enviado a " & referencia & "/ALMACEN " & referencia, Log())
     End Sub
