@@ -68,7 +68,7 @@ Partial Public Class ShippmentList
         ' package fields from the product. email_dest reuses the warehouse contact email. Every
         ' value goes through JsonText, so the service receives all fields as strings.
         Dim parametro As New JObject From {
-            {"registro", JsonText("29/09/2020")},
+            {"registro", JsonText(DateTime.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture))},
             {"remitente", JsonText(info_from.Tables(0).Rows(0)("contact_name"))},
             {"compania", JsonText(info_from.Tables(0).Rows(0)("company"))},
             {"direccion", JsonText(info_from.Tables(0).Rows(0)("address_1"))},
