@@ -619,11 +619,10 @@ Partial Public Class ShippmentList
 
         Catch ex As Exception
             ' If the failure happens before the request body is built, sourceLog is still Nothing
-            ' and the log receives no request. Failures are logged under a different tag than
-            ' successes.
+            ' and the log receives no request.
             status_created = ex.Message
             MsgBox("Ocurrio un error al crear guia: " + Environment.NewLine + ex.Message, vbCritical, "Error")
-            _addRequestTrack(sourceLog, status_created, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch Sr. Envios")
+            _addRequestTrack(sourceLog, status_created, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "99Min")
             Return False
         End Try
 
