@@ -250,7 +250,7 @@ Partial Module ModelWarehouse
             result = oLabelPrinter.Print(dataToPrint)
 
             If result <> 0 Then
-
+                MsgBox("No se pudo imprimir la guia: " & result.ToString(), vbInformation, "Aviso")
             Else
 
             End If
@@ -287,7 +287,7 @@ Partial Module ModelWarehouse
         result = oLabelPrinter.Print(dataToPrint)
 
         If result <> 0 Then
-
+            MsgBox("No se pudo imprimir la guia: " & result.ToString(), vbInformation, "Aviso")
         Else
 
         End If

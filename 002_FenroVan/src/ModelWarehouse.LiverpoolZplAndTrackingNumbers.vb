@@ -204,6 +204,8 @@ Partial Module ModelWarehouse
 
             If status = PdfPrintingNet.PdfPrint.Status.OK Then
                 Continue For
+            Else
+                MsgBox("No se pudo imprimir " & strFileName & ": " & status.ToString(), MsgBoxStyle.Information, "Error")
             End If
 
         Next

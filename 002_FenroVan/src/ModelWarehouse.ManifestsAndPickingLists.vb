@@ -123,6 +123,7 @@ Partial Module ModelWarehouse
             Dim est As PdfPrintingNet.PdfPrint.Status = valor.Print(output_path)
             If est = PdfPrintingNet.PdfPrint.Status.OK Then
             Else
+                MsgBox("No se pudo imprimir " & output_path & ": " & est.ToString(), MsgBoxStyle.Information, "Error")
             End If
 
         Next
@@ -253,6 +254,7 @@ Partial Module ModelWarehouse
             Dim est As PdfPrintingNet.PdfPrint.Status = valor.Print(output_path)
             If est = PdfPrintingNet.PdfPrint.Status.OK Then
             Else
+                MsgBox("No se pudo imprimir " & output_path & ": " & est.ToString(), MsgBoxStyle.Information, "Error")
             End If
 
         Next
@@ -335,6 +337,7 @@ Partial Module ModelWarehouse
         Dim est As PdfPrintingNet.PdfPrint.Status = valor.Print(output_path)
         If est = PdfPrintingNet.PdfPrint.Status.OK Then
         Else
+            MsgBox("No se pudo imprimir " & output_path & ": " & est.ToString(), MsgBoxStyle.Information, "Error")
         End If
 
 
