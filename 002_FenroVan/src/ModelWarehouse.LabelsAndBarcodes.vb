@@ -132,8 +132,8 @@ Partial Module ModelWarehouse
 
                 gfx.DrawString(array_location_name(k), text_font, XBrushes.Black, New Point(5, top_qty))
                 gfx.DrawString(rowByskuIn("seller_sku"), channel_name_font, XBrushes.Black, New Point(75, top_qty))
-                gfx.DrawString(rowByskuIn("product_name"), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 10))
-                gfx.DrawString(rowByskuIn("supplier_name"), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 20))
+                gfx.DrawString(If(IsDBNull(rowByskuIn("product_name")), "NA", rowByskuIn("product_name")), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 10))
+                gfx.DrawString(If(IsDBNull(rowByskuIn("supplier_name")), "NA", rowByskuIn("supplier_name")), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 20))
                 ' The printed amount is units per kit times kits ordered, e.g. P_quantity 2 and
                 ' quantity 3 print 6.
                 gfx.DrawString(rowByskuIn("P_quantity") * quantity, quantity_font, XBrushes.Black, New Point(230, top_qty))
@@ -150,8 +150,8 @@ Partial Module ModelWarehouse
 
                 gfx.DrawString(array_location_name(k), text_font, XBrushes.Black, New Point(5, top_qty))
                 gfx.DrawString(row("seller_sku"), channel_name_font, XBrushes.Black, New Point(75, top_qty))
-                gfx.DrawString(row("product_name"), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 10))
-                gfx.DrawString(row("supplier_name"), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 20))
+                gfx.DrawString(If(IsDBNull(row("product_name")), "NA", row("product_name")), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 10))
+                gfx.DrawString(If(IsDBNull(row("supplier_name")), "NA", row("supplier_name")), seller_sku_font, XBrushes.Black, New Point(75, top_qty + 20))
                 gfx.DrawString(row("P_quantity") * quantity, quantity_font, XBrushes.Black, New Point(230, top_qty))
                 gfx.DrawLine(pen3, New Point(5, top_qty + 30), New Point(300, top_qty + 30))
                 top_qty = top_qty + 50
