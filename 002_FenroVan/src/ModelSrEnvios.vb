@@ -18,12 +18,16 @@ Module ModelSrEnvios
             request.Method = "POST"
             request.ContentType = "application/json"
             Dim body As Byte() = System.Text.Encoding.UTF8.GetBytes(textPost)
-            request.GetRequestStream().Write(body, 0, body.Length)
+            Using requestStream As IO.Stream = request.GetRequestStream()
+                requestStream.Write(body, 0, body.Length)
+            End Using
             Using reader As New IO.StreamReader(request.GetResponse().GetResponseStream())
                 response = reader.ReadToEnd()
             End Using
         Catch ex As Net.WebException When ex.Response IsNot Nothing
-            response = New IO.StreamReader(ex.Response.GetResponseStream()).ReadToEnd()
+            Using reader As New IO.StreamReader(ex.Response.GetResponseStream())
+                response = reader.ReadToEnd()
+            End Using
         Catch ex As Exception
             response = Newtonsoft.Json.JsonConvert.SerializeObject(New With {.error = "1", .message = ex.Message})
         End Try

@@ -29,8 +29,12 @@ Partial Public Class ShippmentList
             request.Method = "POST"
             request.ContentType = "application/json"
             Dim body As Byte() = System.Text.Encoding.UTF8.GetBytes(textPost)
-            request.GetRequestStream().Write(body, 0, body.Length)
-            response = New IO.StreamReader(request.GetResponse().GetResponseStream()).ReadToEnd()
+            Using requestStream As IO.Stream = request.GetRequestStream()
+                requestStream.Write(body, 0, body.Length)
+            End Using
+            Using reader As New IO.StreamReader(request.GetResponse().GetResponseStream())
+                response = reader.ReadToEnd()
+            End Using
 
             For Each rate As JToken In JObject.Parse(response).SelectTokens("$.included[?(@.type == 'rates')]")
                 DataGridViewSrEnvios.Rows.Add(New String() {False, rate.SelectToken("attributes.provider"), rate.SelectToken("attributes.service_level_name"),
