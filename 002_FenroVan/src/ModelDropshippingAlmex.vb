@@ -150,10 +150,6 @@ Module ModelDropshippingAlmex
                 res = False
             End If
 
-            dataStream.Close()
-            reader.Close()
-            response.Close()
-
             Return res        
 
         Catch ex As WebException

@@ -114,9 +114,6 @@ Module ModelDropshippingCtiGroup
                 _continue = 1
             End If
 
-            responseStream.Close()
-            responseStreamReader.Close()
-            myHttpWebResponse.Close()
             Return _continue
         Catch err As System.Net.WebException
             _addRequestTrack(XMLData, err.ToString, "0", sale_order_id, "CTI")

@@ -80,7 +80,7 @@ Partial Public Class ShippmentList
             End If
 
         Catch ex As Exception
-            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
+            TryCast(ex, WebException)?.Response?.Close()
             respStr99Minutos = ex.Message
             MsgBox("Ocurrio un error al crear guia: " + Environment.NewLine + ex.Message, MsgBoxStyle.Critical, "Error")
             ' If the failure comes before the body is built, orderData is still Nothing here.
