@@ -253,6 +253,9 @@ Public Class ReturnSearchbyTrackingNumber
             ' choose each row's colour.
             DataGridView1.Columns(11).Visible = False
 
+            ' No query selects the return's carrier, so every row carries the one read from the
+            ' scanned number's length above, and a double-click creates the return with it.
+            ds.Tables(0).Columns.Add("return_shipment_provider", GetType(String), "'" & Proveedor & "'")
             DataGridView1.DataSource = ds.Tables(0)
         End If
     End Sub

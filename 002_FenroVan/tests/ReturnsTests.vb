@@ -73,6 +73,11 @@ Public Class ReturnsTests
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.TrackingNumberTxt, {New KeyPressEventArgs(Convert.ToChar(13))})
         Pump()
         Assert.Equal(o.SaleOrderId, CInt(f.DataGridView1.Rows(0).Cells("sale_order_id").Value))
+        'A 34-character scan is a Fedex code: the return created from it carries Fedex (carrier 1).
+        TestSupport.Reset()
+        DoubleClick(f.DataGridView1, 7, 0)
+        Assert.Equal(1, CInt(Scalar("SELECT carrier_id FROM `return` WHERE reference_order_number = @p0", o.Reference)))
+        Forms.ReturnsForm.Dispose()
         f.Dispose()
     End Sub
 
