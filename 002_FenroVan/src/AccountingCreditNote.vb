@@ -84,9 +84,8 @@ Public Class AccountingCreditNote
         If Label4.Text = "0" Then
             'Inicio del proceso para guardar Nota de Credito
             Dim myConn As New MySqlCommand
-            ' An empty amount becomes 0 so the check below rejects it. Non-numeric text makes CDec
-            ' throw before any message is shown.
-            Dim amount As Decimal = If(AmountTXT.Text = "", 0D, CDec(AmountTXT.Text))
+            ' An empty or non-numeric amount becomes 0 so the check below rejects it.
+            Dim amount As Decimal = If(IsNumeric(AmountTXT.Text), CDec(AmountTXT.Text), 0D)
 
             If InvoiceCreditNoteTXT.Text = "" Then
                 MsgBox("Asignar FOLIO a nota de credito", 16, "Aviso")

@@ -246,6 +246,26 @@ Public Class AccountingTests
     End Sub
 
     <Fact>
+    Public Sub CreditNoteWithATextAmountIsRefused()
+        TestSupport.Reset()
+        Dim thrown As Exception = Nothing
+        WhenShown(Of AccountingCreditNote)(Sub(f)
+                                                f.SupplierIdCBX.SelectedValue = SupplierId
+                                                f.AmountTXT.Text = "ciento cincuenta"
+                                                f.TypeRelCBX.SelectedValue = 1
+                                                Try
+                                                    f.SaveCreditNoteBTN.PerformClick()
+                                                Catch ex As Exception
+                                                    thrown = ex
+                                                End Try
+                                                f.CloseBTN.PerformClick()
+                                            End Sub)
+        Main.NotaDeCreditoToolStripMenuItem.PerformClick()
+        Assert.Null(thrown)
+        Assert.Contains("Nota de credito en CEROS???", TestSupport.Messages)
+    End Sub
+
+    <Fact>
     Public Sub PayNoteIsListedAndOpened()
         Dim statusId = Exec("INSERT INTO paynote_status (status_name) VALUES (@p0)", Unique("Abierta "))
         Dim paynote = NewPayNote()
