@@ -38,6 +38,9 @@ Module ModelElektra
         Catch ex As Exception
             strms = ex.Message
         End Try
+        ' The answer, or the failure's message, goes to the request log under "Elektra", as the
+        ' library's order read logs its own.
+        ModelMain._addRequestTrack(request.RequestUri.ToString, strms, reference_order_number, DBNull.Value, "Elektra")
     End Sub
 
 End Module

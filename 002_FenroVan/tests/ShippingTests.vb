@@ -188,6 +188,9 @@ Public Class ShippingTests
             ModelElektra._EK_starthandling(reference, token)
             web.Headers(Net.HttpRequestHeader.Authorization) = "Bearer " & token
             Assert.Equal("handling", CStr(Newtonsoft.Json.Linq.JObject.Parse(web.DownloadString(orders & reference))("status")))
+            'A second start is refused (409): the refusal is in the request log.
+            ModelElektra._EK_starthandling(reference, token)
+            Assert.Contains("409", CStr(Scalar("SELECT response_str FROM pcg_request WHERE purchase_order_id = @p0 AND source = 'Elektra' ORDER BY id DESC LIMIT 1", reference)))
         End Using
     End Sub
 End Class
