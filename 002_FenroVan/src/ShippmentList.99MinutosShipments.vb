@@ -124,6 +124,7 @@ Partial Public Class ShippmentList
             ' GetResponse throws on an error HTTP status, so failed calls land here too. They are
             ' logged with the exception message in place of the reply. Rows already added stay in
             ' the grid.
+            TryCast(ex, WebException)?.Response?.Close()
             html = ex.Message
             _addRequestTrack(param, html, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch 99minutos")
         End Try

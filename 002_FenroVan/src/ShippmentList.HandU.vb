@@ -226,6 +226,7 @@ Partial Public Class ShippmentList
 
             ' Network errors, non-success HTTP responses and JSON parse errors all end here. The
             ' exception message is logged in place of a response body.
+            TryCast(ex, WebException)?.Response?.Close()
             label64 = ex.Message
             MsgBox("Ocurrio un error desconocido: " & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Error")
             ModelMain._addRequestTrack(request_log, label64, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch HandU")

@@ -194,6 +194,7 @@ Partial Public Class ShippmentList
             End If
 
         Catch ex As Exception
+            TryCast(ex, System.Net.WebException)?.Response?.Close()
             retError = ex.Message
             MsgBox("Ocurrio un error desconocido: " & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Error")
             Call ModelMain._addRequestTrack(jsonLog, retError, "0", SaleOrderDetailForm.SaleOrderIdTxt.Text, "Merch HandU Nac")
